@@ -1,0 +1,55 @@
+Partial Class frmGenerica
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents PanelTactil_familias As PanelTactil2017.PanelTactil
+    Friend WithEvents sto_alta As Label
+    Friend WithEvents Label2 As Label
+    Friend WithEvents Label3 As Label
+    Friend WithEvents Label14 As Label
+    Friend WithEvents Label13 As Label
+    Friend WithEvents Label10 As Label
+    Friend WithEvents lb_proveedores As Label
+    Friend WithEvents grid_productos As DataGridView
+    Friend WithEvents Panel_lista_producto As Panel
+    Friend WithEvents bt_salir1 As Button
+    Friend WithEvents PictureBox1 As PictureBox
+    Friend WithEvents Label4 As Label
+    Friend WithEvents lb_tipofamilia As Label
+    Friend WithEvents bt_colorfamiliagenerica As Button
+    Friend WithEvents Label11 As Label
+    Friend WithEvents SeparacionSuperior As Panel
+    Friend WithEvents pic_icono As PictureBox
+    Friend WithEvents btnAñadir As Button
+    Friend WithEvents picimagenfamiliagen As PictureBox
+    Friend WithEvents cmdnuevo As Button
+    Friend WithEvents cmdmodificar As Button
+    Friend WithEvents cmdeliminar As Button
+    Friend WithEvents bt_cancelar As Button
+    Friend WithEvents bt_aceptar As Button
+    Friend WithEvents bt_salir As Button
+    Friend WithEvents tmrIdiomas As Timer
+    Friend WithEvents lb_sinproductos As Label
+    Friend WithEvents Label6 As Label
+    Friend WithEvents Panel_datos_generica As Panel
+    Friend WithEvents Check_mostrarcaja_si As CheckBox
+    Friend WithEvents txt_posicionpantalla As TextBox
+    Friend WithEvents Label9 As Label
+    Friend WithEvents Label8 As Label
+    Friend WithEvents txt_descripcionnumerica As TextBox
+    Friend WithEvents Label7 As Label
+    Friend WithEvents txt_nombrefamilia As TextBox
+    Friend WithEvents lb_nif As Label
+    Friend WithEvents PanelTactil_productos_1 As PanelTactil2017.PanelTactil
+    Friend WithEvents Label33 As Label
+    Friend WithEvents Panel_productosincluidos As Panel
+    Friend WithEvents PanelFondo As Panel
+    Friend WithEvents SeparacionInferior As Panel
+    Friend WithEvents Panel_datosfamiliagenerica As Panel
+    Friend WithEvents btnNuevaFamilia As Button
+    Friend WithEvents frFamiliaNueva As Panel
+    Friend WithEvents lblNuevaFamilia As Label
+    Friend WithEvents lblCodFamilia As Label
+    Friend WithEvents Label1 As Label
+    Friend WithEvents Button1 As Button
+End Class

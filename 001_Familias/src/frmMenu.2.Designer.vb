@@ -1,0 +1,54 @@
+Partial Class frmMenu
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents PanelTactil_familias As PanelTactil2017.PanelTactil
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents lb_proveedores As System.Windows.Forms.Label
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents SeparacionSuperior As System.Windows.Forms.Panel
+    Friend WithEvents pic_icono As System.Windows.Forms.PictureBox
+    Friend WithEvents cmdnuevo As System.Windows.Forms.Button
+    Friend WithEvents cmdmodificar As System.Windows.Forms.Button
+    Friend WithEvents cmdeliminar As System.Windows.Forms.Button
+    Friend WithEvents bt_cancelar As System.Windows.Forms.Button
+    Friend WithEvents bt_aceptar As System.Windows.Forms.Button
+    Friend WithEvents bt_salir As System.Windows.Forms.Button
+    Friend WithEvents tmrIdiomas As Timer
+    Friend WithEvents PanelFondo As Panel
+    Friend WithEvents SeparacionInferior As Panel
+    Friend WithEvents frDatos As Panel
+    Friend WithEvents Panel_datos_menu As Panel
+    Friend WithEvents txt_impuesto As TextBox
+    Friend WithEvents Label17 As Label
+    Friend WithEvents txt_pvp As TextBox
+    Friend WithEvents Label27 As Label
+    Friend WithEvents Label5 As Label
+    Friend WithEvents lb_tipofamilia_1 As Label
+    Friend WithEvents picimagenfamiliamenu As PictureBox
+    Friend WithEvents bt_colorfamilia_menu As Button
+    Friend WithEvents Label21 As Label
+    Friend WithEvents Label22 As Label
+    Friend WithEvents Check_mostrarencaja_si_menu As CheckBox
+    Friend WithEvents txt_posicionpantalla_menu As TextBox
+    Friend WithEvents Label23 As Label
+    Friend WithEvents Label24 As Label
+    Friend WithEvents txt_descripcionnumerica_menu As TextBox
+    Friend WithEvents Label25 As Label
+    Friend WithEvents txt_nombre_menu As TextBox
+    Friend WithEvents Label26 As Label
+    Friend WithEvents Panelproductosmenu As Panel
+    Friend WithEvents Paneles_menu As Panel
+    Friend WithEvents Label32 As Label
+    Friend WithEvents Label18 As Label
+    Friend WithEvents Label16 As Label
+    Friend WithEvents PanelTactiltercerplato_1 As PanelTactil2017.PanelTactil
+    Friend WithEvents PanelTactilsegundoplato_1 As PanelTactil2017.PanelTactil
+    Friend WithEvents PanelTactilprimerplato_1 As PanelTactil2017.PanelTactil
+    Friend WithEvents bt_anadir_postre As Button
+    Friend WithEvents bt_anadir_segundo As Button
+    Friend WithEvents bt_anadir_primero As Button
+    Friend WithEvents lb_sinproductosmenu As Label
+End Class

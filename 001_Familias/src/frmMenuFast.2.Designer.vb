@@ -1,0 +1,52 @@
+Partial Class frmMenuFast
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents PanelTactil_familias As PanelTactil2017.PanelTactil
+    Friend WithEvents tmrIdiomas As System.Windows.Forms.Timer
+    Friend WithEvents PanelFondo As System.Windows.Forms.Panel
+    Friend WithEvents frDatos As System.Windows.Forms.Panel
+    Friend WithEvents Panel_lista_producto As System.Windows.Forms.Panel
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents bt_salir1 As System.Windows.Forms.Button
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents grid_productos As System.Windows.Forms.DataGridView
+    Friend WithEvents txtNivel1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtNivel3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtNivel2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtNumProd1 As System.Windows.Forms.TextBox
+    Friend WithEvents txtNumProd3 As System.Windows.Forms.TextBox
+    Friend WithEvents txtNumProd2 As System.Windows.Forms.TextBox
+    Friend WithEvents lblCoste3 As System.Windows.Forms.Label
+    Friend WithEvents lblCoste2 As System.Windows.Forms.Label
+    Friend WithEvents frPrecio As System.Windows.Forms.Panel
+    Friend WithEvents chbasexmenu As System.Windows.Forms.CheckBox
+    Friend WithEvents txtCoste As System.Windows.Forms.TextBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents frInfo As System.Windows.Forms.Panel
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents ct_buscar_n As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents PanelTeclado As System.Windows.Forms.Panel
+    Friend WithEvents bt_8 As System.Windows.Forms.Button
+    Friend WithEvents Button24 As System.Windows.Forms.Button
+    Friend WithEvents bt_9 As System.Windows.Forms.Button
+    Friend WithEvents Button25 As System.Windows.Forms.Button
+    Friend WithEvents bt_6 As System.Windows.Forms.Button
+End Class
