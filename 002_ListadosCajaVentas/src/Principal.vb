@@ -1,4 +1,4 @@
-Module Principal
+Public Module Principal
     Friend con As OleDb.OleDbConnection
     Friend conexionInformes As OleDb.OleDbConnection
     Friend tam As UtilidadesNet.RedimensionarNet

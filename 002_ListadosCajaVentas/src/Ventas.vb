@@ -312,17 +312,19 @@ Partial Public Class Ventas
                 End If
                 dt.Rows.Add(drNewRowNuevo)
             Else
-                ' Rows with both cash and card amounts alternate on contador_, which carries over
-                ' from one reader row to the next and from the invoice loop into the receipt loop.
-                ' When it is 0 the row gets the cash amount; when it is 1 it gets the card amount.
-                ' The Numero ordering of the query therefore decides which rows take which half.
+                ' A sale paid with both cash and card gives two rows: the cash amount first, then
+                ' the card amount on a copy of the same row.
                 If contador_ = 0 Then
                     drNewRowNuevo("texto21") = "Efectivo"
                     drNewRowNuevo("Texto4") = "Efectivo"
                     drNewRowNuevo("Numerico1") = rs("efectivo")
                     dt.Rows.Add(drNewRowNuevo)
                     contador_ = 1
-                Else
+                    Dim filaTarjeta As DataRow = dt.NewRow()
+                    filaTarjeta.ItemArray = drNewRowNuevo.ItemArray
+                    drNewRowNuevo = filaTarjeta
+                End If
+                If contador_ = 1 Then
                     ' A Pago of 1 is labelled Tarjeta/Mixto. Any other Pago uses the name stored
                     ' for payment code 2.
                     If rs("Pago") = 1 Then
@@ -452,7 +454,11 @@ Partial Public Class Ventas
                         drNewRowNuevo("Numerico1") = rs("efectivo")
                         dt.Rows.Add(drNewRowNuevo)
                         contador_ = 1
-                    Else
+                        Dim filaTarjeta As DataRow = dt.NewRow()
+                        filaTarjeta.ItemArray = drNewRowNuevo.ItemArray
+                        drNewRowNuevo = filaTarjeta
+                    End If
+                    If contador_ = 1 Then
                         If rs("Pago") = 1 Then
                             drNewRowNuevo("texto21") = "Tarjeta/Mixto"
                             drNewRowNuevo("Texto4") = "Tarjeta/Mixto"

@@ -1,0 +1,205 @@
+' Stand-in for System.Data.OleDb and the Access engine behind Microsoft.ACE.OLEDB.12.0, which can't be had here.
+' It opens the file named by Data Source as a SQLite database (Mono.Data.Sqlite) and turns into SQLite the parts
+' of the callers' Access SQL that SQLite does not take. Only the members the program calls are here.
+Imports System.Text.RegularExpressions
+Imports Mono.Data.Sqlite
+
+Namespace Global.System.Data.OleDb
+
+    Public Class OleDbConnection
+        Implements IDisposable
+
+        Private _connectionString As String = ""
+        Friend ReadOnly Sqlite As New SqliteConnection()
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(connectionString As String)
+            Me.ConnectionString = connectionString
+        End Sub
+
+        Public Property ConnectionString As String
+            Get
+                Return _connectionString
+            End Get
+            Set(value As String)
+                _connectionString = value
+                Sqlite.ConnectionString = "Data Source=" & DataSource
+            End Set
+        End Property
+
+        ''' <summary>The file named by Data Source, with backslashes read as folder separators.</summary>
+        Public ReadOnly Property DataSource As String
+            Get
+                For Each part As String In _connectionString.Split(";"c)
+                    Dim pair() As String = part.Split("="c)
+                    If pair.Length = 2 AndAlso pair(0).Trim().ToLowerInvariant() = "data source" Then Return pair(1).Trim().Replace("\", "/")
+                Next
+                Return ""
+            End Get
+        End Property
+
+        ''' <summary>An Access file has no catalog name.</summary>
+        Public ReadOnly Property Database As String
+            Get
+                Return ""
+            End Get
+        End Property
+
+        Public ReadOnly Property State As ConnectionState
+            Get
+                Return Sqlite.State
+            End Get
+        End Property
+
+        Public Sub Open()
+            AccessSql.RegisterFunctions()
+            Sqlite.Open()
+        End Sub
+
+        Public Sub Close()
+            Sqlite.Close()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Sqlite.Dispose()
+        End Sub
+    End Class
+
+    Public Class OleDbCommand
+        Friend ReadOnly Sqlite As SqliteCommand
+
+        Friend Sub New(command As SqliteCommand)
+            Sqlite = command
+        End Sub
+    End Class
+
+    Public Class OleDbDataAdapter
+        Friend ReadOnly Sqlite As SqliteDataAdapter
+
+        Public Sub New(selectCommandText As String, selectConnection As OleDbConnection)
+            AccessSql.RegisterFunctions()
+            Sqlite = New SqliteDataAdapter(AccessSql.ToSqlite(selectCommandText), selectConnection.Sqlite)
+        End Sub
+
+        Public Property InsertCommand As OleDbCommand
+            Get
+                Return New OleDbCommand(Sqlite.InsertCommand)
+            End Get
+            Set(value As OleDbCommand)
+                Sqlite.InsertCommand = value.Sqlite
+            End Set
+        End Property
+
+        Public Function Fill(dataTable As DataTable) As Integer
+            Return Sqlite.Fill(dataTable)
+        End Function
+
+        Public Function Update(dataTable As DataTable) As Integer
+            Return Sqlite.Update(dataTable)
+        End Function
+    End Class
+
+    Public Class OleDbCommandBuilder
+        Private ReadOnly _builder As SqliteCommandBuilder
+
+        Public Sub New(adapter As OleDbDataAdapter)
+            _builder = New SqliteCommandBuilder(adapter.Sqlite)
+        End Sub
+
+        Public Function GetInsertCommand(useColumnsForParameterNames As Boolean) As OleDbCommand
+            Return New OleDbCommand(_builder.GetInsertCommand(useColumnsForParameterNames))
+        End Function
+    End Class
+
+    ''' <summary>Turns Access SQL into SQLite: date literals, Delete *, Year/Month/Day, &amp; and Jet's true/false.</summary>
+    Friend Module AccessSql
+        Private _registered As Boolean
+
+        Friend Sub RegisterFunctions()
+            If _registered Then Return
+            _registered = True
+            SqliteFunction.RegisterFunction(GetType(YearFunction))
+            SqliteFunction.RegisterFunction(GetType(MonthFunction))
+            SqliteFunction.RegisterFunction(GetType(DayFunction))
+        End Sub
+
+        Friend Function ToSqlite(sql As String) As String
+            ' Only the text outside quoted literals is rewritten.
+            Dim parts() As String = Regex.Split(sql, "('(?:[^']|'')*')")
+            For i As Integer = 0 To parts.Length - 1 Step 2
+                Dim text As String = parts(i)
+                text = Regex.Replace(text, "#(\d{1,2})/(\d{1,2})/(\d{4})(?:\s+(\d{1,2}):(\d{2})(?::(\d{2}))?)?#", AddressOf DateLiteral)
+                text = Regex.Replace(text, "\bdelete\s+\*\s+from\b", "DELETE FROM", RegexOptions.IgnoreCase)
+                text = text.Replace("&", "||")
+                text = NumeroDeFecha(text)
+                text = Regex.Replace(text, "\btrue\b", "-1", RegexOptions.IgnoreCase)
+                text = Regex.Replace(text, "\bfalse\b", "0", RegexOptions.IgnoreCase)
+                parts(i) = text
+            Next
+            Return String.Concat(parts)
+        End Function
+
+        ''' <summary>Year(x), Month(x) and Day(x) compare as numbers, also with a quoted number, as in Access.</summary>
+        Private Function NumeroDeFecha(text As String) As String
+            Dim patron As New Regex("\b(Year|Month|Day)\s*\(", RegexOptions.IgnoreCase)
+            Dim m As Match = patron.Match(text)
+            While m.Success
+                Dim nivel As Integer = 1
+                Dim fin As Integer = m.Index + m.Length
+                While fin < text.Length AndAlso nivel > 0
+                    If text(fin) = "("c Then nivel += 1
+                    If text(fin) = ")"c Then nivel -= 1
+                    fin += 1
+                End While
+                Dim llamada As String = "CAST(" & text.Substring(m.Index, fin - m.Index) & " AS INTEGER)"
+                text = text.Substring(0, m.Index) & llamada & text.Substring(fin)
+                m = patron.Match(text, m.Index + 5 + m.Length)
+            End While
+            Return text
+        End Function
+
+        Private Function DateLiteral(m As Match) As String
+            Dim value As New DateTime(CInt(m.Groups(3).Value), CInt(m.Groups(1).Value), CInt(m.Groups(2).Value))
+            If m.Groups(4).Success Then
+                value = value.AddHours(CInt(m.Groups(4).Value)).AddMinutes(CInt(m.Groups(5).Value))
+                If m.Groups(6).Success Then value = value.AddSeconds(CInt(m.Groups(6).Value))
+            End If
+            Return "'" & value.ToString("yyyy-MM-dd HH:mm:ss") & "'"
+        End Function
+
+        Friend Function ToDate(value As Object) As Object
+            If value Is Nothing OrElse IsDBNull(value) Then Return Nothing
+            If TypeOf value Is DateTime Then Return value
+            Return DateTime.Parse(value.ToString(), Globalization.CultureInfo.InvariantCulture)
+        End Function
+    End Module
+
+    <SqliteFunction(Name:="Year", Arguments:=1, FuncType:=FunctionType.Scalar)>
+    Friend Class YearFunction
+        Inherits SqliteFunction
+        Public Overrides Function Invoke(args() As Object) As Object
+            Dim d As Object = AccessSql.ToDate(args(0))
+            Return If(d Is Nothing, Nothing, CType(d, DateTime).Year)
+        End Function
+    End Class
+
+    <SqliteFunction(Name:="Month", Arguments:=1, FuncType:=FunctionType.Scalar)>
+    Friend Class MonthFunction
+        Inherits SqliteFunction
+        Public Overrides Function Invoke(args() As Object) As Object
+            Dim d As Object = AccessSql.ToDate(args(0))
+            Return If(d Is Nothing, Nothing, CType(d, DateTime).Month)
+        End Function
+    End Class
+
+    <SqliteFunction(Name:="Day", Arguments:=1, FuncType:=FunctionType.Scalar)>
+    Friend Class DayFunction
+        Inherits SqliteFunction
+        Public Overrides Function Invoke(args() As Object) As Object
+            Dim d As Object = AccessSql.ToDate(args(0))
+            Return If(d Is Nothing, Nothing, CType(d, DateTime).Day)
+        End Function
+    End Class
+End Namespace
