@@ -144,11 +144,9 @@ Partial Public Class Ventas
 
                 data.Rows.Add(rowX)
             Else
-                ' ant alternates across consecutive sales that have both cash and card amounts.
-                ' The first such sale is listed as "Efectivo" with its cash amount. The next is
-                ' listed with its card amount, and its discount and surcharge are set to 0 so they
-                ' are not counted again. ant is not reset before the receipt loop, so the
-                ' alternation carries over into it.
+                ' A sale paid with both cash and card gives two rows: "Efectivo" with its cash
+                ' amount first, then a copy with its card amount, whose discount and surcharge are
+                ' set to 0 so they are not counted again.
                 If ant = 0 Then
                     rowX("Texto4") = "Efectivo"
                     rowX("numerico9") = MydataTable.Item("efectivo")
@@ -156,7 +154,11 @@ Partial Public Class Ventas
                     data.Rows.Add(rowX)
 
                     ant = 1
-                Else
+                    Dim filaTarjeta As DataRow = data.NewRow()
+                    filaTarjeta.ItemArray = rowX.ItemArray
+                    rowX = filaTarjeta
+                End If
+                If ant = 1 Then
 
                     rowX("Numerico4") = 0
                     rowX("Numerico3") = 0
@@ -280,7 +282,11 @@ Partial Public Class Ventas
                         data.Rows.Add(rowX)
 
                         ant = 1
-                    Else
+                        Dim filaTarjeta As DataRow = data.NewRow()
+                        filaTarjeta.ItemArray = rowX.ItemArray
+                        rowX = filaTarjeta
+                    End If
+                    If ant = 1 Then
 
                         rowX("Numerico4") = 0
                         rowX("Numerico3") = 0

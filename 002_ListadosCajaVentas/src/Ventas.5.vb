@@ -217,9 +217,9 @@ Partial Public Class Ventas
                    " where fechaventa between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "# and cabecera_factura.borrar=0"
         ' modoCaja 1 selects by sale mode 3. Otherwise the report keeps zones 100 and 200.
         If Principal.modoCaja = 1 Then
-            consulta = consulta & "and cabecera_factura.modoventa = 3"
+            consulta = consulta & " and cabecera_factura.modoventa = 3"
         Else
-            consulta = consulta & "and (cabecera_factura.zona_venta = 100 or cabecera_factura.zona_venta = 200)"
+            consulta = consulta & " and (cabecera_factura.zona_venta = 100 or cabecera_factura.zona_venta = 200)"
         End If
         reader = bd_anterior.consultaBD_DataTableReader(consulta)
 
@@ -265,9 +265,8 @@ Partial Public Class Ventas
             fila!Numerico3 = reader!recargo
 
             ' Cash or card being zero means a single payment, named from the Pago code; a Pago of
-            ' 0 leaves Texto4 empty. When both are non-zero, rows alternate: the first gets
-            ' Efectivo and the cash amount, the next gets the card amount, whichever invoice they
-            ' belong to.
+            ' 0 leaves Texto4 empty. When both are non-zero the sale gives two rows: Efectivo with
+            ' the cash amount, then a copy with the card amount.
             If reader!efectivo = 0 Or reader!tarjeta = 0 Then
                 If reader!Pago <> 0 Then
                     Dim nomForma As String = Principal.obtenerNomFormaPagoXCodigo(bd_anterior, reader!Pago)
@@ -276,13 +275,16 @@ Partial Public Class Ventas
                 End If
 
             Else
-                ' contar_agrupacion is shared across the whole loop, so the cash and card halves
-                ' pair only when mixed-payment rows arrive in twos.
                 If contar_agrupacion = 0 Then
                     fila!Texto4 = "Efectivo"
                     fila!Numerico2 = reader!efectivo
+                    dt.Rows.Add(fila)
                     contar_agrupacion = 1
-                Else
+                    Dim filaTarjeta As DataRow = dt.NewRow()
+                    filaTarjeta.ItemArray = fila.ItemArray
+                    fila = filaTarjeta
+                End If
+                If contar_agrupacion = 1 Then
                     If reader!Pago = 1 Then
                         fila!Texto4 = "Tarjeta/Mixto"
                     Else

@@ -104,14 +104,18 @@ Partial Public Class Ventas
                     registro("Texto4") = formaPago
                 End If
             Else
-                ' Both cash and card are non-zero here. contador alternates across consecutive
-                ' mixed-payment invoices, so one gets "Efectivo" with its cash amount and the next
-                ' gets its card amount, and so on.
+                ' Both cash and card are non-zero here: the invoice gives two rows, "Efectivo" with
+                ' its cash amount, then a copy with its card amount.
                 If contador = 0 Then
                     registro("Texto4") = "Efectivo"
                     registro("Numerico2") = dr("efectivo")
+                    cta_cliente.Rows.Add(registro)
                     contador = 1
-                Else
+                    Dim filaTarjeta As DataRow = cta_cliente.NewRow()
+                    filaTarjeta.ItemArray = registro.ItemArray
+                    registro = filaTarjeta
+                End If
+                If contador = 1 Then
                     If dr("Pago") = 1 Then
                         registro("Texto4") = "Tarjeta/Mixto"
                     Else

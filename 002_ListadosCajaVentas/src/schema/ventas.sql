@@ -36,6 +36,7 @@ CREATE TABLE cabecera_boleta (
     mesa INTEGER,
     modoventa INTEGER,
     cliente INTEGER,
+    terminal TEXT,
     pago INTEGER,
     total DOUBLE,
     descuento DOUBLE,
