@@ -6,6 +6,21 @@ Imports FacturacionElectronicaPV
 Partial Public Class frmGenerica
     Inherits System.Windows.Forms.Form
 
+    ' Mode captions: cmdnuevo sets "NUEVO", cmdmodificar sets "MODIFICAR".
+    Private Const CREAR As String = "NUEVO"
+    Private Const MODIFICAR As String = "MODIFICAR"
+    Private Const CANCELAR As String = "CANCELAR"
+    ' mostrarcaja on modify, as on create: 0 when the box is ticked, -1 when not.
+    Private Const CHECKBOX_SI As Integer = 0
+    Private Const CHECKBOX_NO As Integer = -1
+    Private Const CODCLIENTE As String = "0"
+    Private Const LABEL_CODTARIFAGENERICA_PORDEFECTO As String = "0"
+    Private ReadOnly DIRECTORIO_IMG As String = IO.Path.DirectorySeparatorChar & "images_resources" & IO.Path.DirectorySeparatorChar
+    ' The table the new family is inserted into and updated in.
+    Private Const tabla_principal As String = "familias_restaurante"
+    Private _codFormaVenta As Integer
+    Private selectedFamilyIndex As Integer
+
     ''' <summary>
     ''' Función para cargar los productos de una familia
     ''' </summary>
@@ -14,10 +29,10 @@ Partial Public Class frmGenerica
         Dim Listaobjetos As New List(Of Object)
         Dim sql As String
         ' lblCodFamilia.Tag must hold the current family code. Products are linked by
-        ' codarticulo_folio = codigo.
-        sql = "SELECT * FROM articulos_familia INNER JOIN articulos_local ON codarticulo_folio = codigo WHERE articulos_familia.codfamilia= " & lblCodFamilia.Tag
+        ' producto_bar_codigo_barras = codigo, as the product grid adds them.
+        sql = "SELECT * FROM productos_familia_restaurante INNER JOIN articulos_local ON producto_bar_codigo_barras = codigo WHERE productos_familia_restaurante.ID_ITEM= " & lblCodFamilia.Tag
 
-        Dim dr As DataTableReader = ConsultaBD_DataTableReader(sql)
+        Dim dr As DataTableReader = _connectionHelper.ConsultaBD_DataTableReader(sql)
         Do While dr.Read
             Dim objPanel As New ObjetoPanel
             objPanel.Valor = dr("codigo")
@@ -66,7 +81,7 @@ Partial Public Class frmGenerica
         dr.Close()
 
         PanelTactil_productos_1.MostrarLista(Listaobjetos)
-        PanelTactil_productos_1.ColorLabelAccionPanel = ButtonColors.ObtenercolorFondoBoton
+        PanelTactil_productos_1.ColorLabelAccionPanel = _colorizer.ObtenercolorFondoBoton
         ' Either the touch panel or the "no products" label is shown, never both.
         If Listaobjetos.Count > 0 Then
             lb_sinproductos.Visible = False
@@ -150,7 +165,7 @@ Partial Public Class frmGenerica
         ' against generic families (GENERICA = -1).
         If Not IsNumeric(txt_descripcionnumerica.Text) Then Return existe
         Dim sql As String = "select * from BUSQUEDAFAMILIAS where GENERICA=-1 and NUMERICO= " & txt_descripcionnumerica.Text
-        Dim dr As DataTableReader = ConsultaBD_DataTableReader(sql)
+        Dim dr As DataTableReader = _connectionHelper.ConsultaBD_DataTableReader(sql)
         If dr.Read = True Then
             existe = True
         End If
@@ -227,7 +242,7 @@ Partial Public Class frmGenerica
             sql = sql & "IVA = '" & iva & "', "
             sql = sql & "CARGO = '" & cargo & "', "
             sql = sql & "CARGASIEMPRE = '" & carga_siempre & "', "
-            Insert_BD_Local("articulos_familia", sql, "", False, "")
+            _connectionHelper.Insert_BD_Local(tabla_principal, sql, "", False, "")
             guardarCambios = True
             'FORMIZAR EL LABEL
             lblCodFamilia.Tag = _lastKey
@@ -242,6 +257,8 @@ Partial Public Class frmGenerica
                 Else
                     _initialLevel = CHECKBOX_NO
                 End If
+                _tertiaryText = ""
+                _secondaryText = ""
                 If picimagenfamiliagen.Tag <> "" Then
                     On Error Resume Next
                     _tertiaryText = picimagenfamiliagen.Tag
@@ -266,7 +283,7 @@ Partial Public Class frmGenerica
                 sql = sql & "CARGASIEMPRE = '" & 0 & "', "
                 ' The row is matched by the code in lblCodFamilia.Tag. The code itself is never
                 ' changed on modify.
-                Update_BD_Local(tabla_principal, sql, "", False, "codigo = '" & lblCodFamilia.Tag & "'", False, "", "", "", -1)
+                _connectionHelper.Update_BD_Local(tabla_principal, sql, "", False, "codigo = '" & lblCodFamilia.Tag & "'", False, "", "", "", -1)
                 guardarCambios = True
             End If
         End If
@@ -280,7 +297,7 @@ Partial Public Class frmGenerica
         Dim codMayor As Long = 1
         Dim sql As String = "SELECT MAX(codigo) as codMAyor FROM " & tabla_principal
 
-        Dim dr As DataTableReader = ConsultaBD_DataTableReader(sql)
+        Dim dr As DataTableReader = _connectionHelper.ConsultaBD_DataTableReader(sql)
         If dr.Read = True Then
             ' MAX returns NULL on an empty table, so the first family gets code 1 (0 + 1);
             ' otherwise the highest code plus one, e.g. 41 gives 42.
@@ -310,7 +327,7 @@ Partial Public Class frmGenerica
 
         Dim sql As String
         sql = "SELECT codigo as CODIGO_ARTICULO,descripcion as ARTICULO,precio as PRECIO_VENTA,codarticulo as codigo_articulo_folio FROM articulos_local  "
-        Dim dtlibro As DataTable = ConsultaBD_DataTable(sql)
+        Dim dtlibro As DataTable = _connectionHelper.ConsultaBD_DataTable(sql)
 
         grid_productos.DataSource = dtlibro
         grid_productos.Columns(0).Visible = False

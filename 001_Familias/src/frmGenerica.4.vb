@@ -4,6 +4,11 @@ Imports Avisos
 Partial Public Class frmGenerica
     Inherits Form
 
+    Private idItem As Long
+    Private identificador As Integer
+    ' The chosen colour as ToArgb text, from bt_colorfamiliagenerica.Tag.
+    Private colorFamilia As String
+
     Public Function Filtrar_DataGridView(ByVal texto As String, ByVal campo As String, ByVal DataGridView As DataGridView) As Integer
         ' Escapes "[" as "[[]" so the LIKE filter takes an opening bracket as a literal character
         ' and not as the start of a character set.
@@ -97,7 +102,7 @@ Partial Public Class frmGenerica
             MsgBox("Error. El producto ya existe en la familia")
         End If
 
-        dt.Read()
+        dt.Close()
 
         Return encontrado
 
@@ -426,10 +431,8 @@ Partial Public Class frmGenerica
     Private Sub EliminarFamiliaClick(sender As Object, e As EventArgs) Handles cmdeliminar.Click
 
 
-        Dim EstadoLic As String
-        EstadoLic = _licenseUtilities.ObtenerTipoLic()
         ' An expired licence blocks deletion and shows the expiry notice instead.
-        If EstadoLic = "CADUCADO" Then
+        If Not IsLicenseValid() Then
             Dim Avis As New Avisos.frmModCaducado(_dataConnection, _diskName, _processorName, _formResizer, _dataPath)
             Dim rs As DialogResult = Avis.ShowDialog()
         Else
@@ -447,7 +450,7 @@ Partial Public Class frmGenerica
                 ' Under OkCancel, OK returns 1. Cancel leaves the family untouched.
                 If respuesta = 1 Then
                     MsgBox("Eliminado correctamente '" & _selectedFamilyName & "'. Ahora me siento mucho mejor", MsgBoxStyle.OkOnly)
-                    _connectionHelper.Delete_BD_Local("familias_restaurante", "", False, "ID_ITEM=" & lblCodFamilia.Tag & "")
+                    _connectionHelper.Delete_BD_Local("familias_restaurante", "", False, "codigo=" & lblCodFamilia.Tag & "")
                     PantallaInicial()
 
                 End If

@@ -323,7 +323,7 @@ Partial Public Class frmMenu
 
         cod_producto = contenedor.Valor
         nombre_producto = contenedor.TextoLabel
-        Dim resp As String = MsgBox("¿Desea eliminar el elemento 1er Plato del menú?", MsgBoxStyle.OkCancel)
+        Dim resp As String = MsgBox("¿Desea eliminar el elemento 2do Plato del menú?", MsgBoxStyle.OkCancel)
 
         If resp = 1 Then
 

@@ -186,15 +186,15 @@ Partial Public Class frmMenu
 
     'Variable para controlar el modo
     'navegación = "" , puede trabajar normalmente
-    'nuevo=" ", modo Nuevo
+    'nuevo="Nuevo", modo Nuevo
     Private Sub onNewFamilyClick(sender As Object, e As EventArgs) Handles cmdnuevo.Click
 
         ' A True result takes the limit-warning path, so no new family is started once the limit
         ' is reached.
         If Not _itemLimitChecker.ComprobarLimiteItems("familias") Then
-            ' onSaveClick only checks the numeric description for duplicates while _editMode is
-            ' "".
-            _editMode = ""
+            ' guardarCambios inserts only in "Nuevo" mode, and onSaveClick checks the numeric
+            ' description for duplicates in that mode.
+            _editMode = "Nuevo"
             ' Clear first, then enable, then switch layout, so the new-family form opens empty and
             ' editable.
             limpiarcajas()
@@ -429,7 +429,7 @@ Partial Public Class frmMenu
     'procedimiento que graba  y lo deja como estaba
     '</summary>
     Private Sub onSaveClick(sender As Object, e As EventArgs) Handles bt_aceptar.Click
-        If _editMode = "" Then
+        If _editMode = "Nuevo" Then
 
             'si hay descripcion numerica comprobamos que no este repetida
             If txt_descripcionnumerica_menu.Text.Length > 0 Then

@@ -74,7 +74,7 @@ Partial Public Class frmMenu
                 _insert = _insert & "ancho='" & 0 & "',"
                 _insert = _insert & "mostrar_img_producto='" & 0 & "',"
 
-                _connectionHelper.Insert_BD_Local("Guardar datos en tabla familias_productos", _insert, "", False, "")
+                _connectionHelper.Insert_BD_Local("familias_productos_menu", _insert, "", False, "")
                 _result = True
                 ' The product grid reads this tag to check for duplicates in the family just
                 ' created.
@@ -116,7 +116,7 @@ Partial Public Class frmMenu
                 _insert = _insert & "ancho='" & 0 & "',"
                 _insert = _insert & "mostrar_img_producto='" & 0 & "',"
 
-                _connectionHelper.Update_BD_Local("Actualizar datos del producto en tabla familias Productos", _insert, "", False, " WHERE id='" & _familyCode & "'", False, "", "", "", -1)
+                _connectionHelper.Update_BD_Local("familias_productos_menu", _insert, "", False, " WHERE id='" & _familyCode & "'", False, "", "", "", -1)
                 _result = True
             End If
         End If
@@ -240,7 +240,7 @@ Partial Public Class frmMenu
                     Dim INSERT As String = "id='" & _familyCode & "',"
                     INSERT = INSERT & "Cod_Tecla='" & Codigo & "',"
                     INSERT = INSERT & "Nivel='" & nivel & "',"
-                    _connectionHelper.Insert_BD_Local("Insertar producto en la tabla familias Productos", INSERT, "", False, "")
+                    _connectionHelper.Insert_BD_Local("familias_productos_menu", INSERT, "", False, "")
                     'cargar datos en la tabla 
                     cargarproductosprimer(_familyCode)
 
@@ -250,7 +250,7 @@ Partial Public Class frmMenu
                     Dim INSERT As String = "id='" & _familyCode & "',"
                     INSERT = INSERT & "Cod_Tecla='" & Codigo & "',"
                     INSERT = INSERT & "Nivel='" & nivel & "',"
-                    _connectionHelper.Insert_BD_Local("Insertar producto en la tabla familias Productos", INSERT, "", False, "")
+                    _connectionHelper.Insert_BD_Local("familias_productos_menu", INSERT, "", False, "")
                     'cargar datos en la tabla 
                     cargarproductossegundo(_familyCode)
 
@@ -260,7 +260,7 @@ Partial Public Class frmMenu
                     Dim INSERT As String = "id='" & _familyCode & "',"
                     INSERT = INSERT & "Cod_Tecla='" & Codigo & "',"
                     INSERT = INSERT & "Nivel='" & nivel & "',"
-                    _connectionHelper.Insert_BD_Local("Insertar producto en la tabla familias Productos", INSERT, "", False, "")
+                    _connectionHelper.Insert_BD_Local("familias_productos_menu", INSERT, "", False, "")
                     'cargar datos en la tabla 
                     cargarproductospostre(_familyCode)
                 End If
@@ -271,7 +271,7 @@ Partial Public Class frmMenu
     End Sub
     'evento para modificar los datos de un registro existente
 
-    Private Sub OnNewFamilyClick(sender As System.Object, e As System.EventArgs) Handles cmdmodificar.Click
+    Private Sub OnModifyFamilyClick(sender As System.Object, e As System.EventArgs) Handles cmdmodificar.Click
         ' This mode makes guardarCambios update the existing row instead of inserting one.
         _editMode = "Modificar"
         habilitardatos()

@@ -274,8 +274,8 @@ Partial Public Class frmMenu
 
     Private Sub OnSearchTextChanged(sender As Object, e As EventArgs) Handles ct_buscar_n.TextChanged
 
-        ' The grid is filtered on the Art_Nom_64 column each time the search text changes.
-        Filtrar_DataGridView(ct_buscar_n.Text, "Art_Nom_64", grid_productos)
+        ' The grid is filtered on its Nombre column each time the search text changes.
+        Filtrar_DataGridView(ct_buscar_n.Text, "Nombre", grid_productos)
 
     End Sub
 

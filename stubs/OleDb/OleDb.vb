@@ -73,6 +73,34 @@ Namespace Global.System.Data.OleDb
         Friend Sub New(command As SqliteCommand)
             Sqlite = command
         End Sub
+
+        Public Sub New(commandText As String, connection As OleDbConnection)
+            AccessSql.RegisterFunctions()
+            Sqlite = connection.Sqlite.CreateCommand()
+            Sqlite.CommandText = AccessSql.ToSqlite(commandText)
+        End Sub
+
+        Public ReadOnly Property Parameters As New OleDbParameterCollection(Me)
+
+        Public Function ExecuteNonQuery() As Integer
+            Return Sqlite.ExecuteNonQuery()
+        End Function
+    End Class
+
+    ''' <summary>OleDb binds by position: each value fills the next ? of the command, whatever its name.</summary>
+    Public Class OleDbParameterCollection
+        Private ReadOnly _command As OleDbCommand
+
+        Friend Sub New(command As OleDbCommand)
+            _command = command
+        End Sub
+
+        Public Function AddWithValue(parameterName As String, value As Object) As Object
+            Dim parametro As SqliteParameter = _command.Sqlite.CreateParameter()
+            parametro.Value = value
+            _command.Sqlite.Parameters.Add(parametro)
+            Return parametro
+        End Function
     End Class
 
     Public Class OleDbDataAdapter
@@ -81,6 +109,10 @@ Namespace Global.System.Data.OleDb
         Public Sub New(selectCommandText As String, selectConnection As OleDbConnection)
             AccessSql.RegisterFunctions()
             Sqlite = New SqliteDataAdapter(AccessSql.ToSqlite(selectCommandText), selectConnection.Sqlite)
+        End Sub
+
+        Public Sub New(selectCommand As OleDbCommand)
+            Sqlite = New SqliteDataAdapter(selectCommand.Sqlite)
         End Sub
 
         Public Property InsertCommand As OleDbCommand
@@ -93,8 +125,54 @@ Namespace Global.System.Data.OleDb
         End Property
 
         Public Function Fill(dataTable As DataTable) As Integer
-            Return Sqlite.Fill(dataTable)
+            Dim nueva As Boolean = dataTable.Columns.Count = 0
+            Dim filas As Integer = Sqlite.Fill(dataTable)
+            If nueva Then NombresAccess(dataTable)
+            Return filas
         End Function
+
+        ''' <summary>
+        ''' Access names a result column given with AS by that name, and a column of the same name that
+        ''' a table.* brings in table.column; SQLite names them all alike (so the first one wins).
+        ''' </summary>
+        Private Sub NombresAccess(dataTable As DataTable)
+            If Not Regex.IsMatch(Sqlite.SelectCommand.CommandText, "\*[\s\S]*\bas\s", RegexOptions.IgnoreCase) Then Return
+            Dim conexion As SqliteConnection = Sqlite.SelectCommand.Connection
+            Dim abierta As Boolean = conexion.State = ConnectionState.Open
+            If Not abierta Then conexion.Open()
+            Dim nombres As New List(Of String)
+            Try
+                Using pragma As SqliteCommand = conexion.CreateCommand()
+                    pragma.CommandText = "PRAGMA short_column_names=0; PRAGMA full_column_names=1"
+                    pragma.ExecuteNonQuery()
+                    Try
+                        Using lector As SqliteDataReader = Sqlite.SelectCommand.ExecuteReader(CommandBehavior.SchemaOnly)
+                            For i As Integer = 0 To lector.FieldCount - 1
+                                nombres.Add(lector.GetName(i))
+                            Next
+                        End Using
+                    Finally
+                        pragma.CommandText = "PRAGMA full_column_names=0; PRAGMA short_column_names=1"
+                        pragma.ExecuteNonQuery()
+                    End Try
+                End Using
+            Finally
+                If Not abierta Then conexion.Close()
+            End Try
+            If nombres.Count <> dataTable.Columns.Count Then Return
+            For i As Integer = 0 To nombres.Count - 1
+                If nombres(i).Contains(".") Then Continue For
+                Dim tocayos As New List(Of Integer)
+                For j As Integer = 0 To nombres.Count - 1
+                    If nombres(j).EndsWith("." & nombres(i), StringComparison.OrdinalIgnoreCase) Then tocayos.Add(j)
+                Next
+                If tocayos.Count = 0 Then Continue For
+                For Each j As Integer In tocayos
+                    dataTable.Columns(j).ColumnName = nombres(j)
+                Next
+                dataTable.Columns(i).ColumnName = nombres(i)
+            Next
+        End Sub
 
         Public Function Update(dataTable As DataTable) As Integer
             Return Sqlite.Update(dataTable)
