@@ -164,13 +164,13 @@ Partial Public Class Ventas
             Loop
             dr1.Close()
         End If
+        adaptador.Update(tabla)
+
         ' Replace turns a culture decimal comma into the SQL point, for example 1234,5 becomes
         ' 1234.5.
         bdInformes.GrabacionBD("update informes set numerico18=" + Replace(total_abierta, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico19=" + Replace(total_eliminada, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico20=" + Replace(total_cobrado, ",", "."))
-
-        adaptador.Update(tabla)
 
         ' This runs after Update, so the company header and date range are stamped on every row,
         ' including the new ones.
@@ -283,7 +283,7 @@ Partial Public Class Ventas
             fila("texto24") = telefono
             fila("texto25") = pobl
             fila("texto23") = entidad
-            fila("FECHA3") = Format(dr2("fechaVenta"), "dd/MM/yyyy")
+            fila("FECHA3") = Format(dr2("fechaVenta"), "d")
             fila("Numerico1") = dr2("Numero")
             fila("texto10") = dr2("Numero")
             fila("Texto2") = nombre_cliente
@@ -358,7 +358,7 @@ Partial Public Class Ventas
                 fila("texto24") = telefono
                 fila("texto25") = pobl
                 fila("texto23") = entidad
-                fila("FECHA3") = Format(dr2("fechaVenta"), "dd/MM/yyyy")
+                fila("FECHA3") = Format(dr2("fechaVenta"), "d")
                 fila("Numerico1") = dr2("Numero")
                 fila("texto10") = dr2("Numero")
                 fila("Texto2") = nombre_cliente

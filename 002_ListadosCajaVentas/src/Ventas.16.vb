@@ -72,8 +72,8 @@ Partial Public Class Ventas
 
             'Asiganamos el valor del informes
             drInformes("texto21") = "Facturas"
-            ' The date is stored as dd/MM/yyyy text, whatever formatoFecha is.
-            drInformes("FECHA3") = Format(buscador("fechaVenta"), "dd/MM/yyyy")
+            ' The date is stored without its time, whatever formatoFecha is.
+            drInformes("FECHA3") = Format(buscador("fechaVenta"), "d")
             drInformes("Numerico1") = buscador("Numero")
             ' The number is kept both as a numeric and as a text column.
             drInformes("texto10") = buscador("Numero")
@@ -137,7 +137,7 @@ Partial Public Class Ventas
 
                 'Asiganamos el valor del informes
                 drInformes("texto21") = "Facturas"
-                drInformes("FECHA3") = Format(buscador("fechaVenta"), "dd/MM/yyyy")
+                drInformes("FECHA3") = Format(buscador("fechaVenta"), "d")
                 drInformes("Numerico1") = buscador("Numero")
                 drInformes("texto10") = buscador("Numero")
                 drInformes("Texto2") = buscador("nombreCamarero")
@@ -274,7 +274,7 @@ Partial Public Class Ventas
             drInformes("texto25") = poblacion
             drInformes("texto23") = provincia
 
-            drInformes("FECHA3") = Format(buscador("fechaVenta"), "dd/MM/yyyy")
+            drInformes("FECHA3") = Format(buscador("fechaVenta"), "d")
             drInformes("Numerico1") = buscador("Numero")
             drInformes("texto10") = buscador("Numero")
 
@@ -326,7 +326,7 @@ Partial Public Class Ventas
                 drInformes("texto24") = Tfn
                 drInformes("texto25") = poblacion
                 drInformes("texto23") = provincia
-                drInformes("FECHA3") = Format(buscador("fechaVenta"), "dd/MM/yyyy")
+                drInformes("FECHA3") = Format(buscador("fechaVenta"), "d")
                 drInformes("Numerico1") = buscador("Numero")
                 drInformes("texto10") = buscador("Numero")
 

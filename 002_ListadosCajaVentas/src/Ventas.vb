@@ -161,7 +161,7 @@ Partial Public Class Ventas
         Dim sqlConfig As String = "Select bandera,nombre from ConfiguracionRegional"
         Dim rs As DataTableReader
         rs = bd.ConsultaBD_DataTableReader(sqlConfig)
-        If rs.Read Then
+        If rs IsNot Nothing AndAlso rs.Read Then
             If Not IsDBNull(rs("nombre")) Then
                 If UCase(rs("nombre")) = "CHILE" Or UCase(rs("nombre")) = "PERU" Then
                     value_ = True
