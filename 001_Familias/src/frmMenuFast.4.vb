@@ -70,9 +70,11 @@ Partial Public Class frmMenuFast
                     ' example, 16711680 (0x00FF0000) would be fully transparent red from
                     ' FromArgb(Integer) alone and is shown as opaque red.
                     bt_colorfamilia_menu.BackColor = Color.FromArgb(255, Color.FromArgb(CInt(dt(LocalizedStrings.cLit(2970)))))
+                    bt_colorfamilia_menu.Tag = dt(LocalizedStrings.cLit(2970)).ToString
                     _colorFamilia = bt_colorfamilia_menu.BackColor
                 Else
                     bt_colorfamilia_menu.BackColor = Me.color_boton
+                    bt_colorfamilia_menu.Tag = ""
                     _colorFamilia = bt_colorfamilia_menu.BackColor
                 End If
 

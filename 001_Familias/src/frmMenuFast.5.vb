@@ -81,6 +81,7 @@ Partial Public Class frmMenuFast
                 Val_impuestomenufast = IIf(txt_impuesto.Text.Length < 1, LocalizedStrings.GetString(4364), txt_impuesto.Text)
                 Val_preciomenufast = IIf(txt_pvp.Text.Length < 1, LocalizedStrings.GetString(4364), txt_pvp.Text)
                 _estadoActivo = True
+                _auxText = ""
 
 
                 If Me.picimagenfamiliamenu.Tag <> "" Then

@@ -22,7 +22,7 @@ Partial Public Class frmMenuFast
         If _baseMenuFlag Then
             If txt_impuesto.Text.Length > 0 Then
                 If App.ConnectionChecks.EsNegocioDefinido(_conexion) AndAlso App.ConnectionChecks.EsRestaurante(_conexion) Then
-                    Dim conex = New ConexionNet(_conexion._conexion)
+                    Dim conex = New FacturacionElectronicaPV.ConexionNet(_conexion._conexion)
                     If FuncionesComunes.ComprobarImpuesto(conex, CDbl(txt_impuesto.Text), False) = False Then
                         Dim result = MsgBox(My_Resources.Resources.ImpuestoIncorrecto + txt_impuesto.Text + My_Resources.Resources.ImpuestoIncorrectoFactura, MsgBoxStyle.Information, My_Resources.Resources.Avis)
                         txt_impuesto.Focus()
@@ -109,7 +109,7 @@ Partial Public Class frmMenuFast
                 If n = 1 Then
                     nivelProducto = 1
 
-                    sql = "UPDATE ArticulosWeb set Nivel=" & _codigoFamilia & ","
+                    sql = "nFamilia=" & _codigoFamilia & ","
                     sql &= "Codigo=" & codigo & ","
                     sql &= "Nivel=" & nivelProducto & ","
                     _conexion.Insert_BD_Local("ArticulosWeb", sql, "", False, "")
@@ -117,7 +117,7 @@ Partial Public Class frmMenuFast
                 ElseIf n = 2 Then
                     nivelProducto = 2
 
-                    sql = "UPDATE ArticulosWeb set Nivel=" & _codigoFamilia & ","
+                    sql = "nFamilia=" & _codigoFamilia & ","
                     sql &= "Codigo=" & codigo & ","
                     sql &= "Nivel=" & nivelProducto & ","
                     _conexion.Insert_BD_Local("ArticulosWeb", sql, "", False, "")
@@ -125,7 +125,7 @@ Partial Public Class frmMenuFast
                 ElseIf n = 3 Then
                     nivelProducto = 3
 
-                    sql = "UPDATE ArticulosWeb set Nivel=" & _codigoFamilia & ","
+                    sql = "nFamilia=" & _codigoFamilia & ","
                     sql &= "Codigo=" & codigo & ","
                     sql &= "Nivel=" & nivelProducto & ","
                     _conexion.Insert_BD_Local("ArticulosWeb", sql, "", False, "")

@@ -18,7 +18,7 @@ Partial Public Class frmMenuFast
         sender.SelectAll()
 
     End Sub
-    Private Sub TextBoxEnterColor(sender As Object, e As EventArgs) Handles txtNumProd1.LostFocus, txtNumProd3.LostFocus, txtNumProd2.GotFocus
+    Private Sub TextBoxEnterColor(sender As Object, e As EventArgs) Handles txtNumProd1.LostFocus, txtNumProd3.LostFocus, txtNumProd2.LostFocus
         sender.BackColor = _colorizer.ObtenercolorTextBox
 
 
@@ -28,7 +28,7 @@ Partial Public Class frmMenuFast
         sender.SelectAll()
 
     End Sub
-    Private Sub TextBoxLeaveColor(sender As Object, e As EventArgs) Handles txtNivel1.GotFocus, txtNivel3.LostFocus, txtNivel2.GotFocus
+    Private Sub TextBoxLeaveColor(sender As Object, e As EventArgs) Handles txtNivel1.LostFocus, txtNivel3.LostFocus, txtNivel2.LostFocus
         sender.BackColor = _colorizer.ObtenercolorTextBox
 
     End Sub
@@ -116,7 +116,7 @@ Partial Public Class frmMenuFast
             _activeTextBox.SelectionStart = _activeTextBox.Text.Length
 
             Dim b As Button = tecla
-            If (b.Tag > 1) Then
+            If (b.Tag.Length > 1) Then
                 If (b.Tag = False) Then
                     tecl = 8
                 Else

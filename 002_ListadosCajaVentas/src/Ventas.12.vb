@@ -110,6 +110,7 @@ Partial Public Class Ventas
             dttabla.Rows.Add(dRow)
         End While
         dr.Close()
+        oda.Update(dttabla)
         ' Sums type 2 stock movements per product within the range. A product with no such
         ' movement returns no row here, so its report row keeps an empty numerico3.
         sql = "Select productos.codigo, productos.nombre, sum(historicostock.cantidad) As sumacantidad " &
@@ -124,13 +125,12 @@ Partial Public Class Ventas
             ' The threshold is inclusive. With numVentas = 10, a sum of 10 deletes the product's
             ' row, while a sum of 9 keeps it with numerico3 = 9.
             If dr.Item("sumacantidad") >= numVentas Then
-                bd_anterior.GrabacionBD("delete from informes where texto20 = '" & Replace(dr.Item("codigo") & "", "'", "''") & "'")
+                bdInformes.GrabacionBD("delete from informes where texto20 = '" & Replace(dr.Item("codigo") & "", "'", "''") & "'")
             Else
-                bd_anterior.GrabacionBD("update informes set numerico3 = '" & dr.Item("sumacantidad") & "' where texto20 = '" & Replace(dr.Item("codigo") & "", "'", "''") & "'")
+                bdInformes.GrabacionBD("update informes set numerico3 = '" & dr.Item("sumacantidad") & "' where texto20 = '" & Replace(dr.Item("codigo") & "", "'", "''") & "'")
             End If
         End While
         dr.Close()
-        oda.Update(dttabla)
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "', " & _
             "                    TEXTO34= '" & Replace(Emp_Dir, "'", "''") & "', " & _
             "                    fecha1= #" & desde.ToShortDateString & "#, " & _

@@ -47,10 +47,10 @@ Partial Public Class Ventas
             If rs("codigo") = -99 Then
                 Dim NuevaFila As DataRow
                 NuevaFila = Dt_Informes.NewRow
-                Total_Desc_Acumulado = rs("precio") * (-1)
-                NuevaFila("numerico5") = Total_Desc_Acumulado
+                Total_Desc_Acumulado = Total_Desc_Acumulado + rs("precio") * (-1)
+                NuevaFila("numerico5") = rs("precio") * (-1)
                 Dt_Informes.Rows.Add(NuevaFila)
-                Total_Acumulado = Total_Acumulado - Total_Desc_Acumulado
+                Total_Acumulado = Total_Acumulado + rs("precio")
             Else
                 ' Lines that belong to a set menu are skipped here. They reach the report only
                 ' through the sub-query under their menu row, so each one appears once, beneath
@@ -230,10 +230,10 @@ Partial Public Class Ventas
                 If rs("codigo") = -99 Then
                     Dim NuevaFila As DataRow
                     NuevaFila = Dt_Informes.NewRow
-                    Total_Desc_Acumulado = rs("precio") * (-1)
-                    NuevaFila("numerico5") = Total_Desc_Acumulado
+                    Total_Desc_Acumulado = Total_Desc_Acumulado + rs("precio") * (-1)
+                    NuevaFila("numerico5") = rs("precio") * (-1)
                     Dt_Informes.Rows.Add(NuevaFila)
-                    Total_Acumulado = Total_Acumulado - Total_Desc_Acumulado
+                    Total_Acumulado = Total_Acumulado + rs("precio")
                 Else
                     If rs("productodemenu") = False Then
                         If rs("Menu") = True Then
@@ -377,8 +377,8 @@ Partial Public Class Ventas
         End If
 
 
-        ' This replaces the running total kept in the loops with the discount value plus the sum
-        ' of line amounts. Example: Total_Desc_Acumulado 5 and Total_Impuestos_Acumulado 100 give
+        ' This replaces the running total kept in the loops with the sum of line amounts less the
+        ' summed discounts. Example: Total_Desc_Acumulado 5 and Total_Impuestos_Acumulado 100 give
         ' -5 + 100 = 95.
         Total_Acumulado = (Total_Desc_Acumulado * -1) + Total_Impuestos_Acumulado
         ' Rounds to two decimals; for example, 95.456 becomes 95.46.

@@ -382,6 +382,7 @@ Partial Public Class Ventas
             DTInformes.Rows.Add(drInformes)
         End While
         drInfor.Close()
+        If ChilePeru Then
         cons = "SELECT propinas.*, cabecera_Factura.hora, cabecera_Factura.terminal   from propinas left join cabecera_Factura on cabecera_Factura.numero = propinas.numventa  where propinas.fecha between #" & Format(desde, formatoFecha) & "#    and #" & Format(hasta, formatoFecha) & "#"
         drInfor = bd_anterior.ConsultaBD_DataTableReader(cons)
         While drInfor.Read
@@ -403,6 +404,7 @@ Partial Public Class Ventas
             DTInformes.Rows.Add(drInformes)
         End While
         drInfor.Close()
+        End If
         DaInformes.Update(DTInformes)
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     TEXTO34= '" & Replace(Emp_Dir, "'", "''") & "'")
         If idiomaTrad.ToUpper <> "CASTELLANO" Then

@@ -146,10 +146,14 @@ Namespace Global.System.Data.OleDb
                     pragma.CommandText = "PRAGMA short_column_names=0; PRAGMA full_column_names=1"
                     pragma.ExecuteNonQuery()
                     Try
-                        Using lector As SqliteDataReader = Sqlite.SelectCommand.ExecuteReader(CommandBehavior.SchemaOnly)
-                            For i As Integer = 0 To lector.FieldCount - 1
-                                nombres.Add(lector.GetName(i))
-                            Next
+                        ' A new command: the adapter's one keeps the statement it prepared under the short names.
+                        Using consulta As SqliteCommand = conexion.CreateCommand()
+                            consulta.CommandText = Sqlite.SelectCommand.CommandText
+                            Using lector As SqliteDataReader = consulta.ExecuteReader(CommandBehavior.SchemaOnly)
+                                For i As Integer = 0 To lector.FieldCount - 1
+                                    nombres.Add(lector.GetName(i))
+                                Next
+                            End Using
                         End Using
                     Finally
                         pragma.CommandText = "PRAGMA full_column_names=0; PRAGMA short_column_names=1"

@@ -22,5 +22,22 @@ Namespace Global.App
         Friend Function InstaladoFacturacionEnTienda(conexion As ConexionNet) As Boolean
             Return CLng(conexion.ConsultaBD_DataTable("SELECT COUNT(*) FROM impuestos").Rows(0)(0)) > 0
         End Function
+
+        ''' <summary>True when the business type is set: the Negocio table's first row holds a TipoNegocio.</summary>
+        Friend Function EsNegocioDefinido(conexion As ConexionNet) As Boolean
+            Return TipoNegocio(conexion).Length > 0
+        End Function
+
+        ''' <summary>True when the business set in Negocio is a restaurant (TipoNegocio RESTAURANTE, any case).</summary>
+        Friend Function EsRestaurante(conexion As ConexionNet) As Boolean
+            Return TipoNegocio(conexion).ToUpperInvariant() = "RESTAURANTE"
+        End Function
+
+        ''' <summary>The first row's TipoNegocio, trimmed; "" with no row or a null.</summary>
+        Private Function TipoNegocio(conexion As ConexionNet) As String
+            Dim tabla As DataTable = conexion.ConsultaBD_DataTable("SELECT TipoNegocio FROM Negocio")
+            If tabla.Rows.Count = 0 OrElse IsDBNull(tabla.Rows(0)(0)) Then Return ""
+            Return CStr(tabla.Rows(0)(0)).Trim()
+        End Function
     End Module
 End Namespace

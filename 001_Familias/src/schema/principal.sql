@@ -20,7 +20,16 @@ CREATE TABLE Familias (
     Posicion INTEGER,
     Ocultar_Visualizacion BOOLEAN,
     PVP DOUBLE,
-    IVA DOUBLE
+    IVA DOUBLE,
+    -- frmMenuFast: the family code it deletes by and the course counts it saves.
+    Familia INTEGER,
+    Nivel1 INTEGER,
+    Nivel2 INTEGER,
+    Nivel3 INTEGER,
+    NNumResultadosNivel1 INTEGER,
+    NNumResultadosNivel2 INTEGER,
+    NNumResultadosNivel3 INTEGER,
+    DataExport TEXT
 );
 
 -- frmMenu: first (Nop 1) and second (Nop 2) course products of a menu family.
@@ -125,4 +134,19 @@ CREATE TABLE productos_familia_restaurante (
 CREATE TABLE BUSQUEDAFAMILIAS (
     GENERICA BOOLEAN,
     NUMERICO INTEGER
+);
+
+-- frmMenuFast: the products of a menu family's courses (nFamilia the family, Nivel the course 1-3) and the
+-- product list it picks from (Codigo, Descripcion).
+CREATE TABLE ArticulosWeb (
+    nCodigo INTEGER PRIMARY KEY,
+    nFamilia INTEGER,
+    Codigo INTEGER,
+    Nivel INTEGER,
+    Descripcion TEXT
+);
+
+-- ConnectionChecks.EsNegocioDefinido / EsRestaurante: the business type (RESTAURANTE for a restaurant).
+CREATE TABLE Negocio (
+    TipoNegocio TEXT
 );

@@ -36,7 +36,6 @@ CREATE TABLE cabecera_boleta (
     mesa INTEGER,
     modoventa INTEGER,
     cliente INTEGER,
-    terminal TEXT,
     pago INTEGER,
     total DOUBLE,
     descuento DOUBLE,
