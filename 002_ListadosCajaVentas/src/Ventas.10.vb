@@ -265,7 +265,7 @@ Partial Public Class Ventas
 
         Do While Registros.Read
             odr = data.NewRow
-            odr!fecha1 = Format(Registros!fecha, "dd/MM/yyyy")
+            odr!fecha1 = CDate(Registros!fecha).Date
             odr!fecha2 = Format(Registros!hora, "HH:mm")
             odr!Numerico1 = Registros!recuento
             ' The till amount is negated so the difference is a plain sum. For example, recuento

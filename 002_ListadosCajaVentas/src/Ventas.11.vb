@@ -58,6 +58,10 @@ Partial Public Class Ventas
             rowDestino("texto21") = "Productos"
             productoReferencia = dr("codigo")
             NombreProducto = dr("producto")
+            unidadestotales = dr("unidades")
+            precio_total = dr("precio")
+            Descuento = dr("descuento")
+            Recargo = dr("recargo")
             contador = 1
             ' contador counts the groups written in this pass, so a pass stops adding new groups
             ' once contador passes 200.
@@ -141,6 +145,10 @@ Partial Public Class Ventas
             rowDestino("texto21") = "Menus"
             productoReferencia = dr("codigo")
             NombreProducto = dr("producto")
+            unidadestotales = dr("unidades")
+            precio_total = dr("precio")
+            Descuento = dr("descuento")
+            Recargo = dr("recargo")
             contador = 1
             While dr.Read And contador <= 200
                 If productoReferencia = dr("codigo") Then
@@ -206,6 +214,10 @@ Partial Public Class Ventas
                 rowDestino("texto21") = "Productos"
                 productoReferencia = dr("codigo")
                 NombreProducto = dr("producto")
+                unidadestotales = dr("unidades")
+                precio_total = dr("precio")
+                Descuento = dr("descuento")
+                Recargo = dr("recargo")
                 contador = 1
                 While dr.Read And contador <= 200
                     If productoReferencia = dr("codigo") Then
@@ -279,6 +291,10 @@ Partial Public Class Ventas
                 rowDestino("texto21") = "Menus"
                 productoReferencia = dr("codigo")
                 NombreProducto = dr("producto")
+                unidadestotales = dr("unidades")
+                precio_total = dr("precio")
+                Descuento = dr("descuento")
+                Recargo = dr("recargo")
                 contador = 1
                 While dr.Read And contador <= 200
                     If productoReferencia = dr("codigo") Then
@@ -404,6 +420,12 @@ Partial Public Class Ventas
                 rowDestino("texto21") = dr0("Nombre")
                 productoReferencia = dr("codigo")
                 NombreProducto = dr("producto")
+                Unidadestotales = dr("unidades")
+                precio_total = dr("precio")
+                Descuento = dr("descuento")
+                Recargo = dr("recargo")
+                rdesc = dr("descu")
+                menuComd = dr("Menu")
                 contador = 1
                 While dr.Read
                     If productoReferencia = dr("codigo") Then
@@ -440,9 +462,7 @@ Partial Public Class Ventas
                         productoReferencia = dr("codigo")
                         NombreProducto = dr("producto")
                     End If
-                    ' menuComd is declared once for the whole method. If this loop body does not
-                    ' run, it keeps its value from an earlier section. It selects the cost lookup
-                    ' and whether components are listed.
+                    ' menuComd selects the cost lookup and whether components are listed.
                     menuComd = dr("Menu")
                 End While
                 rowDestino("Texto5") = NombreProducto
@@ -485,10 +505,10 @@ Partial Public Class Ventas
                         rowDestino("texto21") = dr0("Nombre")
                         productoReferencia = dr1("codigo")
                         NombreProducto = dr1("producto")
-                        Unidadestotales = 0
-                        Descuento = 0
-                        Recargo = 0
-                        precio_total = 0
+                        Unidadestotales = dr1("unidades")
+                        Descuento = dr1("descuento")
+                        Recargo = dr1("recargo")
+                        precio_total = dr1("precio")
 
                         While dr1.Read
                             If productoReferencia = dr1("codigo") Then

@@ -44,8 +44,10 @@ Partial Public Class Ventas
                          and cabecera_factura.fechaventa between#" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "# 
                          and detalle_factura.codigo like productos.codigo order by num_factura,indice"
         reader = bd_anterior.ConsultaBD_DataTableReader(ssql)
+        Dim otraFila As Boolean = False
 
-        While (reader.Read())
+        While (otraFila OrElse reader.Read())
+            otraFila = False
             Dim dr As DataRow = dtInfor.NewRow
             ' Only rows with orden = 0 start an entry here. Rows with orden > 0 reached at this
             ' level add nothing.
@@ -121,11 +123,10 @@ Partial Public Class Ventas
                     ' Component rows come after their menu line because the query orders by
                     ' num_factura and indice. The loop below treats consecutive rows with orden >
                     ' 0 as that menu's components.
-                    If reader.Read() Then
                         Dim bandera As Boolean = False
-                        While Not bandera And reader.Read
+                        While Not bandera AndAlso reader.Read
                             ' The first row whose orden is not above 0 sets bandera and ends the
-                            ' component loop.
+                            ' component loop; the outer loop then handles that row.
                             If reader.Item("orden") > 0 Then
                                 dr = dtInfor.NewRow
                                 dr("texto21") = codigoproducto
@@ -178,9 +179,9 @@ Partial Public Class Ventas
                                 dtInfor.Rows.Add(dr)
                             Else
                                 bandera = True
+                                otraFila = True
                             End If
                         End While
-                    End If
                 Else
 
                     dr = dtInfor.NewRow
@@ -253,7 +254,8 @@ Partial Public Class Ventas
                          and cabecera_boleta.fechaventa between#" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "# 
                          and detalle_boleta.codigo like productos.codigo order by num_factura,indice"
             reader = bd_anterior.ConsultaBD_DataTableReader(ssql)
-            While (reader.Read())
+            While (otraFila OrElse reader.Read())
+                otraFila = False
                 Dim dr As DataRow = dtInfor.NewRow
                 If reader.Item("orden") = 0 Then
                     If reader.Item("Menu") = -1 Then
@@ -301,9 +303,8 @@ Partial Public Class Ventas
                         codigoproducto = reader.Item("producto")
                         descrpoducto = reader.Item("codigo")
 
-                        If reader.Read() Then
                             Dim bandera As Boolean = False
-                            While Not bandera And reader.Read
+                            While Not bandera AndAlso reader.Read
                                 If reader.Item("orden") > 0 Then
                                     dr = dtInfor.NewRow
                                     dr("texto21") = codigoproducto
@@ -351,9 +352,9 @@ Partial Public Class Ventas
                                     dtInfor.Rows.Add(dr)
                                 Else
                                     bandera = True
+                                    otraFila = True
                                 End If
                             End While
-                        End If
                     Else
 
                         dr = dtInfor.NewRow

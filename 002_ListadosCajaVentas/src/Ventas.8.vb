@@ -15,9 +15,8 @@ Partial Public Class Ventas
         ' "-1" is the value the check after LocalizarCliente treats as no customer found. It is
         ' set once here and is not reset for each row.
         nombre_cliente = "-1"
-        ' Flips between 0 and 1 on each row paid partly in cash and partly by card, and carries
-        ' over from the invoice loop into the boleta loop. With two such rows in a row, the first
-        ' is labelled Efectivo with its cash amount and the second gets its card amount.
+        ' A row paid partly in cash and partly by card gives two rows: the cash amount first, then
+        ' the card amount on a copy of the same row.
         Dim VCobrado As Double
         VCobrado = 0
 
@@ -219,8 +218,13 @@ Partial Public Class Ventas
                 If VCobrado = 0 Then
                     rowinf("Texto4") = "Efectivo"
                     rowinf("Numerico2") = RSConsulta("efectivo")
+                    tablainf.Rows.Add(rowinf)
                     VCobrado = 1
-                Else
+                    Dim filaTarjeta As DataRow = tablainf.NewRow()
+                    filaTarjeta.ItemArray = rowinf.ItemArray
+                    rowinf = filaTarjeta
+                End If
+                If VCobrado = 1 Then
                     ' Pago code 1 is shown as Tarjeta/Mixto, not looked up by name.
                     If RSConsulta("Pago") = 1 Then
                         rowinf("Texto4") = "Tarjeta/Mixto"
@@ -377,8 +381,7 @@ Partial Public Class Ventas
                 rowinf("Numerico3") = RSConsulta("recargo")
 
 
-                ' Same payment rules as for invoices. VCobrado keeps whatever state the invoice
-                ' loop left it in.
+                ' Same payment rules as for invoices.
                 If RSConsulta("efectivo") = 0 Or RSConsulta("tarjeta") = 0 Then
                     If RSConsulta("Pago") <> 0 Then
                         Dim DevuelveForma As String
@@ -390,8 +393,13 @@ Partial Public Class Ventas
                     If VCobrado = 0 Then
                         rowinf("Texto4") = "Efectivo"
                         rowinf("Numerico2") = RSConsulta("efectivo")
+                        tablainf.Rows.Add(rowinf)
                         VCobrado = 1
-                    Else
+                        Dim filaTarjeta As DataRow = tablainf.NewRow()
+                        filaTarjeta.ItemArray = rowinf.ItemArray
+                        rowinf = filaTarjeta
+                    End If
+                    If VCobrado = 1 Then
                         If RSConsulta("Pago") = 1 Then
                             rowinf("Texto4") = "Tarjeta/Mixto"
                         Else
@@ -410,18 +418,17 @@ Partial Public Class Ventas
                 tablainf.Rows.Add(rowinf)
             End While
         End If
-        ' This runs through bd_anterior before the new rows are written at Update, so the rows
-        ' added above are not in the table yet when it executes.
+        ' Sends only the rows added in the loops, since the rows loaded by Fill are unchanged. It
+        ' must come before the updates below so those updates also reach the new rows.
+        adaptadorinf.Update(tablainf)
+
         If modoCaja = 1 Then
-            bd_anterior.GrabacionBD("update informes set texto35 = 'Consumidos en Local      " & FormatNumber(gSalon, 2) & "',  " & _
+            bdInformes.GrabacionBD("update informes set texto35 = 'Consumidos en Local      " & FormatNumber(gSalon, 2) & "',  " & _
                                     " texto34 = 'Para Llevar                         " & FormatNumber(gLlevar, 2) & "',  " & _
                                     " texto33 = 'Recogidas en local              " & FormatNumber(gCocina, 2) & "',  " & _
                                     " texto32 = 'A domicilio                         " & FormatNumber(gDomicilio, 2) & "', " & _
                                     " texto31 = 'Con Atencion en mesa                " & FormatNumber(gMostrador, 2) & "'")
         End If
-        ' Sends only the rows added in the loops, since the rows loaded by Fill are unchanged. It
-        ' must come before the bdInformes updates below so those updates also reach the new rows.
-        adaptadorinf.Update(tablainf)
 
         ' total_gastos is turned into text using the current culture, and a comma decimal
         ' separator is replaced so the SQL reads a number. For example, 12,5 becomes 12.5.

@@ -148,15 +148,19 @@ Partial Public Class Ventas
 
                 End If
             Else 'ES MIXTO, HAY QUE PONERLO A EFECTIVO Y A TARJETA
-                ' For a mixed sale the row gets only one share, cash or card, picked by
-                ' varEfectivo. The flag alternates from one mixed row to the next and is not reset
-                ' between the invoice and receipt loops.
+                ' A mixed sale gives two rows: the cash share first, then the card share on a
+                ' copy of the same row.
                 If varEfectivo = 0 Then
                     NDO1("Texto4") = "Efectivo"
                     ' Replaces the net amount set above with the cash share only.
                     NDO1("Numerico2") = dr("efectivo")
+                    TDO1.Rows.Add(NDO1)
                     varEfectivo = 1
-                Else
+                    Dim filaTarjeta As DataRow = TDO1.NewRow()
+                    filaTarjeta.ItemArray = NDO1.ItemArray
+                    NDO1 = filaTarjeta
+                End If
+                If varEfectivo = 1 Then
                     ' Pago 1 on the card share is shown as Tarjeta/Mixto; any other code is shown
                     ' by its payment-method name.
                     If dr("Pago") = 1 Then
@@ -291,8 +295,13 @@ Partial Public Class Ventas
                     If varEfectivo = 0 Then
                         NDO1("Texto4") = "Efectivo"
                         NDO1("Numerico2") = dr("efectivo")
+                        TDO1.Rows.Add(NDO1)
                         varEfectivo = 1
-                    Else
+                        Dim filaTarjeta As DataRow = TDO1.NewRow()
+                        filaTarjeta.ItemArray = NDO1.ItemArray
+                        NDO1 = filaTarjeta
+                    End If
+                    If varEfectivo = 1 Then
                         If dr("Pago") = 1 Then
                             NDO1("Texto4") = "Tarjeta/Mixto"
                         Else

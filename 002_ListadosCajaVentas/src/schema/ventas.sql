@@ -339,12 +339,3 @@ CREATE TABLE ConfiguracionRegional (
     nombre TEXT
 );
 
-CREATE TABLE informes (
-    texto20 TEXT,
-    texto31 TEXT,
-    texto32 TEXT,
-    texto33 TEXT,
-    texto34 TEXT,
-    texto35 TEXT,
-    numerico3 DOUBLE
-);
