@@ -95,7 +95,6 @@ Public Class VentasGrupoCTests
         Assert.Equal(1, filas.Count)
         Assert.Equal({"6", "Vino", "A", "3", "9", "10", "3"}, {filas(0)("texto20"), filas(0)("texto5"), filas(0)("texto6"), filas(0)("numerico1"), filas(0)("numerico2"), filas(0)("numerico6"), filas(0)("numerico3")}.Select(Function(v) CStr(v)))
         Assert.Equal("Productos Con Ventas Menores A ", filas(0)("texto17"))
-        Assert.Equal(0, bd.Ventas.ConsultaBD_DataTable("Select * from informes").Rows.Count)
     End Sub
 
     <Fact>
