@@ -77,7 +77,7 @@ CREATE TABLE familias_productos_menu (
     mostrar_img_producto INTEGER
 );
 
--- frmMenu delete: the family's prices and its local type rows.
+-- frmMenu delete: the prices and local type rows of the family.
 CREATE TABLE Familias_PVP (
     Familia_Codigo INTEGER
 );
@@ -136,7 +136,7 @@ CREATE TABLE BUSQUEDAFAMILIAS (
     NUMERICO INTEGER
 );
 
--- frmMenuFast: the products of a menu family's courses (nFamilia the family, Nivel the course 1-3) and the
+-- frmMenuFast: the products of the courses of a menu family (nFamilia the family, Nivel the course 1-3) and the
 -- product list it picks from (Codigo, Descripcion).
 CREATE TABLE ArticulosWeb (
     nCodigo INTEGER PRIMARY KEY,
