@@ -509,6 +509,7 @@ Partial Public Class Ventas
                         Descuento = dr1("descuento")
                         Recargo = dr1("recargo")
                         precio_total = dr1("precio")
+                        precio_unitario = dr1("precio")
 
                         While dr1.Read
                             If productoReferencia = dr1("codigo") Then
@@ -528,7 +529,7 @@ Partial Public Class Ventas
                                 ' Components are reported with a cost of 0.
                                 rowDestino("Numerico1") = 0
 
-                                rowDestino("Numerico2") = dr1("precio")
+                                rowDestino("Numerico2") = precio_unitario
 
                                 rowDestino("Numerico3") = Unidadestotales
 
@@ -539,6 +540,7 @@ Partial Public Class Ventas
                                 rowDestino = dt.NewRow()
                                 Unidadestotales = dr1("unidades")
                                 precio_total = dr1("precio")
+                                precio_unitario = dr1("precio")
                                 Descuento = dr1("descuento")
                                 Recargo = dr1("recargo")
 

@@ -39,7 +39,7 @@ Public Class VentasGrupoBTests
         Venta(bd, 1, "descuento = 2, recargo = 0.5", cabecera)
         Linea(bd, 1, 1, 50, "Menu dia", "menu = true, codmenu = '2', precio = 12, precio_unit = 12, descuento = 1", detalle)
         Linea(bd, 1, 2, 11, "Sopa", "productodemenu = true, codmenu = '2', orden = 1, precio = 0", detalle)
-        Linea(bd, 1, 3, 12, "Filete", "productodemenu = true, codmenu = '2', orden = 2, precio = 0", detalle)
+        Linea(bd, 1, 3, 12, "Filete", "productodemenu = true, codmenu = '2', orden = 2, precio = 2", detalle)
         Linea(bd, 1, 4, 10, "Cafe", "unidades = 2, precio = 3, precio_unit = 1.5, descuento = 0.5", detalle)
     End Sub
 
@@ -63,7 +63,7 @@ Public Class VentasGrupoBTests
         Assert.Equal({"Menu dia", "Menu dia", "Menu dia", "Bebidas"}, Columna(filas, "texto21"))
         Assert.Equal({"50", "50", "50", "1"}, Columna(filas, "texto22"))
         Assert.Equal({"50", "11", "12", "10"}, Columna(filas, "texto23"))
-        Assert.Equal({11.0, 0.0, 0.0, 2.5}, Columna(filas, "numerico2"))
+        Assert.Equal({11.0, 0.0, 2.0, 2.5}, Columna(filas, "numerico2"))
         ' Menu and product lines carry their own discount, menu dishes the sale's.
         Assert.Equal({1.0, 2.0, 2.0, 0.5}, Columna(filas, "numerico5"))
         Assert.Equal({0.0, 0.5, 0.5, 0.0}, Columna(filas, "numerico6"))
@@ -261,7 +261,8 @@ Public Class VentasGrupoBTests
         Assert.Equal({"Menu dia", "      Sopa", "      Filete"}, Columna(filas, "texto5"))
         Assert.Equal({"Menus", "Menus", "Menus"}, Columna(filas, "texto21"))
         Assert.Equal({1.0, 1.0, 1.0}, Columna(filas, "numerico3"))
-        Assert.Equal({12.0, 0.0, 0.0}, Columna(filas, "numerico4"))
+        Assert.Equal({12.0, 0.0, 2.0}, Columna(filas, "numerico4"))
+        Assert.Equal({0.0, 2.0}, Columna(filas, "numerico2").Skip(1))
         Assert.Equal({1.0, 0.0, 0.0}, Columna(filas, "numerico5"))
         Assert.Equal("Consumo Platos De Menu", filas(0)("texto17"))
     End Sub

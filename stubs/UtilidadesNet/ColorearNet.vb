@@ -32,15 +32,15 @@ Namespace Global.UtilidadesNet
         End Sub
 
         Public Function ObtenercolorHijo() As Color
-            Return Color.FromArgb(45, 62, 80)
+            Return Color.FromArgb(214, 222, 230)
         End Function
 
         Public Function ObtenercolorNieto() As Color
-            Return Color.FromArgb(60, 80, 100)
+            Return Color.FromArgb(200, 210, 222)
         End Function
 
         Public Function ObtenercolorFondoBoton() As Color
-            Return Color.FromArgb(230, 235, 240)
+            Return Color.White
         End Function
 
         Public Function Obtenercolorletra() As Color
