@@ -251,37 +251,41 @@ Namespace Global.System.Data.OleDb
             Return "'" & value.ToString("yyyy-MM-dd HH:mm:ss") & "'"
         End Function
 
-        Friend Function ToDate(value As Object) As Object
-            If value Is Nothing OrElse IsDBNull(value) Then Return Nothing
-            If TypeOf value Is DateTime Then Return value
-            Return DateTime.Parse(value.ToString(), Globalization.CultureInfo.InvariantCulture)
-        End Function
     End Module
+
+    ''' <summary>Access's Year, Month and Day: the part of a stored date, Null for Null.</summary>
+    Friend MustInherit Class ParteDeFecha
+        Inherits SqliteFunction
+        Protected MustOverride Function Parte(fecha As DateTime) As Integer
+
+        Public Overrides Function Invoke(args() As Object) As Object
+            If args(0) Is Nothing OrElse IsDBNull(args(0)) Then Return Nothing
+            If TypeOf args(0) Is DateTime Then Return Parte(CType(args(0), DateTime))
+            Return Parte(DateTime.Parse(args(0).ToString(), Globalization.CultureInfo.InvariantCulture))
+        End Function
+    End Class
 
     <SqliteFunction(Name:="Year", Arguments:=1, FuncType:=FunctionType.Scalar)>
     Friend Class YearFunction
-        Inherits SqliteFunction
-        Public Overrides Function Invoke(args() As Object) As Object
-            Dim d As Object = AccessSql.ToDate(args(0))
-            Return If(d Is Nothing, Nothing, CType(d, DateTime).Year)
+        Inherits ParteDeFecha
+        Protected Overrides Function Parte(fecha As DateTime) As Integer
+            Return fecha.Year
         End Function
     End Class
 
     <SqliteFunction(Name:="Month", Arguments:=1, FuncType:=FunctionType.Scalar)>
     Friend Class MonthFunction
-        Inherits SqliteFunction
-        Public Overrides Function Invoke(args() As Object) As Object
-            Dim d As Object = AccessSql.ToDate(args(0))
-            Return If(d Is Nothing, Nothing, CType(d, DateTime).Month)
+        Inherits ParteDeFecha
+        Protected Overrides Function Parte(fecha As DateTime) As Integer
+            Return fecha.Month
         End Function
     End Class
 
     <SqliteFunction(Name:="Day", Arguments:=1, FuncType:=FunctionType.Scalar)>
     Friend Class DayFunction
-        Inherits SqliteFunction
-        Public Overrides Function Invoke(args() As Object) As Object
-            Dim d As Object = AccessSql.ToDate(args(0))
-            Return If(d Is Nothing, Nothing, CType(d, DateTime).Day)
+        Inherits ParteDeFecha
+        Protected Overrides Function Parte(fecha As DateTime) As Integer
+            Return fecha.Day
         End Function
     End Class
 End Namespace
