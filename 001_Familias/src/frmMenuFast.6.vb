@@ -112,6 +112,7 @@ Partial Public Class frmMenuFast
                     sql = "nFamilia=" & _codigoFamilia & ","
                     sql &= "Codigo=" & codigo & ","
                     sql &= "Nivel=" & nivelProducto & ","
+                    sql &= "Descripcion='" & nombre.Replace("'", "''") & "',"
                     _conexion.Insert_BD_Local("ArticulosWeb", sql, "", False, "")
                     cargarproductosprimer(_codigoFamilia)
                 ElseIf n = 2 Then
@@ -120,6 +121,7 @@ Partial Public Class frmMenuFast
                     sql = "nFamilia=" & _codigoFamilia & ","
                     sql &= "Codigo=" & codigo & ","
                     sql &= "Nivel=" & nivelProducto & ","
+                    sql &= "Descripcion='" & nombre.Replace("'", "''") & "',"
                     _conexion.Insert_BD_Local("ArticulosWeb", sql, "", False, "")
                     cargarproductossegundo(_codigoFamilia)
                 ElseIf n = 3 Then
@@ -128,6 +130,7 @@ Partial Public Class frmMenuFast
                     sql = "nFamilia=" & _codigoFamilia & ","
                     sql &= "Codigo=" & codigo & ","
                     sql &= "Nivel=" & nivelProducto & ","
+                    sql &= "Descripcion='" & nombre.Replace("'", "''") & "',"
                     _conexion.Insert_BD_Local("ArticulosWeb", sql, "", False, "")
                     cargarproductospostre(_codigoFamilia)
                 End If

@@ -11,9 +11,15 @@ Partial Public Class frmMenuFast
     Dim cs_nom_familia As String = LocalizedStrings.Traducir(5647)
 
     ''' <summary>
-    ''' NUEVO: empty boxes, open for typing; guardarCambios then takes the insert branch.
+    ''' NUEVO: empty boxes, open for typing; guardarCambios then takes the insert branch. Once the
+    ''' licence's item limit for Familias is reached, only the limit notice shows.
     ''' </summary>
     Private Sub cmdnuevo_Click(sender As Object, e As EventArgs) Handles cmdnuevo.Click
+        If _utilidades.ComprobarLimiteItems("Familias") Then
+            Dim aviso As New Avisos.frmAvisoLimite(_dbConnection, _diskName, _licenseSerial, _resizer, Application.StartupPath, "Familias")
+            aviso.ShowDialog()
+            Exit Sub
+        End If
         _mensajeInicial = LocalizedStrings.GetString(407)
         limpiarcajas()
         habilitardatos()
@@ -79,11 +85,13 @@ Partial Public Class frmMenuFast
     End Sub
 
     ''' <summary>
-    ''' Takes the tapped product out of the third course of the current family after OK.
+    ''' Links the tapped dish to the current family as a third course after confirmation, then
+    ''' redraws that list.
     ''' </summary>
     Sub objPanel_productostercer_Click(ByVal sender As Object, ByVal contenedor As ObjetoPanel) Handles objPanel_productostercer.ClickBoton
-        If MsgBox("¿Quiere quitar el producto del menú actual?", MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
-            ComandoConValores("DELETE FROM ArticulosWeb WHERE nFamilia = ? AND Codigo = ? AND Nivel = ?", _codigoFamilia, contenedor.Valor, 3).ExecuteNonQuery()
+        If MsgBox(LocalizedStrings.cLit(6031), MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
+            Dim t_fam As Integer = 3
+            _conexion.GrabacionBD(LocalizedStrings.cLit(6132) & contenedor.Valor & LocalizedStrings.cLit(6223) & t_fam & LocalizedStrings.cLit(6252) & _codigoFamilia & LocalizedStrings.cLit(5964))
             cargarproductospostre(_codigoFamilia)
         End If
     End Sub
