@@ -15,7 +15,7 @@ Partial Public Class frmGenerica
     Private Const CHECKBOX_NO As Integer = -1
     Private Const CODCLIENTE As String = "0"
     Private Const LABEL_CODTARIFAGENERICA_PORDEFECTO As String = "0"
-    Private ReadOnly DIRECTORIO_IMG As String = IO.Path.DirectorySeparatorChar & "images_resources" & IO.Path.DirectorySeparatorChar
+    Private Const DIRECTORIO_IMG As String = "\images_resources\"
     ' The table the new family is inserted into and updated in.
     Private Const tabla_principal As String = "familias_restaurante"
     Private _codFormaVenta As Integer
@@ -29,8 +29,8 @@ Partial Public Class frmGenerica
         Dim Listaobjetos As New List(Of Object)
         Dim sql As String
         ' lblCodFamilia.Tag must hold the current family code. Products are linked by
-        ' producto_bar_codigo_barras = codigo, as the product grid adds them.
-        sql = "SELECT * FROM productos_familia_restaurante INNER JOIN articulos_local ON producto_bar_codigo_barras = codigo WHERE productos_familia_restaurante.ID_ITEM= " & lblCodFamilia.Tag
+        ' codarticulo_folio = codigo.
+        sql = "SELECT * FROM articulos_familia INNER JOIN articulos_local ON codarticulo_folio = codigo WHERE articulos_familia.codfamilia= " & lblCodFamilia.Tag
 
         Dim dr As DataTableReader = _connectionHelper.ConsultaBD_DataTableReader(sql)
         Do While dr.Read

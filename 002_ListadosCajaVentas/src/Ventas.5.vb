@@ -217,9 +217,9 @@ Partial Public Class Ventas
                    " where fechaventa between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "# and cabecera_factura.borrar=0"
         ' modoCaja 1 selects by sale mode 3. Otherwise the report keeps zones 100 and 200.
         If Principal.modoCaja = 1 Then
-            consulta = consulta & " and cabecera_factura.modoventa = 3"
+            consulta = consulta & "and cabecera_factura.modoventa = 3"
         Else
-            consulta = consulta & " and (cabecera_factura.zona_venta = 100 or cabecera_factura.zona_venta = 200)"
+            consulta = consulta & "and (cabecera_factura.zona_venta = 100 or cabecera_factura.zona_venta = 200)"
         End If
         reader = bd_anterior.consultaBD_DataTableReader(consulta)
 

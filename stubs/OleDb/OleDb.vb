@@ -7,13 +7,8 @@ Imports Mono.Data.Sqlite
 Namespace Global.System.Data.OleDb
 
     Public Class OleDbConnection
-        Implements IDisposable
-
         Private _connectionString As String = ""
         Friend ReadOnly Sqlite As New SqliteConnection()
-
-        Public Sub New()
-        End Sub
 
         Public Sub New(connectionString As String)
             Me.ConnectionString = connectionString
@@ -60,10 +55,6 @@ Namespace Global.System.Data.OleDb
 
         Public Sub Close()
             Sqlite.Close()
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            Sqlite.Dispose()
         End Sub
     End Class
 
@@ -115,10 +106,7 @@ Namespace Global.System.Data.OleDb
             Sqlite = New SqliteDataAdapter(selectCommand.Sqlite)
         End Sub
 
-        Public Property InsertCommand As OleDbCommand
-            Get
-                Return New OleDbCommand(Sqlite.InsertCommand)
-            End Get
+        Public WriteOnly Property InsertCommand As OleDbCommand
             Set(value As OleDbCommand)
                 Sqlite.InsertCommand = value.Sqlite
             End Set
@@ -195,7 +183,7 @@ Namespace Global.System.Data.OleDb
         End Function
     End Class
 
-    ''' <summary>Turns Access SQL into SQLite: date literals, Delete *, Year/Month/Day, &amp; and Jet's true/false.</summary>
+    ''' <summary>Turns Access SQL into SQLite: date literals, Delete *, numbers glued to a keyword, Year/Month/Day, &amp; and Jet's true/false.</summary>
     Friend Module AccessSql
         Private _registered As Boolean
 
@@ -214,6 +202,8 @@ Namespace Global.System.Data.OleDb
                 Dim text As String = parts(i)
                 text = Regex.Replace(text, "#(\d{1,2})/(\d{1,2})/(\d{4})(?:\s+(\d{1,2}):(\d{2})(?::(\d{2}))?)?#", AddressOf DateLiteral)
                 text = Regex.Replace(text, "\bdelete\s+\*\s+from\b", "DELETE FROM", RegexOptions.IgnoreCase)
+                ' Access reads a number glued to the next word (borrar=0and) as two tokens; SQLite does not.
+                text = Regex.Replace(text, "(?<![\w.])(\d+(?:\.\d+)?)(?=[A-Za-z_])", "$1 ")
                 text = text.Replace("&", "||")
                 text = NumeroDeFecha(text)
                 text = Regex.Replace(text, "\btrue\b", "-1", RegexOptions.IgnoreCase)

@@ -130,11 +130,14 @@ CREATE TABLE productos_familia_restaurante (
     codigo_familia INTEGER
 );
 
--- frmGenerica: the numeric code check when creating a family.
-CREATE TABLE BUSQUEDAFAMILIAS (
-    GENERICA BOOLEAN,
-    NUMERICO INTEGER
-);
+-- frmGenerica: the products of a family as its product panel reads them.
+CREATE VIEW articulos_familia AS
+    SELECT ID_ITEM AS codfamilia, producto_bar_codigo_barras AS codarticulo_folio, nivel, codigo_familia
+    FROM productos_familia_restaurante;
+
+-- frmGenerica: the numeric code check when creating a family; its families are the generic ones (GENERICA -1).
+CREATE VIEW BUSQUEDAFAMILIAS AS
+    SELECT -1 AS GENERICA, NUMERICO FROM familias_restaurante;
 
 -- frmMenuFast: the products of the courses of a menu family (nFamilia the family, Nivel the course 1-3) and the
 -- product list it picks from (Codigo, Descripcion).
