@@ -66,8 +66,8 @@ Partial Public Class Ventas
             FilaDatos("numerico1") = consulta("total")
             FilaDatos("Numerico3") = consulta("recargo")
             ' Net amount with tax, surcharge and discount taken off, e.g. total 121, tax 21,
-            ' surcharge 5, discount 2 gives 93.
-            FilaDatos("numerico6") = consulta("total") - consulta("impuesto") - consulta("recargo") - consulta("descuento")
+            ' surcharge 5, discount 2 gives 93. A null tax, surcharge or discount counts as 0.
+            FilaDatos("numerico6") = consulta("total") - IIf(IsDBNull(consulta("impuesto")), 0, consulta("impuesto")) - IIf(IsDBNull(consulta("recargo")), 0, consulta("recargo")) - IIf(IsDBNull(consulta("descuento")), 0, consulta("descuento"))
             FilaDatos("numerico5") = 0
 
             If Not IsDBNull(consulta("propina")) Then
@@ -117,6 +117,7 @@ Partial Public Class Ventas
                 FilaDatos("Numerico4") = consulta("descuento")
                 FilaDatos("numerico1") = consulta("total")
                 FilaDatos("Numerico3") = consulta("recargo")
+                FilaDatos("numerico6") = consulta("total") - IIf(IsDBNull(consulta("impuesto")), 0, consulta("impuesto")) - IIf(IsDBNull(consulta("recargo")), 0, consulta("recargo")) - IIf(IsDBNull(consulta("descuento")), 0, consulta("descuento"))
                 FilaDatos("numerico5") = 0
 
 
@@ -166,8 +167,8 @@ Partial Public Class Ventas
         ' SQL literal.
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "', " _
                 & "                    TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "', " _
-                & "                    fecha1= #" & desde.ToShortDateString & "#, " _
-                & "                    fecha2= #" & hasta.ToShortDateString & "#")
+                & "                    fecha1= #" & Format(desde, formatoFecha) & "#, " _
+                & "                    fecha2= #" & Format(hasta, formatoFecha) & "#")
         ' Any language other than Castellano, in any letter case, gets its labels from
         ' traducirTexto; Castellano uses the fixed Spanish texts below.
         If idiomaTrad.ToUpper <> "CASTELLANO" Then

@@ -111,7 +111,7 @@ Partial Public Class Ventas
                 rowX("texto20") = "Ropero"
             End If
             rowX("FECHA3") = MydataTable.Item("hora")
-            ' A null discount is shown as 0. The totals below still read descuento directly.
+            ' A null discount is shown as 0, and the totals below read a null discount or tax as 0.
             If IsDBNull(MydataTable.Item("descuento")) Then
                 rowX("Numerico4") = 0
             Else
@@ -126,9 +126,9 @@ Partial Public Class Ventas
             rowX("Texto5") = Format(MydataTable.Item("fechaVenta"), "dd/MM/yyyy")
             ' Numerico2 is the amount before tax and numerico9 the amount after tax. For example,
             ' prec 100, rec 5, descuento 10 and IMP 19 give Numerico2 76 and numerico9 95.
-            rowX("Numerico2") = MydataTable.Item("prec") + MydataTable.Item("rec") - MydataTable.Item("descuento") - MydataTable.Item("IMP")
+            rowX("Numerico2") = MydataTable.Item("prec") + MydataTable.Item("rec") - IIf(IsDBNull(MydataTable.Item("descuento")), 0, MydataTable.Item("descuento")) - IIf(IsDBNull(MydataTable.Item("IMP")), 0, MydataTable.Item("IMP"))
             rowX("Numerico3") = MydataTable.Item("rec")
-            rowX("numerico9") = MydataTable.Item("prec") + MydataTable.Item("rec") - MydataTable.Item("descuento")
+            rowX("numerico9") = MydataTable.Item("prec") + MydataTable.Item("rec") - IIf(IsDBNull(MydataTable.Item("descuento")), 0, MydataTable.Item("descuento"))
 
             If MydataTable.Item("fecha") <> MydataTable.Item("fechaVenta") Then
 
@@ -259,9 +259,9 @@ Partial Public Class Ventas
                 End If
                 rowX("fecha4") = MydataTable.Item("Hora_Inicio")
                 rowX("Texto5") = Format(MydataTable.Item("fechaVenta"), "dd/MM/yyyy")
-                rowX("Numerico2") = MydataTable.Item("prec") + MydataTable.Item("rec") - MydataTable.Item("descuento") - MydataTable.Item("IMP")
+                rowX("Numerico2") = MydataTable.Item("prec") + MydataTable.Item("rec") - IIf(IsDBNull(MydataTable.Item("descuento")), 0, MydataTable.Item("descuento")) - IIf(IsDBNull(MydataTable.Item("IMP")), 0, MydataTable.Item("IMP"))
                 rowX("Numerico3") = MydataTable.Item("rec")
-                rowX("numerico9") = MydataTable.Item("prec") + MydataTable.Item("rec") - MydataTable.Item("descuento")
+                rowX("numerico9") = MydataTable.Item("prec") + MydataTable.Item("rec") - IIf(IsDBNull(MydataTable.Item("descuento")), 0, MydataTable.Item("descuento"))
 
                 If MydataTable.Item("fecha") <> MydataTable.Item("fechaVenta") Then
 
@@ -314,11 +314,11 @@ Partial Public Class Ventas
         bdInformes.GrabacionBD("update informes set numerico5= " + Replace(montgastoefectivo, ",", "."))
 
         ' Doubling single quotes keeps company names such as O'Neil from ending the SQL string.
-        ' These dates use ToShortDateString, the current culture's format, not formatoFecha.
+        ' The dates go in formatoFecha, the month-first order Access reads in # literals.
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     TEXTO34= '" _
                                 & Replace(Emp_Dir, "'", "''") & "',                     fecha1= #" _
-                                & desde.ToShortDateString & "#,                     fecha2= #" _
-                                & hasta.ToShortDateString & "#")
+                                & Format(desde, formatoFecha) & "#,                     fecha2= #" _
+                                & Format(hasta, formatoFecha) & "#")
         ' For any language other than CASTELLANO, the column labels go through traducirTexto. Each
         ' translation has its quotes doubled before it is embedded. texto16 is written twice, and
         ' the later "Total Gastos" is the value that remains.

@@ -6,7 +6,7 @@ Partial Public Class Ventas
     Dim bdInformes As UtilidadesNet.ConexionNet
     Dim bdAzure As Boolean = False
     ''' <summary>
-    ''' These defaults apply unless the connection string test in the constructor changes them.
+    ''' Date literals use MM/dd/yyyy, the month-first order Access expects inside # literals.
     ''' </summary>
     Dim formatoFecha As String = "MM/dd/yyyy"
     Dim ChilePeru As Boolean = False
@@ -81,11 +81,10 @@ Partial Public Class Ventas
         numVentas = _numVentas
         FormatoTicket = _formatoTicket
 
-        ' A connection string containing "tcp:" or "server" switches dates to yyyyMMdd. Otherwise
-        ' they use MM/dd/yyyy, the month-first order Access expects inside # literals.
+        ' A connection string containing "tcp:" or "server" marks bd as a server database. Dates
+        ' keep MM/dd/yyyy: the dated SQL goes to Access files (bd_anterior, bdInformes).
         If LCase(bd._conexion.ConnectionString).Contains("tcp:") Or LCase(bd._conexion.ConnectionString).Contains("server") Then
             bdAzure = True
-            formatoFecha = "yyyyMMdd"
 
         End If
 
@@ -526,37 +525,36 @@ Partial Public Class Ventas
         Call bdInformes.GrabacionBD("update informes set numerico5= " & Replace(CStr(wgastos), ",", "."))
 
 
-        ' The period dates use ToShortDateString, so their format follows the current culture, not
-        ' formatoFecha.
+        ' The period dates go in formatoFecha, the month-first order Access reads in # literals.
         Call bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "', " &
                                                             "                    TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "', " &
-                                                            "                    fecha1= #" & desde.ToShortDateString & "#, " &
-                                                            "                    fecha2= #" & hasta.ToShortDateString & "#")
+                                                            "                    fecha1= #" & Format(desde, formatoFecha) & "#, " &
+                                                            "                    fecha2= #" & Format(hasta, formatoFecha) & "#")
 
 
         ' For any language other than Castellano, each heading goes through traducirTexto. Every
         ' heading is written to all rows of informes.
         If idiomaTrad.ToUpper <> "CASTELLANO" Then
 
-            Call bdInformes.GrabacionBD("update informes set texto26='" & traducirTexto(bd_anterior, "Fecha") & "'")
-            Call bdInformes.GrabacionBD("update informes set texto25='" & traducirTexto(bd_anterior, "Numero") & "'")
-            Call bdInformes.GrabacionBD("update informes set texto22='" & traducirTexto(bd_anterior, "Mesa") & "'")
-            Call bdInformes.GrabacionBD("update informes set texto27='" & traducirTexto(bd_anterior, "Hora Ap.") & "'")
-            Call bdInformes.GrabacionBD("update informes set texto28='" & traducirTexto(bd_anterior, "Hora Cierre") & "'")
-            Call bdInformes.GrabacionBD("update informes set texto29='" & traducirTexto(bd_anterior, "F. Pago") & "'")
-            Call bdInformes.GrabacionBD("update informes set texto30='" & traducirTexto(bd_anterior, "Importe") & "'")
-            Call bdInformes.GrabacionBD("update informes set texto31='" & traducirTexto(bd_anterior, "Impuesto") & "'")
-            Call bdInformes.GrabacionBD("update informes set texto32='" & traducirTexto(bd_anterior, "Total") & "'")
-            Call bdInformes.GrabacionBD("update informes set texto20='" & traducirTexto(bd_anterior, "Total Caja") & "'")
-            Call bdInformes.GrabacionBD("update informes set texto23='" & traducirTexto(bd_anterior, "Descuento") & "'")
-            Call bdInformes.GrabacionBD("update informes set texto24='" & traducirTexto(bd_anterior, "recargo") & "'")
-            Call bdInformes.GrabacionBD("update informes set texto13='" & traducirTexto(bd_anterior, "Totalizado por Forma de Pago") & "'")
+            Call bdInformes.GrabacionBD("update informes set texto26='" & Replace(traducirTexto(bd_anterior, "Fecha"), "'", "''") & "'")
+            Call bdInformes.GrabacionBD("update informes set texto25='" & Replace(traducirTexto(bd_anterior, "Numero"), "'", "''") & "'")
+            Call bdInformes.GrabacionBD("update informes set texto22='" & Replace(traducirTexto(bd_anterior, "Mesa"), "'", "''") & "'")
+            Call bdInformes.GrabacionBD("update informes set texto27='" & Replace(traducirTexto(bd_anterior, "Hora Ap."), "'", "''") & "'")
+            Call bdInformes.GrabacionBD("update informes set texto28='" & Replace(traducirTexto(bd_anterior, "Hora Cierre"), "'", "''") & "'")
+            Call bdInformes.GrabacionBD("update informes set texto29='" & Replace(traducirTexto(bd_anterior, "F. Pago"), "'", "''") & "'")
+            Call bdInformes.GrabacionBD("update informes set texto30='" & Replace(traducirTexto(bd_anterior, "Importe"), "'", "''") & "'")
+            Call bdInformes.GrabacionBD("update informes set texto31='" & Replace(traducirTexto(bd_anterior, "Impuesto"), "'", "''") & "'")
+            Call bdInformes.GrabacionBD("update informes set texto32='" & Replace(traducirTexto(bd_anterior, "Total"), "'", "''") & "'")
+            Call bdInformes.GrabacionBD("update informes set texto20='" & Replace(traducirTexto(bd_anterior, "Total Caja"), "'", "''") & "'")
+            Call bdInformes.GrabacionBD("update informes set texto23='" & Replace(traducirTexto(bd_anterior, "Descuento"), "'", "''") & "'")
+            Call bdInformes.GrabacionBD("update informes set texto24='" & Replace(traducirTexto(bd_anterior, "recargo"), "'", "''") & "'")
+            Call bdInformes.GrabacionBD("update informes set texto13='" & Replace(traducirTexto(bd_anterior, "Totalizado por Forma de Pago"), "'", "''") & "'")
             ' The period date is appended after the translated word, in the current culture's
             ' short date format.
-            Call bdInformes.GrabacionBD("update informes set texto14='" & traducirTexto(bd_anterior, "Desde") & " " & desde.ToShortDateString & "'")
-            Call bdInformes.GrabacionBD("update informes set texto15='" & traducirTexto(bd_anterior, "Hasta") & " " & hasta.ToShortDateString & "'")
-            Call bdInformes.GrabacionBD("update informes set texto16='" & traducirTexto(bd_anterior, "Cantidad") & "'")
-            Call bdInformes.GrabacionBD("update informes set texto17='" & traducirTexto(bd_anterior, "Ventas x Formas de Pago") & "'")
+            Call bdInformes.GrabacionBD("update informes set texto14='" & Replace(traducirTexto(bd_anterior, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
+            Call bdInformes.GrabacionBD("update informes set texto15='" & Replace(traducirTexto(bd_anterior, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")
+            Call bdInformes.GrabacionBD("update informes set texto16='" & Replace(traducirTexto(bd_anterior, "Cantidad"), "'", "''") & "'")
+            Call bdInformes.GrabacionBD("update informes set texto17='" & Replace(traducirTexto(bd_anterior, "Ventas x Formas de Pago"), "'", "''") & "'")
 
 
         Else

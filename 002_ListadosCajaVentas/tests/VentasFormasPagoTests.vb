@@ -23,4 +23,19 @@ Public Class VentasFormasPagoTests
         Assert.Equal(4.5, filas(2)("numerico5"))
         Assert.Equal("Fecha", filas(2)("texto26"))
     End Sub
+
+    <Fact>
+    Public Sub FormasPago_con_bd_de_servidor_filtra_en_el_fichero_Access_por_fecha()
+        Dim bd As New BaseDatos()
+        bd.Datos("Insert into cabecera_factura (numero, fechaventa, camarero, zona_venta, mesa, total, impuesto, descuento, recargo, efectivo, tarjeta, pago, borrar, modoventa) values (1, #01/05/2026#, 'Ana', 1, 0, 10, 0, 0, 0, 10, 0, 0, false, 0)")
+        Dim tipo As Type = GetType(Listados_Caja_Ventas.Ventas).Assembly.GetType("System.Data.OleDb.OleDbConnection")
+        Dim servidor As New UtilidadesNet.ConexionNet(Activator.CreateInstance(tipo, "Server=tcp:ventas.example;Database=ventas"))
+
+        Dim informe As New Listados_Caja_Ventas.Ventas(servidor, bd.Informes, #1/5/2026#, #1/5/2026#, "Bar Uno", "Calle Mayor 1", "CASTELLANO", "TPVHOSTELERIA")
+        informe.CrearListadoVentasXFormasPago()
+
+        Dim filas = bd.Filas()
+        Assert.Equal(1, filas.Count)
+        Assert.Equal(#1/5/2026#, filas(0)("fecha1"))
+    End Sub
 End Class

@@ -52,6 +52,19 @@ Public Class VentasGrupoATests
     End Sub
 
     <Fact>
+    Public Sub VentasXDia_neto_con_impuesto_recargo_y_descuento_nulos_y_en_boletas()
+        Dim bd = Base()
+        Venta(bd, 1, "impuesto = null, recargo = null, descuento = null")
+        Venta(bd, 50, "total = 121, impuesto = 21, recargo = 5, descuento = 2", "cabecera_boleta")
+        bd.Datos("Insert into ConfiguracionRegional (bandera, nombre) values ('cl', 'Chile')")
+
+        bd.Listado(Dia, Dia).CrearListadoVentasXDia()
+
+        Dim filas = bd.Filas()
+        Assert.Equal({10.0, 93.0}, {filas(0)("numerico6"), filas(1)("numerico6")})
+    End Sub
+
+    <Fact>
     Public Sub ResumenPorEmpleado_da_dos_filas_por_venta_mixta()
         Dim bd = Base()
         Venta(bd, 1, "total = 100, recargo = 5, descuento = 10, impuesto = 19, efectivo = 100")
@@ -71,6 +84,17 @@ Public Class VentasGrupoATests
         Assert.Equal({5.0, 5.0}, {filas(3)("numerico9"), filas(4)("numerico9")})
         Assert.Equal(4.5, filas(4)("numerico5"))
         Assert.Equal("RESUMEN DE VENTAS TOTALES POR EMPLEADO", filas(4)("texto17"))
+    End Sub
+
+    <Fact>
+    Public Sub ResumenPorEmpleado_lee_descuento_e_impuesto_nulos_como_0()
+        Dim bd = Base()
+        Venta(bd, 1, "total = 100, recargo = 5, descuento = null, impuesto = null, efectivo = 100")
+
+        bd.Listado(Dia, Dia).crearInformeResumenVentasTotalesPorEmpleado()
+
+        Dim filas = bd.Filas()
+        Assert.Equal({105.0, 105.0}, {filas(0)("numerico2"), filas(0)("numerico9")})
     End Sub
 
     <Fact>
