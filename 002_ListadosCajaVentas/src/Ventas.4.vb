@@ -49,7 +49,8 @@ Partial Public Class Ventas
 
         cad = "Select sum(importe_decimal) as valor from gastos " &
             "where fecha between #" & Format(desde, formatoFecha) & "# and #" &
-            Format(hasta, formatoFecha) & "# and codigoempleado = " & codEmpleado
+            Format(hasta, formatoFecha) & "#"
+        If codEmpleado > 0 Then cad = cad & " and codigoempleado = " & codEmpleado
 
         dr = bd_anterior.ConsultaBD_DataTableReader(cad)
         If dr.Read Then
@@ -141,7 +142,7 @@ Partial Public Class Ventas
             registNew.Item("Texto5") = Format(dr.Item("fechaVenta"), "dd/MM/yyyy")
             ' Numerico2 is the amount before tax. For example, total 121 and impuesto 21 give 100.
             ' Numerico9 keeps the full total.
-            registNew.Item("Numerico2") = dr.Item("total") - dr.Item("impuesto")
+            registNew.Item("Numerico2") = dr.Item("total") - IIf(IsDBNull(dr.Item("impuesto")), 0, dr.Item("impuesto"))
             registNew.Item("Numerico3") = dr.Item("recargo")
             registNew.Item("Numerico9") = dr.Item("total")
 
@@ -221,7 +222,7 @@ Partial Public Class Ventas
                     registNew.Item("Texto4") = "Tarjeta/Efectivo"
                 End If
                 registNew.Item("Texto5") = Format(dr.Item("fechaVenta"), "dd/MM/yyyy")
-                registNew.Item("Numerico2") = dr.Item("total") - dr.Item("impuesto")
+                registNew.Item("Numerico2") = dr.Item("total") - IIf(IsDBNull(dr.Item("impuesto")), 0, dr.Item("impuesto"))
                 registNew.Item("Numerico3") = dr.Item("recargo")
                 registNew.Item("Numerico9") = dr.Item("total")
 
@@ -243,35 +244,35 @@ Partial Public Class Ventas
         ' inside the SQL string literal.
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "', " &
                                "                    TEXTO34= '" & Replace(Emp_Dir, "'", "''") & "', " &
-                               "                    fecha1= #" & desde.ToShortDateString & "#, " &
-                               "                    fecha2= #" & hasta.ToShortDateString & "#")
+                               "                    fecha1= #" & Format(desde, formatoFecha) & "#, " &
+                               "                    fecha2= #" & Format(hasta, formatoFecha) & "#")
 
         ' The comparison ignores case. For any language other than CASTELLANO, each label is
         ' fetched through traducirTexto. Otherwise the Spanish text is written directly.
         If idiomaTrad.ToUpper <> "CASTELLANO" Then
 
-            bdInformes.GrabacionBD("update informes set texto26='" & traducirTexto(bd_anterior, "Fecha") & "'")
-            bdInformes.GrabacionBD("update informes set texto25='" & traducirTexto(bd_anterior, "Numero") & "'")
-            bdInformes.GrabacionBD("update informes set texto22='" & traducirTexto(bd_anterior, "Mesa") & "'")
-            bdInformes.GrabacionBD("update informes set texto27='" & traducirTexto(bd_anterior, "Hora Ap.") & "'")
-            bdInformes.GrabacionBD("update informes set texto28='" & traducirTexto(bd_anterior, "Hora Cierre") & "'")
+            bdInformes.GrabacionBD("update informes set texto26='" & Replace(traducirTexto(bd_anterior, "Fecha"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto25='" & Replace(traducirTexto(bd_anterior, "Numero"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto22='" & Replace(traducirTexto(bd_anterior, "Mesa"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto27='" & Replace(traducirTexto(bd_anterior, "Hora Ap."), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto28='" & Replace(traducirTexto(bd_anterior, "Hora Cierre"), "'", "''") & "'")
 
-            bdInformes.GrabacionBD("update informes set texto29='" & traducirTexto(bd_anterior, "F. Pago") & "'")
-            bdInformes.GrabacionBD("update informes set texto30='" & traducirTexto(bd_anterior, "Importe") & "'")
-            bdInformes.GrabacionBD("update informes set texto31='" & traducirTexto(bd_anterior, "Impuesto") & "'")
-            bdInformes.GrabacionBD("update informes set texto32='" & traducirTexto(bd_anterior, "Total") & "'")
-            bdInformes.GrabacionBD("update informes set texto2='" & traducirTexto(bd_anterior, "Zona") & "'")
-            bdInformes.GrabacionBD("update informes set texto23='" & traducirTexto(bd_anterior, "Descuento") & "'")
-            bdInformes.GrabacionBD("update informes set texto24='" & traducirTexto(bd_anterior, "Recargo") & "'")
-            bdInformes.GrabacionBD("update informes set texto13='" & traducirTexto(bd_anterior, "Totalizado por Forma de Pago") & "'")
-            bdInformes.GrabacionBD("update informes set texto14='" & traducirTexto(bd_anterior, "Desde") & " " & desde.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto15='" & traducirTexto(bd_anterior, "Hasta") & " " & hasta.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto16='" & traducirTexto(bd_anterior, "Cantidad") & "'")
-            bdInformes.GrabacionBD("update informes set texto17='" & traducirTexto(bd_anterior, "Ventas Detalladas por Empleados") & "'")
-            bdInformes.GrabacionBD("update informes set texto18='" & traducirTexto(bd_anterior, "Total Descuentos") & "'")
-            bdInformes.GrabacionBD("update informes set texto19='" & traducirTexto(bd_anterior, "Total Recargos") & "'")
+            bdInformes.GrabacionBD("update informes set texto29='" & Replace(traducirTexto(bd_anterior, "F. Pago"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto30='" & Replace(traducirTexto(bd_anterior, "Importe"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto31='" & Replace(traducirTexto(bd_anterior, "Impuesto"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto32='" & Replace(traducirTexto(bd_anterior, "Total"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto2='" & Replace(traducirTexto(bd_anterior, "Zona"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto23='" & Replace(traducirTexto(bd_anterior, "Descuento"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto24='" & Replace(traducirTexto(bd_anterior, "Recargo"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto13='" & Replace(traducirTexto(bd_anterior, "Totalizado por Forma de Pago"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto14='" & Replace(traducirTexto(bd_anterior, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto15='" & Replace(traducirTexto(bd_anterior, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto16='" & Replace(traducirTexto(bd_anterior, "Cantidad"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto17='" & Replace(traducirTexto(bd_anterior, "Ventas Detalladas por Empleados"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto18='" & Replace(traducirTexto(bd_anterior, "Total Descuentos"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto19='" & Replace(traducirTexto(bd_anterior, "Total Recargos"), "'", "''") & "'")
 
-            bdInformes.GrabacionBD("update informes set texto16='" & traducirTexto(bd_anterior, "Total Gastos") & "'")
+            bdInformes.GrabacionBD("update informes set texto16='" & Replace(traducirTexto(bd_anterior, "Total Gastos"), "'", "''") & "'")
         Else
 
             bdInformes.GrabacionBD("update informes set texto26='Fecha'")
@@ -400,7 +401,7 @@ Partial Public Class Ventas
             End If
             registNew.Item("Texto5") = Format(dr.Item("fechaVenta"), "dd/MM/yyyy")
             ' Net amount, for example total 121 minus impuesto 21 gives 100.
-            registNew.Item("Numerico2") = dr.Item("total") - dr.Item("impuesto")
+            registNew.Item("Numerico2") = dr.Item("total") - IIf(IsDBNull(dr.Item("impuesto")), 0, dr.Item("impuesto"))
             registNew.Item("Numerico3") = dr.Item("recargo")
             registNew.Item("Numerico9") = dr.Item("total")
 
@@ -416,35 +417,35 @@ Partial Public Class Ventas
         ' early.
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "', " &
                                "                    TEXTO34= '" & Replace(Emp_Dir, "'", "''") & "', " &
-                               "                    fecha1= #" & desde.ToShortDateString & "#, " &
-                               "                    fecha2= #" & hasta.ToShortDateString & "#")
+                               "                    fecha1= #" & Format(desde, formatoFecha) & "#, " &
+                               "                    fecha2= #" & Format(hasta, formatoFecha) & "#")
 
         ' Any language other than CASTELLANO, in any letter case, gets translated labels.
         ' Otherwise the Spanish text is written directly.
         If idiomaTrad.ToUpper <> "CASTELLANO" Then
 
-            bdInformes.GrabacionBD("update informes set texto26='" & traducirTexto(bd_anterior, "Fecha") & "'")
-            bdInformes.GrabacionBD("update informes set texto25='" & traducirTexto(bd_anterior, "Numero") & "'")
-            bdInformes.GrabacionBD("update informes set texto22='" & traducirTexto(bd_anterior, "Mesa") & "'")
-            bdInformes.GrabacionBD("update informes set texto27='" & traducirTexto(bd_anterior, "Hora Ap.") & "'")
-            bdInformes.GrabacionBD("update informes set texto28='" & traducirTexto(bd_anterior, "Hora Cierre") & "'")
+            bdInformes.GrabacionBD("update informes set texto26='" & Replace(traducirTexto(bd_anterior, "Fecha"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto25='" & Replace(traducirTexto(bd_anterior, "Numero"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto22='" & Replace(traducirTexto(bd_anterior, "Mesa"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto27='" & Replace(traducirTexto(bd_anterior, "Hora Ap."), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto28='" & Replace(traducirTexto(bd_anterior, "Hora Cierre"), "'", "''") & "'")
 
-            bdInformes.GrabacionBD("update informes set texto29='" & traducirTexto(bd_anterior, "F. Pago") & "'")
-            bdInformes.GrabacionBD("update informes set texto30='" & traducirTexto(bd_anterior, "Importe") & "'")
-            bdInformes.GrabacionBD("update informes set texto31='" & traducirTexto(bd_anterior, "Impuesto") & "'")
-            bdInformes.GrabacionBD("update informes set texto32='" & traducirTexto(bd_anterior, "Total") & "'")
-            bdInformes.GrabacionBD("update informes set texto2='" & traducirTexto(bd_anterior, "Zona") & "'")
-            bdInformes.GrabacionBD("update informes set texto23='" & traducirTexto(bd_anterior, "Descuento") & "'")
-            bdInformes.GrabacionBD("update informes set texto24='" & traducirTexto(bd_anterior, "Recargo") & "'")
-            bdInformes.GrabacionBD("update informes set texto13='" & traducirTexto(bd_anterior, "Totalizado por Forma de Pago") & "'")
-            bdInformes.GrabacionBD("update informes set texto14='" & traducirTexto(bd_anterior, "Desde") & " " & desde.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto15='" & traducirTexto(bd_anterior, "Hasta") & " " & hasta.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto16='" & traducirTexto(bd_anterior, "Cantidad") & "'")
-            bdInformes.GrabacionBD("update informes set texto17='" & traducirTexto(bd_anterior, "Ventas por Cliente") & "'")
-            bdInformes.GrabacionBD("update informes set texto18='" & traducirTexto(bd_anterior, "Total Descuentos") & "'")
-            bdInformes.GrabacionBD("update informes set texto19='" & traducirTexto(bd_anterior, "Total Recargos") & "'")
+            bdInformes.GrabacionBD("update informes set texto29='" & Replace(traducirTexto(bd_anterior, "F. Pago"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto30='" & Replace(traducirTexto(bd_anterior, "Importe"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto31='" & Replace(traducirTexto(bd_anterior, "Impuesto"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto32='" & Replace(traducirTexto(bd_anterior, "Total"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto2='" & Replace(traducirTexto(bd_anterior, "Zona"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto23='" & Replace(traducirTexto(bd_anterior, "Descuento"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto24='" & Replace(traducirTexto(bd_anterior, "Recargo"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto13='" & Replace(traducirTexto(bd_anterior, "Totalizado por Forma de Pago"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto14='" & Replace(traducirTexto(bd_anterior, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto15='" & Replace(traducirTexto(bd_anterior, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto16='" & Replace(traducirTexto(bd_anterior, "Cantidad"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto17='" & Replace(traducirTexto(bd_anterior, "Ventas por Cliente"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto18='" & Replace(traducirTexto(bd_anterior, "Total Descuentos"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto19='" & Replace(traducirTexto(bd_anterior, "Total Recargos"), "'", "''") & "'")
 
-            bdInformes.GrabacionBD("update informes set texto16='" & traducirTexto(bd_anterior, "Total Gastos") & "'")
+            bdInformes.GrabacionBD("update informes set texto16='" & Replace(traducirTexto(bd_anterior, "Total Gastos"), "'", "''") & "'")
         Else
 
             bdInformes.GrabacionBD("update informes set texto26='Fecha'")

@@ -261,7 +261,7 @@ Partial Public Class Ventas
             fila!Texto5 = Format(reader!fechaVenta, "dd/MM/yyyy")
             ' In the mixed-payment branch below, this net amount is replaced by the cash or card
             ' amount.
-            fila!Numerico2 = reader!total - reader!impuesto
+            fila!Numerico2 = reader!total - IIf(IsDBNull(reader!impuesto), 0, reader!impuesto)
             fila!Numerico3 = reader!recargo
 
             ' Cash or card being zero means a single payment, named from the Pago code; a Pago of
@@ -314,8 +314,8 @@ Partial Public Class Ventas
 
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "', " &
                             "                    TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "', " &
-                            "                    fecha1= #" & desde.ToShortDateString & "#, " &
-                            "                    fecha2= #" & hasta.ToShortDateString & "#")
+                            "                    fecha1= #" & Format(desde, formatoFecha) & "#, " &
+                            "                    fecha2= #" & Format(hasta, formatoFecha) & "#")
 
         ' Titulos informe
         ' ******************************

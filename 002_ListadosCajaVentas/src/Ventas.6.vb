@@ -143,8 +143,8 @@ Partial Public Class Ventas
         ' the SQL string.
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "'," &
                             "                     TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "'," &
-                            "                     fecha1= #" & desde.ToShortDateString & "#," &
-                            "                     fecha2= #" & hasta.ToShortDateString & "#")
+                            "                     fecha1= #" & Format(desde, formatoFecha) & "#," &
+                            "                     fecha2= #" & Format(hasta, formatoFecha) & "#")
 
         ' Only an exact Castellano (in any letter case) skips translation. Every other language
         ' goes through traducirTexto.

@@ -94,6 +94,18 @@ Public Class VentasGrupoATests
     End Sub
 
     <Fact>
+    Public Sub CierreDeCaja_de_todos_los_empleados_suma_los_gastos_de_todos()
+        Dim bd = Base()
+        Venta(bd, 1)
+        bd.Datos("Insert into gastos (fecha, codigoempleado, importe_decimal) values (#01/05/2026#, 3, 4.5)",
+                 "Insert into gastos (fecha, codigoempleado, importe_decimal) values (#01/05/2026#, 5, 7)")
+
+        Informe(bd).crearInformeCierreDeCaja()
+
+        Assert.Equal(11.5, bd.Filas()(0)("numerico5"))
+    End Sub
+
+    <Fact>
     Public Sub VentasXCliente_solo_lista_las_facturas_del_cliente()
         Dim bd = Base()
         Venta(bd, 1, "total = 121, impuesto = 21")
@@ -105,6 +117,23 @@ Public Class VentasGrupoATests
         Assert.Equal(1, filas.Count)
         Assert.Equal({"1", "4", "Eva", "Barra", "100", "Ventas por Cliente"},
                      {filas(0)("numerico10"), filas(0)("numerico20"), filas(0)("texto21"), filas(0)("texto11"), filas(0)("numerico2"), filas(0)("texto17")}.Select(Function(v) CStr(v)))
+    End Sub
+
+    <Theory>
+    <InlineData("crearInformeCierreDeCaja")>
+    <InlineData("crearInformeVentasXCliente")>
+    <InlineData("crearInformeResumenVentasTotalesTelefonicas")>
+    Public Sub Un_impuesto_nulo_cuenta_como_cero(metodo As String)
+        Dim bd = Base()
+        Venta(bd, 1, "zona_venta = 100, impuesto = null")
+        Venta(bd, 50, "impuesto = null", "cabecera_boleta")
+        bd.Datos("Insert into ConfiguracionRegional (bandera, nombre) values ('cl', 'Chile')")
+
+        CallByName(Informe(bd), metodo, CallType.Method)
+
+        Dim filas = bd.Filas()
+        Assert.Equal(If(metodo = "crearInformeCierreDeCaja", 2, 1), filas.Count)
+        Assert.All(filas.Cast(Of DataRow)(), Sub(f) Assert.Equal(10.0, f("numerico2")))
     End Sub
 
     <Fact>
