@@ -55,9 +55,9 @@ Partial Public Class Ventas
               "FROM (cabecera_factura_anulaciones LEFT JOIN mesas ON cabecera_factura_anulaciones.Mesa = mesas.codigo) " & _
               "      RIGHT JOIN Detalle_factura_anulaciones ON cabecera_factura_anulaciones.Numero = Detalle_factura_anulaciones.Num_Factura " & _
               " WHERE    detalle_factura_anulaciones.FechaAnulacion between #" & Format(desde, formatoFecha) & "# " & _
-              "   and #" & Format(hasta, formatoFecha) & "#"
-        ' The RIGHT JOIN keeps detail lines with no matching header. For those lines the header
-        ' columns, such as the table number, come back null and are stored as null.
+              "   and #" & Format(hasta, formatoFecha) & "# and cabecera_factura_anulaciones.Numero is not null"
+        ' A whole ticket cancelled has its header in cabecera_factura_anulaciones; lines with no
+        ' such header are partial cancellations and are read by the next query.
         Registros = bd_anterior.ConsultaBD_DataTableReader(sql)
         contador = 0
         Do While Registros.Read
@@ -113,7 +113,7 @@ Partial Public Class Ventas
                 "FROM (cabecera_factura_anulaciones LEFT JOIN mesas ON cabecera_factura_anulaciones.Mesa = mesas.codigo) " & _
                 "      RIGHT JOIN Detalle_factura_anulaciones ON cabecera_factura_anulaciones.Numero = Detalle_factura_anulaciones.Num_Factura " & _
                 " WHERE     detalle_factura_anulaciones.FechaAnulacion between #" & Format(desde, formatoFecha) & "# " & _
-                "   and #" & Format(hasta, formatoFecha) & "#"
+                "   and #" & Format(hasta, formatoFecha) & "# and cabecera_factura_anulaciones.Numero is null"
         Registros = bd_anterior.ConsultaBD_DataTableReader(sql)
         contador = 0
         Do While Registros.Read
@@ -222,8 +222,8 @@ Partial Public Class Ventas
         'DAR DATOS DE CABECERA
         Call bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "', " & _
                     "                    TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "', " & _
-                    "                    fecha1= #" & desde.ToShortDateString & "#, " & _
-                    "                    fecha2= #" & hasta.ToShortDateString & "#")
+                    "                    fecha1= #" & Format(desde, formatoFecha) & "#, " & _
+                    "                    fecha2= #" & Format(hasta, formatoFecha) & "#")
 
         ' Any language other than Castellano gets its headings from traducirTexto. Quotes in the
         ' translation are doubled so the SQL literal stays intact.

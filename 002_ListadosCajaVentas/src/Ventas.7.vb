@@ -109,10 +109,10 @@ Partial Public Class Ventas
                     End If
                     dr("numerico14") = reader.Item("pcoste")
                     dr("numerico11") = reader.Item("pPrecio")
-                    ' The margin uses the header-level recargo and descuento aliases, not the
-                    ' line-level ones. For example, precio 20, recargo 0, descuento 2, pcoste 4
-                    ' and unidades 3 give (20 + 0 - 2) - 4 * 3 = 6.
-                    dr("numerico15") = (reader.Item("precio") + reader.Item("recargo") - reader.Item("descuento")) - (reader.Item("pcoste") * reader.Item("unidades"))
+                    ' The margin uses the line-level detRecargo and detDescuento, as Numerico2
+                    ' does; precio is the line amount for all its units. For example, precio 20,
+                    ' detRecargo 0, detDescuento 2, pcoste 4 and unidades 3 give (20 + 0 - 2) - 4 * 3 = 6.
+                    dr("numerico15") = (reader.Item("precio") + reader.Item("detRecargo") - reader.Item("detDescuento")) - (reader.Item("pcoste") * reader.Item("unidades"))
                     dtInfor.Rows.Add(dr)
                     ' codigoproducto takes the menu's producto and descrpoducto takes its codigo.
                     ' Component rows copy both into texto21 and texto22 so they group under the
@@ -229,7 +229,7 @@ Partial Public Class Ventas
                     End If
                     dr("numerico14") = reader.Item("pcoste")
                     dr("numerico11") = reader.Item("pPrecio")
-                    dr("numerico15") = (reader.Item("precio") + reader.Item("recargo") - reader.Item("descuento")) - (reader.Item("pcoste") * reader.Item("unidades"))
+                    dr("numerico15") = (reader.Item("precio") + reader.Item("detRecargo") - reader.Item("detDescuento")) - (reader.Item("pcoste") * reader.Item("unidades"))
                     dtInfor.Rows.Add(dr)
                 End If
             End If
@@ -298,7 +298,7 @@ Partial Public Class Ventas
                         End If
                         dr("numerico14") = reader.Item("pcoste")
                         dr("numerico11") = reader.Item("pPrecio")
-                        dr("numerico15") = (reader.Item("precio") + reader.Item("recargo") - reader.Item("descuento")) - (reader.Item("pcoste") * reader.Item("unidades"))
+                        dr("numerico15") = (reader.Item("precio") + reader.Item("detRecargo") - reader.Item("detDescuento")) - (reader.Item("pcoste") * reader.Item("unidades"))
                         dtInfor.Rows.Add(dr)
                         codigoproducto = reader.Item("producto")
                         descrpoducto = reader.Item("codigo")
@@ -399,7 +399,7 @@ Partial Public Class Ventas
                         End If
                         dr("numerico14") = reader.Item("pcoste")
                         dr("numerico11") = reader.Item("pPrecio")
-                        dr("numerico15") = (reader.Item("precio") + reader.Item("recargo") - reader.Item("descuento")) - (reader.Item("pcoste") * reader.Item("unidades"))
+                        dr("numerico15") = (reader.Item("precio") + reader.Item("detRecargo") - reader.Item("detDescuento")) - (reader.Item("pcoste") * reader.Item("unidades"))
                         dtInfor.Rows.Add(dr)
                     End If
                 End If

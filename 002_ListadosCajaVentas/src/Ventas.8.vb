@@ -6,7 +6,8 @@ Partial Public Class Ventas
     Public Sub crearInformeVentasPorZonas()
         ' Appends one row to informes for each non-deleted invoice in the range, and for each
         ' boleta when ChilePeru is set. It then writes the expense total, company details and
-        ' column headings to every row of the table.
+        ' column headings to every row of the table (Descuento only to rows with no waiter), then
+        ' the per-mode totals when modoCaja is 1.
         Dim UnicoSalon As Integer
         Dim RSConsulta As DataTableReader
         Dim sSQL As String
@@ -422,23 +423,15 @@ Partial Public Class Ventas
         ' must come before the updates below so those updates also reach the new rows.
         adaptadorinf.Update(tablainf)
 
-        If modoCaja = 1 Then
-            bdInformes.GrabacionBD("update informes set texto35 = 'Consumidos en Local      " & FormatNumber(gSalon, 2) & "',  " & _
-                                    " texto34 = 'Para Llevar                         " & FormatNumber(gLlevar, 2) & "',  " & _
-                                    " texto33 = 'Recogidas en local              " & FormatNumber(gCocina, 2) & "',  " & _
-                                    " texto32 = 'A domicilio                         " & FormatNumber(gDomicilio, 2) & "', " & _
-                                    " texto31 = 'Con Atencion en mesa                " & FormatNumber(gMostrador, 2) & "'")
-        End If
-
         ' total_gastos is turned into text using the current culture, and a comma decimal
         ' separator is replaced so the SQL reads a number. For example, 12,5 becomes 12.5.
         bdInformes.GrabacionBD("update informes set numerico5= " & Replace(total_gastos, ",", "."))
-        ' Single quotes are doubled so the names stay inside the SQL string literal. These dates
-        ' use the current culture's short date format, not formatoFecha.
+        ' Single quotes are doubled so the names stay inside the SQL string literal. The dates
+        ' use formatoFecha, as the queries do.
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "', " & _
                                 "                    TEXTO34= '" & Replace(Emp_Dir, "'", "''") & "', " & _
-                                "                    fecha1= #" & desde.ToShortDateString & "#, " & _
-                                "                    fecha2= #" & hasta.ToShortDateString & "#")
+                                "                    fecha1= #" & Format(desde, formatoFecha) & "#, " & _
+                                "                    fecha2= #" & Format(hasta, formatoFecha) & "#")
 
         ' The comparison ignores case. Any language other than CASTELLANO gets each heading
         ' through traducirTexto.
@@ -454,7 +447,7 @@ Partial Public Class Ventas
             bdInformes.GrabacionBD("update informes set texto31='" & Replace(traducirTexto(bd_anterior, "Impuesto"), "'", "''") & "'")
             bdInformes.GrabacionBD("update informes set texto32='" & Replace(traducirTexto(bd_anterior, "Total"), "'", "''") & "'")
             bdInformes.GrabacionBD("update informes set texto2='" & Replace(traducirTexto(bd_anterior, "Zona"), "'", "''") & "'")
-            bdInformes.GrabacionBD("update informes set texto23='" & Replace(traducirTexto(bd_anterior, "Descuento"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto23='" & Replace(traducirTexto(bd_anterior, "Descuento"), "'", "''") & "' where texto23 is null")
             bdInformes.GrabacionBD("update informes set texto24='" & Replace(traducirTexto(bd_anterior, "Recargo"), "'", "''") & "'")
             bdInformes.GrabacionBD("update informes set texto13='" & Replace(traducirTexto(bd_anterior, "Totalizado por Forma de Pago"), "'", "''") & "'")
             ' Only the translated word is escaped. The date is added after it in the current
@@ -477,7 +470,7 @@ Partial Public Class Ventas
             bdInformes.GrabacionBD("update informes set texto31='Impuesto'")
             bdInformes.GrabacionBD("update informes set texto32='Total'")
             bdInformes.GrabacionBD("update informes set texto2='Zona'")
-            bdInformes.GrabacionBD("update informes set texto23='Descuento'")
+            bdInformes.GrabacionBD("update informes set texto23='Descuento' where texto23 is null")
             bdInformes.GrabacionBD("update informes set texto24='Recargo'")
             bdInformes.GrabacionBD("update informes set texto13='Totalizado por Forma de Pago'")
             bdInformes.GrabacionBD("update informes set texto14='Desde " & desde.ToShortDateString & "'")
@@ -486,6 +479,15 @@ Partial Public Class Ventas
             bdInformes.GrabacionBD("update informes set texto18='Total Descuentos'")
             bdInformes.GrabacionBD("update informes set texto19='Total Recargos'")
             bdInformes.GrabacionBD("update informes set texto16='Total Gastos'")
+        End If
+        ' The per-mode totals go last: the company and heading updates above also write texto35,
+        ' texto34, texto32 and texto31.
+        If modoCaja = 1 Then
+            bdInformes.GrabacionBD("update informes set texto35 = 'Consumidos en Local      " & FormatNumber(gSalon, 2) & "',  " & _
+                                    " texto34 = 'Para Llevar                         " & FormatNumber(gLlevar, 2) & "',  " & _
+                                    " texto33 = 'Recogidas en local              " & FormatNumber(gCocina, 2) & "',  " & _
+                                    " texto32 = 'A domicilio                         " & FormatNumber(gDomicilio, 2) & "', " & _
+                                    " texto31 = 'Con Atencion en mesa                " & FormatNumber(gMostrador, 2) & "'")
         End If
 
     End Sub

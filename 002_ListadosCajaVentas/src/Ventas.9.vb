@@ -8,7 +8,8 @@ Partial Public Class Ventas
 
     ''' <summary>
     ''' Appends one informes row per invoice in the desde-hasta range, plus one per receipt when
-    ''' ChilePeru is set, then writes the company, date range and headings onto every informes row.
+    ''' ChilePeru is set, then writes the company, date range and headings onto every informes row
+    ''' (the Descuento heading only onto rows with no waiter in texto23).
     ''' </summary>
     Public Sub crearInformeVentasPorHoras()
         Dim dr As DataTableReader
@@ -29,7 +30,7 @@ Partial Public Class Ventas
         dataadapter90.InsertCommand = commandBuilder90.GetInsertCommand(True)
 
         ' Fill loads the rows already in informes. Update then inserts only the new ones, but the
-        ' UPDATE statements below have no WHERE and rewrite every row.
+        ' UPDATE statements below (all but the texto23 one) have no WHERE and rewrite every row.
         dataadapter90.Fill(TDO1)
 
         ' BETWEEN includes both ends. Dates go inside # delimiters in formatoFecha, and rows with
@@ -122,9 +123,9 @@ Partial Public Class Ventas
 
             NDO1("Numerico4") = dr("descuento") 'PosDto
             NDO1("FECHA3") = dr("hora") 'PosHOR
-            ' Net of tax, e.g. total 12.10 and impuesto 2.10 give 10.00. A mixed payment
-            ' overwrites this below with its cash or card share.
-            NDO1("numerico2") = dr("total") - dr("impuesto") 'PosiTot
+            ' Net of tax, e.g. total 12.10 and impuesto 2.10 give 10.00; a null impuesto counts
+            ' as 0. A mixed payment overwrites this below with its cash or card share.
+            NDO1("numerico2") = dr("total") - IIf(IsDBNull(dr("impuesto")), 0, dr("impuesto")) 'PosiTot
             NDO1("fecha4") = dr("Hora_Inicio") 'PosHAp
             NDO1("Texto5") = Format(dr("fechaVenta"), "dd/MM/yyyy")
 
@@ -272,7 +273,7 @@ Partial Public Class Ventas
 
                 NDO1("Numerico4") = dr("descuento") 'PosDto
                 NDO1("FECHA3") = dr("hora") 'PosHOR
-                NDO1("numerico2") = dr("total") - dr("impuesto") 'PosiTot
+                NDO1("numerico2") = dr("total") - IIf(IsDBNull(dr("impuesto")), 0, dr("impuesto")) 'PosiTot
                 NDO1("fecha4") = dr("Hora_Inicio") 'PosHAp
                 NDO1("Texto5") = Format(dr("fechaVenta"), "dd/MM/yyyy")
 
@@ -328,37 +329,37 @@ Partial Public Class Ventas
         dataadapter90.Update(TDO1)
 
         ' Single quotes are doubled so names containing an apostrophe stay valid SQL string
-        ' literals. ToShortDateString uses the current culture format.
+        ' literals. The dates use formatoFecha, as the queries do.
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "', " _
                                 & "                    TEXTO34= '" & Replace(Emp_Dir, "'", "''") & "', " _
-                                & "                    fecha1= #" & desde.ToShortDateString & "#, " _
-                                & "                    fecha2= #" & hasta.ToShortDateString & "#")
+                                & "                    fecha1= #" & Format(desde, formatoFecha) & "#, " _
+                                & "                    fecha2= #" & Format(hasta, formatoFecha) & "#")
 
         ' Castellano is compared case-insensitively, and only other languages go through
         ' traducirTexto.
         If idiomaTrad.ToUpper <> "CASTELLANO" Then
-            bdInformes.GrabacionBD("update informes set texto26='" & traducirTexto(bd_anterior, "Fecha") & "'")
-            bdInformes.GrabacionBD("update informes set texto25='" & traducirTexto(bd_anterior, "Numero") & "'")
-            bdInformes.GrabacionBD("update informes set texto22='" & traducirTexto(bd_anterior, "Mesa") & "'")
-            bdInformes.GrabacionBD("update informes set texto27='" & traducirTexto(bd_anterior, "Hora Ap.") & "'")
-            bdInformes.GrabacionBD("update informes set texto28='" & traducirTexto(bd_anterior, "Hora Cierre") & "'")
-            bdInformes.GrabacionBD("update informes set texto29='" & traducirTexto(bd_anterior, "F. Pago") & "'")
-            bdInformes.GrabacionBD("update informes set texto30='" & traducirTexto(bd_anterior, "Importe") & "'")
-            bdInformes.GrabacionBD("update informes set texto31='" & traducirTexto(bd_anterior, "Impuesto") & "'")
-            bdInformes.GrabacionBD("update informes set texto32='" & traducirTexto(bd_anterior, "Total") & "'")
-            bdInformes.GrabacionBD("update informes set texto2='" & traducirTexto(bd_anterior, "Zona") & "'")
+            bdInformes.GrabacionBD("update informes set texto26='" & Replace(traducirTexto(bd_anterior, "Fecha"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto25='" & Replace(traducirTexto(bd_anterior, "Numero"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto22='" & Replace(traducirTexto(bd_anterior, "Mesa"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto27='" & Replace(traducirTexto(bd_anterior, "Hora Ap."), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto28='" & Replace(traducirTexto(bd_anterior, "Hora Cierre"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto29='" & Replace(traducirTexto(bd_anterior, "F. Pago"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto30='" & Replace(traducirTexto(bd_anterior, "Importe"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto31='" & Replace(traducirTexto(bd_anterior, "Impuesto"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto32='" & Replace(traducirTexto(bd_anterior, "Total"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto2='" & Replace(traducirTexto(bd_anterior, "Zona"), "'", "''") & "'")
 
-            bdInformes.GrabacionBD("update informes set texto23='" & traducirTexto(bd_anterior, "Descuento") & "'")
-            bdInformes.GrabacionBD("update informes set texto24='" & traducirTexto(bd_anterior, "Recargo") & "'")
-            bdInformes.GrabacionBD("update informes set texto13='" & traducirTexto(bd_anterior, "Totalizado por Forma de Pago") & "'")
-            bdInformes.GrabacionBD("update informes set texto14='" & traducirTexto(bd_anterior, "Desde") & " " & desde.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto15='" & traducirTexto(bd_anterior, "Hasta") & " " & hasta.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto23='" & Replace(traducirTexto(bd_anterior, "Descuento"), "'", "''") & "' where texto23 is null")
+            bdInformes.GrabacionBD("update informes set texto24='" & Replace(traducirTexto(bd_anterior, "Recargo"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto13='" & Replace(traducirTexto(bd_anterior, "Totalizado por Forma de Pago"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto14='" & Replace(traducirTexto(bd_anterior, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto15='" & Replace(traducirTexto(bd_anterior, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")
             ' texto16 is written again below, and the last write wins, so it ends as Total Gastos.
-            bdInformes.GrabacionBD("update informes set texto16='" & traducirTexto(bd_anterior, "Cantidad") & "'")
-            bdInformes.GrabacionBD("update informes set texto17='" & traducirTexto(bd_anterior, "VENTAS POR HORAS") & "'")
-            bdInformes.GrabacionBD("update informes set texto18='" & traducirTexto(bd_anterior, "Total Descuentos") & "'")
-            bdInformes.GrabacionBD("update informes set texto19='" & traducirTexto(bd_anterior, "Total Recargos") & "'")
-            bdInformes.GrabacionBD("update informes set texto16='" & traducirTexto(bd_anterior, "Total Gastos") & "'")
+            bdInformes.GrabacionBD("update informes set texto16='" & Replace(traducirTexto(bd_anterior, "Cantidad"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto17='" & Replace(traducirTexto(bd_anterior, "VENTAS POR HORAS"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto18='" & Replace(traducirTexto(bd_anterior, "Total Descuentos"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto19='" & Replace(traducirTexto(bd_anterior, "Total Recargos"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto16='" & Replace(traducirTexto(bd_anterior, "Total Gastos"), "'", "''") & "'")
 
         Else
             bdInformes.GrabacionBD("update informes set texto26='Fecha'")
@@ -372,7 +373,7 @@ Partial Public Class Ventas
             bdInformes.GrabacionBD("update informes set texto32='Total'")
             bdInformes.GrabacionBD("update informes set texto2='Zona'")
 
-            bdInformes.GrabacionBD("update informes set texto23='Descuento'")
+            bdInformes.GrabacionBD("update informes set texto23='Descuento' where texto23 is null")
             bdInformes.GrabacionBD("update informes set texto24='Recargo'")
             bdInformes.GrabacionBD("update informes set texto13='Totalizado por Forma de Pago'")
             bdInformes.GrabacionBD("update informes set texto14='Desde " & desde.ToShortDateString & "'")

@@ -67,8 +67,8 @@ Public Class VentasGrupoBTests
         ' Menu and product lines carry their own discount, menu dishes the sale's.
         Assert.Equal({1.0, 2.0, 2.0, 0.5}, Columna(filas, "numerico5"))
         Assert.Equal({0.0, 0.5, 0.5, 0.0}, Columna(filas, "numerico6"))
-        ' Margin: line price plus the sale's surcharge less the sale's discount, less cost.
-        Assert.Equal({6.5, 0.5}, {filas(0)("numerico15"), filas(3)("numerico15")})
+        ' Margin: line price plus the line's surcharge less the line's discount, less cost.
+        Assert.Equal({7.0, 1.5}, {filas(0)("numerico15"), filas(3)("numerico15")})
         Assert.Equal("Zona: Terraza", filas(3)("texto35"))
         Assert.Equal(1.0, filas(3)("numerico22"))
         Assert.Equal({"Bar Uno", "Ventas X Zonas Totalizado Por Productos", "Desde 01/05/2026"}, {filas(3)("texto8"), filas(3)("texto17"), filas(3)("texto14")})
@@ -92,6 +92,18 @@ Public Class VentasGrupoBTests
     End Sub
 
     <Fact>
+    Public Sub ZonasTotalizadoXProducto_menu_de_boleta_con_sus_platos_y_producto_siguiente()
+        Dim bd = Chile(Base())
+        VentaConMenu(bd, "cabecera_boleta", "detalle_boleta")
+
+        bd.Listado(Dia, Dia).crearInformeVentasPorZonasTotalizadoXProducto()
+
+        Dim filas = bd.Filas()
+        Assert.Equal({"50", "11", "12", "10"}, Columna(filas, "texto23"))
+        Assert.Equal({7.0, 1.5}, {filas(0)("numerico15"), filas(3)("numerico15")})
+    End Sub
+
+    <Fact>
     Public Sub VentasPorZonas_venta_mixta_da_fila_de_efectivo_y_de_tarjeta()
         Dim bd = Base()
         Venta(bd, 1, "mesa = 7, total = 12.1, impuesto = 2.1, efectivo = 12.1")
@@ -107,6 +119,7 @@ Public Class VentasGrupoBTests
         Assert.Equal({12.1, 30.0, 30.0}, Columna(filas, "doble1"))
         Assert.Equal({"Terraza", "Cobro Parcial", "Cobro Parcial"}, Columna(filas, "texto21"))
         Assert.Equal({"M7", "CobroP", "CobroP"}, Columna(filas, "texto11"))
+        Assert.Equal({"Ana", "Ana", "Ana"}, Columna(filas, "texto23"))
         Assert.Equal({"F", "2.1", "4.5"}, {filas(0)("texto3"), CStr(filas(0)("numerico1")), CStr(filas(2)("numerico5"))})
         Assert.Equal({"Bar Uno", "Ventas x Zonas Formato General"}, {filas(2)("texto35"), filas(2)("texto17")})
         Assert.Equal(Dia, filas(2)("fecha1"))
@@ -125,6 +138,7 @@ Public Class VentasGrupoBTests
         Assert.Equal({"F", "B"}, Columna(filas, "texto3"))
         Assert.Equal({"Recogida", "Recogida"}, Columna(filas, "texto11"))
         Assert.Equal("Recogidas en local              11.00", filas(1)("texto33"))
+        Assert.Equal({"Consumidos en Local      0.00", "Con Atencion en mesa                0.00"}, {filas(1)("texto35"), filas(1)("texto31")})
     End Sub
 
     <Fact>
@@ -158,11 +172,23 @@ Public Class VentasGrupoBTests
         Assert.Equal({"A Domicilio", "Llevar"}, Columna(filas, "texto11"))
     End Sub
 
-    ''' <summary>Ticket 8 (table 7) with a cancelled Cafe, a kitchen line of ticket 4 removed after charging, and two discount lines on sale 6.</summary>
+    <Fact>
+    Public Sub VentasPorHoras_venta_sin_impuesto_guarda_neto_y_camarero()
+        Dim bd = Base()
+        Venta(bd, 1, "impuesto = null")
+
+        bd.Listado(Dia, Dia).crearInformeVentasPorHoras()
+
+        Dim fila = bd.Filas()(0)
+        Assert.Equal({"10", "Ana"}, {CStr(fila("numerico2")), fila("texto23")})
+    End Sub
+
+    ''' <summary>Ticket 8 (table 7) with a cancelled Cafe, a kitchen line of ticket 4 removed after charging, an Agua removed from open sale 10, and two discount lines on sale 6.</summary>
     Private Shared Sub Anulaciones(bd As BaseDatos)
         bd.Datos("Insert into cabecera_factura_anulaciones (numero, fecha, camarero, mesa, total, borrar) values (8, #01/05/2026#, 'Ana', 7, 6, false)",
                  "Insert into detalle_factura_anulaciones (num_factura, producto, unidades, precio, impuesto, servido, FechaAnulacion, nombreCamarero) values (8, 'Cafe', 2, 3, 0.5, false, #01/05/2026#, 'Ana')",
-                 "Insert into detalle_factura_anulaciones (num_factura, num_facturaorigen, producto, unidades, precio, impuesto, servido, FechaAnulacion, nombreCamarero) values (9, 4, 'Sopa', 1, 2, 0, true, #01/05/2026#, 'Luis')")
+                 "Insert into detalle_factura_anulaciones (num_factura, num_facturaorigen, producto, unidades, precio, impuesto, servido, FechaAnulacion, nombreCamarero) values (9, 4, 'Sopa', 1, 2, 0, true, #01/05/2026#, 'Luis')",
+                 "Insert into detalle_factura_anulaciones (num_factura, producto, unidades, precio, impuesto, servido, FechaAnulacion, nombreCamarero) values (10, 'Agua', 1, 1, 0, false, #01/05/2026#, 'Luis')")
         Venta(bd, 6)
         Linea(bd, 6, 1, 10, "Cafe", "descuento = 1.5")
         Linea(bd, 6, 2, -99, "Dto", "precio = -5, impuesto = -1")
@@ -176,11 +202,11 @@ Public Class VentasGrupoBTests
         bd.Listado(Dia, Dia).crearInformeAnulacionesDelDia()
 
         Dim filas = bd.Filas().Cast(Of DataRow).ToList()
-        Dim total = filas.First(Function(f) f("texto9") = "Anulación Total de un ticket de venta")
+        Dim total = filas.Single(Function(f) f("texto9") = "Anulación Total de un ticket de venta")
         Assert.Equal({"Ana", "M7", "Cafe", "8"}, {total("texto21"), total("texto11"), total("texto8"), CStr(total("numerico10"))})
         Assert.Equal({3.0, 0.5, 2.5, 2.0}, {total("doble1"), total("numerico1"), total("numerico2"), total("numerico20")})
         Dim parcial = filas.Single(Function(f) f("texto9") = "Anulación Parcial de una venta (Sin cobrar)")
-        Assert.Equal({"Cafe", "8"}, {parcial("texto8"), CStr(parcial("numerico11"))})
+        Assert.Equal({"Agua", "10"}, {parcial("texto8"), CStr(parcial("numerico11"))})
         Dim cocina = filas.Single(Function(f) f("texto9") = "Producto enviado a cocina y eliminado")
         Assert.Equal({"Sopa", "4"}, {cocina("texto8"), CStr(cocina("numerico10"))})
         Dim descuentos = filas.Where(Function(f) f("texto9") = "Descuento realizado a una venta").OrderBy(Function(f) f("doble1")).ToList()
