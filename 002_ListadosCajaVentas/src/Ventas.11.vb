@@ -63,9 +63,9 @@ Partial Public Class Ventas
             Descuento = dr("descuento")
             Recargo = dr("recargo")
             contador = 1
-            ' contador counts the groups written in this pass, so a pass stops adding new groups
-            ' once contador passes 200.
-            While dr.Read And contador <= 200
+            ' contador counts the groups written in this pass. Every group is written: the rows are
+            ' in codigo order, not by sales, so a cap here would drop best sellers with high codes.
+            While dr.Read
                 If productoReferencia = dr("codigo") Then
                     unidadestotales = unidadestotales + dr("unidades")
                     Descuento = Descuento + dr("descuento")
@@ -150,7 +150,7 @@ Partial Public Class Ventas
             Descuento = dr("descuento")
             Recargo = dr("recargo")
             contador = 1
-            While dr.Read And contador <= 200
+            While dr.Read
                 If productoReferencia = dr("codigo") Then
                     unidadestotales = unidadestotales + dr("unidades")
                     Descuento = Descuento + dr("descuento")
@@ -161,6 +161,7 @@ Partial Public Class Ventas
                     dObtenercoste(bd_anterior, productoReferencia, coste_origen, Coste)
 
                     rowDestino("Numerico1") = coste_origen
+                    rowDestino("Numerico2") = Coste
                     rowDestino("Numerico3") = unidadestotales
                     rowDestino("numerico10") = precio_total
                     rowDestino("numerico5") = Descuento
@@ -219,7 +220,7 @@ Partial Public Class Ventas
                 Descuento = dr("descuento")
                 Recargo = dr("recargo")
                 contador = 1
-                While dr.Read And contador <= 200
+                While dr.Read
                     If productoReferencia = dr("codigo") Then
                         unidadestotales = unidadestotales + dr("unidades")
                         Descuento = Descuento + dr("descuento")
@@ -296,7 +297,7 @@ Partial Public Class Ventas
                 Descuento = dr("descuento")
                 Recargo = dr("recargo")
                 contador = 1
-                While dr.Read And contador <= 200
+                While dr.Read
                     If productoReferencia = dr("codigo") Then
                         unidadestotales = unidadestotales + dr("unidades")
                         Descuento = Descuento + dr("descuento")
@@ -307,6 +308,7 @@ Partial Public Class Ventas
                         dObtenercoste(bd_anterior, productoReferencia, coste_origen, Coste)
 
                         rowDestino("Numerico1") = coste_origen
+                        rowDestino("Numerico2") = Coste
                         rowDestino("Numerico3") = unidadestotales
                         rowDestino("numerico10") = precio_total
                         rowDestino("numerico5") = Descuento
@@ -421,7 +423,7 @@ Partial Public Class Ventas
                 productoReferencia = dr("codigo")
                 NombreProducto = dr("producto")
                 Unidadestotales = dr("unidades")
-                precio_total = dr("precio")
+                precio_total = dr("precio") - dr("descu")
                 Descuento = dr("descuento")
                 Recargo = dr("recargo")
                 rdesc = dr("descu")
@@ -434,9 +436,8 @@ Partial Public Class Ventas
                         Recargo = Recargo + dr("recargo")
                         precio_unitario = dr("precio")
                         precio_total = precio_total + dr("precio")
-                        ' The invoice header discount descu is subtracted once for each extra line
-                        ' in the same group, and not on the line that starts the group. Example:
-                        ' three lines at 10 with descu 1 give 10 + (10 - 1) + (10 - 1) = 28.
+                        ' The invoice header discount descu is subtracted once for each line of the
+                        ' group, the first included. Example: three lines at 10 with descu 1 give 27.
                         rdesc = dr("descu")
                         precio_total = precio_total - rdesc
                     Else
@@ -454,11 +455,11 @@ Partial Public Class Ventas
                         dt.Rows.Add(rowDestino)
                         rowDestino = dt.NewRow()
                         Unidadestotales = dr("unidades")
-                        precio_total = dr("precio")
+                        precio_total = dr("precio") - dr("descu")
                         Descuento = dr("descuento")
                         Recargo = dr("recargo")
                         rdesc = dr("descu")
-                        rowDestino("texto21") = dr0("NombreCompleto")
+                        rowDestino("texto21") = dr0("Nombre")
                         productoReferencia = dr("codigo")
                         NombreProducto = dr("producto")
                     End If

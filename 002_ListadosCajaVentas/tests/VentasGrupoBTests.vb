@@ -251,6 +251,40 @@ Public Class VentasGrupoBTests
     End Sub
 
     <Fact>
+    Public Sub ProductosMasVendidos_en_Chile_cada_menu_con_su_precio_y_las_boletas_sin_arrastre()
+        Dim bd = Chile(Base())
+        bd.Datos("Insert into productos (codigo, nombre, seccion, coste, precio) values (51, 'Menu noche', 2, 6, 18)")
+        For Each tabla In {"factura", "boleta"}
+            Venta(bd, 1, "", "cabecera_" & tabla)
+            Linea(bd, 1, 1, 50, "Menu dia", "menu = true, unidades = 3", "detalle_" & tabla)
+            Linea(bd, 1, 2, 51, "Menu noche", "menu = true, unidades = 2", "detalle_" & tabla)
+        Next
+        Linea(bd, 1, 3, 10, "Cafe", "", "detalle_boleta")
+
+        bd.Listado(Dia, Dia).CrearInformeProductosMasVendidos()
+
+        Dim filas = bd.Filas()
+        Assert.Equal({"Menu dia", "Menu noche", "Cafe", "Menu dia", "Menu noche"}, Columna(filas, "texto5"))
+        Assert.Equal({3.0, 2.0, 1.0, 3.0, 2.0}, Columna(filas, "numerico3"))
+        Assert.Equal({12.0, 18.0, 1.5, 12.0, 18.0}, Columna(filas, "numerico2"))
+    End Sub
+
+    <Fact>
+    Public Sub ProductosMasVendidos_mas_de_200_productos_no_pierde_los_de_codigo_alto()
+        Dim bd = Base()
+        Venta(bd, 1)
+        bd.Datos("Insert into detalle_factura (num_factura, indice, codigo, producto, unidades, precio, precio_unit, descuento, recargo, menu, productodemenu, borrar) " &
+                 String.Join(" union all ", Enumerable.Range(1001, 201).Select(Function(c) "select 1, " & c & ", " & c & ", 'P', 1, 10, 10, 0, 0, false, false, false")))
+        Linea(bd, 1, 202, 2000, "Estrella", "unidades = 9")
+
+        bd.Listado(Dia, Dia).CrearInformeProductosMasVendidos()
+
+        Dim filas = bd.Filas()
+        Assert.Equal(202, filas.Count)
+        Assert.Equal({"Estrella", 9.0}, {filas(201)("texto5"), filas(201)("numerico3")})
+    End Sub
+
+    <Fact>
     Public Sub VentasProductosMenu_menu_vendido_una_vez_lista_sus_platos()
         Dim bd = Base()
         VentaConMenu(bd)
@@ -261,10 +295,26 @@ Public Class VentasGrupoBTests
         Assert.Equal({"Menu dia", "      Sopa", "      Filete"}, Columna(filas, "texto5"))
         Assert.Equal({"Menus", "Menus", "Menus"}, Columna(filas, "texto21"))
         Assert.Equal({1.0, 1.0, 1.0}, Columna(filas, "numerico3"))
-        Assert.Equal({12.0, 0.0, 2.0}, Columna(filas, "numerico4"))
+        Assert.Equal({10.0, 0.0, 2.0}, Columna(filas, "numerico4"))
         Assert.Equal({0.0, 2.0}, Columna(filas, "numerico2").Skip(1))
         Assert.Equal({1.0, 0.0, 0.0}, Columna(filas, "numerico5"))
         Assert.Equal("Consumo Platos De Menu", filas(0)("texto17"))
+    End Sub
+
+    <Fact>
+    Public Sub VentasProductosMenu_dos_menus_en_la_seccion_y_descuento_de_cabecera_en_cada_linea()
+        Dim bd = Base()
+        Venta(bd, 1, "descuento = 1")
+        Linea(bd, 1, 1, 50, "Menu dia", "menu = true, codmenu = '2'")
+        Linea(bd, 1, 2, 50, "Menu dia", "menu = true, codmenu = '2'")
+        Linea(bd, 1, 3, 51, "Menu noche", "menu = true, codmenu = '2'")
+
+        bd.Listado(Dia, Dia).crearInformeVentasProductosMenu()
+
+        Dim filas = bd.Filas()
+        Assert.Equal({"Menu dia", "Menu noche"}, Columna(filas, "texto5"))
+        Assert.Equal({"Menus", "Menus"}, Columna(filas, "texto21"))
+        Assert.Equal({18.0, 9.0}, Columna(filas, "numerico4"))
     End Sub
 
     <Theory>
