@@ -312,7 +312,7 @@ Public Module Principal
         dr = bd.ConsultaBD_DataTableReader(sql)
 
         If dr.Read Then
-            NumTelefono = dr("telefono")
+            NumTelefono = IIf(IsDBNull(dr("telefono")), "", dr("telefono"))
         Else
             ' "-1" signals that no customer has this code.
             NumTelefono = "-1"
@@ -331,7 +331,7 @@ Public Module Principal
         dr = bd.ConsultaBD_DataTableReader(sql)
 
         If dr.Read Then
-            tlf = dr("telefono")
+            tlf = IIf(IsDBNull(dr("telefono")), "", dr("telefono"))
         Else
             tlf = ""
         End If
@@ -517,12 +517,14 @@ Public Module Principal
     End Function
 
     Public Function ObtenerNomClienteYCodigoxCodigo(ByVal bd As UtilidadesNet.ConexionNet, ByVal cod As Long, ByRef codigo As String) As String
-        ' "Cliente Generico" is returned when no customer row matches cod.
+        ' "Cliente Generico" and an empty codigo are returned when no customer row matches cod.
         Dim nom As String = "Cliente Generico"
+        codigo = ""
 
         Dim datosCliente As DataTableReader = bd.ConsultaBD_DataTableReader("Select Nombre,Apellidos from clientes where codigo = " & cod)
         If datosCliente.Read Then
             nom = datosCliente("nombre") & " " & datosCliente("apellidos")
+            codigo = cod
         End If
         datosCliente.Close()
 

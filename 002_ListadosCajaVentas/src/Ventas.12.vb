@@ -33,16 +33,15 @@ Partial Public Class Ventas
 
         sql = "SELECT distinct(telefono) " &
                 " From reservas " &
-                " WHERE (Year([Fecha]) >= '" & iAno & "' and " &
-                "year([fecha])<= '" & fAno & "') and (month([Fecha]) >= '" & iMes & "' and " &
-                "month([fecha])<= '" & fMes & "') and (day([Fecha]) >= '" & iDia & "' and " &
-                "day([fecha])<= '" & fDia & "')"
+                " WHERE (Year([Fecha]) * 10000 + month([Fecha]) * 100 + day([Fecha])) between " &
+                (iAno * 10000 + iMes * 100 + iDia) & " and " & (fAno * 10000 + fMes * 100 + fDia)
 
         dr = bd_anterior.ConsultaBD_DataTableReader(sql)
         While dr.Read
-            ' This query has no date condition, so every booking of a matched phone is listed.
-            ' Quotes are doubled so the phone can sit inside the SQL literal.
-            dr2 = bd_anterior.ConsultaBD_DataTableReader("Select * from reservas where telefono = '" & Replace(dr.Item("telefono") & "", "'", "''") & "'")
+            ' Only the bookings of this phone within the range are listed. Quotes are doubled so
+            ' the phone can sit inside the SQL literal.
+            dr2 = bd_anterior.ConsultaBD_DataTableReader("Select * from reservas where telefono = '" & Replace(dr.Item("telefono") & "", "'", "''") & "'" &
+                " and (Year([Fecha]) * 10000 + month([Fecha]) * 100 + day([Fecha])) between " & (iAno * 10000 + iMes * 100 + iDia) & " and " & (fAno * 10000 + fMes * 100 + fDia))
             While dr2.Read
                 Dim dRow As DataRow = dttabla.NewRow
                 dRow.Item("texto21") = Format(dr2.Item("fecha"), "dd/MM/yyyy")
@@ -67,8 +66,8 @@ Partial Public Class Ventas
         ' including rows that were there before this call.
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "', " & _
             "                    TEXTO34= '" & Replace(Emp_Dir, "'", "''") & "', " & _
-            "                    fecha1= #" & desde.ToShortDateString & "#, " & _
-            "                    fecha2= #" & hasta.ToShortDateString & "#")
+            "                    fecha1= #" & Format(desde, formatoFecha) & "#, " & _
+            "                    fecha2= #" & Format(hasta, formatoFecha) & "#")
         ' Spanish headings are written as literals. Other languages go through traducirTexto, and
         ' the result has its quotes doubled before it is embedded in SQL.
         If idiomaTrad.ToUpper = "CASTELLANO" Then
@@ -133,8 +132,8 @@ Partial Public Class Ventas
         dr.Close()
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "', " & _
             "                    TEXTO34= '" & Replace(Emp_Dir, "'", "''") & "', " & _
-            "                    fecha1= #" & desde.ToShortDateString & "#, " & _
-            "                    fecha2= #" & hasta.ToShortDateString & "#")
+            "                    fecha1= #" & Format(desde, formatoFecha) & "#, " & _
+            "                    fecha2= #" & Format(hasta, formatoFecha) & "#")
         If idiomaTrad.ToUpper = "CASTELLANO" Then
             bdInformes.GrabacionBD("update informes set texto14='" & "Desde" & " " & desde.ToShortDateString & "'")
             bdInformes.GrabacionBD("update informes set texto15='" & "Hasta" & " " & hasta.ToShortDateString & "'")
@@ -242,8 +241,8 @@ Partial Public Class Ventas
         oda.Update(dttabla)
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "', " & _
             "                    TEXTO34= '" & Replace(Emp_Dir, "'", "''") & "', " & _
-            "                    fecha1= #" & desde.ToShortDateString & "#, " & _
-            "                    fecha2= #" & hasta.ToShortDateString & "#")
+            "                    fecha1= #" & Format(desde, formatoFecha) & "#, " & _
+            "                    fecha2= #" & Format(hasta, formatoFecha) & "#")
         If idiomaTrad.ToUpper = "CASTELLANO" Then
             bdInformes.GrabacionBD("update informes set texto14='" & "Desde" & " " & desde.ToShortDateString & "'")
             bdInformes.GrabacionBD("update informes set texto15='" & "Hasta" & " " & hasta.ToShortDateString & "'")

@@ -393,10 +393,11 @@ Partial Public Class Ventas
         bdInformes.GrabacionBD("update informes set texto8= '" & Replace(Emp_Nombre, "'", "''") & "', " &
                     "                    TEXTO9= '" & Replace(Emp_Dir, "'", "''") & "'")
 
-        ' texto26, which holds the total, is written only in the Castilian branch.
+        ' texto26 holds the total in every language.
         If idiomaTrad.ToUpper <> "CASTELLANO" Then
             bdInformes.GrabacionBD("update informes set texto14='" & Replace(traducirTexto(bd_anterior, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
             bdInformes.GrabacionBD("update informes set texto15='" & Replace(traducirTexto(bd_anterior, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto26= '" & Total_Acumulado & "'")
             bdInformes.GrabacionBD("update informes set texto17='" & Replace(traducirTexto(bd_anterior, "VENTAS X FAMILIAS"), "'", "''") & "'")
         Else
             ' ToShortDateString follows the current culture's date format.

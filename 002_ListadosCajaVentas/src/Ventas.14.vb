@@ -58,33 +58,33 @@ Partial Public Class Ventas
         ' address, range and captions on every row of informes. They must run after this Update,
         ' or the rows just inserted would miss them.
         DaInformes.Update(DTInformes)
-        ' fecha1 and fecha2 use the short date format of the current culture, not formatoFecha.
-        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     TEXTO34= '" & Replace(Emp_Dir, "'", "''") & "',                     fecha1= #" & desde.ToShortDateString & "#,                     fecha2= #" & hasta.ToShortDateString & "#")
+        ' fecha1 and fecha2 are written in formatoFecha, the order Access reads inside # literals.
+        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     TEXTO34= '" & Replace(Emp_Dir, "'", "''") & "',                     fecha1= #" & Format(desde, formatoFecha) & "#,                     fecha2= #" & Format(hasta, formatoFecha) & "#")
         ' Any language other than CASTELLANO, in any letter case, goes through traducirTexto.
         ' idiomaTrad must be set, since ToUpper is called on it.
         If idiomaTrad.ToUpper <> "CASTELLANO" Then
-            bdInformes.GrabacionBD("update informes set texto26='" & traducirTexto(bd_anterior, "Fecha") & "'")
-            bdInformes.GrabacionBD("update informes set texto25='" & traducirTexto(bd_anterior, "Numero") & "'")
-            bdInformes.GrabacionBD("update informes set texto22='" & traducirTexto(bd_anterior, "Mesa") & "'")
-            bdInformes.GrabacionBD("update informes set texto27='" & traducirTexto(bd_anterior, "Hora Ap.") & "'")
-            bdInformes.GrabacionBD("update informes set texto28='" & traducirTexto(bd_anterior, "Hora Cierre") & "'")
-            bdInformes.GrabacionBD("update informes set texto29='" & traducirTexto(bd_anterior, "F. Pago") & "'")
-            bdInformes.GrabacionBD("update informes set texto30='" & traducirTexto(bd_anterior, "Importe") & "'")
-            bdInformes.GrabacionBD("update informes set texto31='" & traducirTexto(bd_anterior, "Impuesto") & "'")
-            bdInformes.GrabacionBD("update informes set texto32='" & traducirTexto(bd_anterior, "Total") & "'")
-            bdInformes.GrabacionBD("update informes set texto2='" & traducirTexto(bd_anterior, "Zona") & "'")
-            bdInformes.GrabacionBD("update informes set texto23='" & traducirTexto(bd_anterior, "Descuento") & "'")
-            bdInformes.GrabacionBD("update informes set texto24='" & traducirTexto(bd_anterior, "Recargo") & "'")
-            bdInformes.GrabacionBD("update informes set texto13='" & traducirTexto(bd_anterior, "Totalizado por Forma de Pago") & "'")
+            bdInformes.GrabacionBD("update informes set texto26='" & Replace(traducirTexto(bd_anterior, "Fecha"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto25='" & Replace(traducirTexto(bd_anterior, "Numero"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto22='" & Replace(traducirTexto(bd_anterior, "Mesa"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto27='" & Replace(traducirTexto(bd_anterior, "Hora Ap."), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto28='" & Replace(traducirTexto(bd_anterior, "Hora Cierre"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto29='" & Replace(traducirTexto(bd_anterior, "F. Pago"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto30='" & Replace(traducirTexto(bd_anterior, "Importe"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto31='" & Replace(traducirTexto(bd_anterior, "Impuesto"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto32='" & Replace(traducirTexto(bd_anterior, "Total"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto2='" & Replace(traducirTexto(bd_anterior, "Zona"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto23='" & Replace(traducirTexto(bd_anterior, "Descuento"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto24='" & Replace(traducirTexto(bd_anterior, "Recargo"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto13='" & Replace(traducirTexto(bd_anterior, "Totalizado por Forma de Pago"), "'", "''") & "'")
             ' The translated word and the date are joined with a space, so the date itself is
             ' never translated.
-            bdInformes.GrabacionBD("update informes set texto14='" & traducirTexto(bd_anterior, "Desde") & " " & desde.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto15='" & traducirTexto(bd_anterior, "Hasta") & " " & hasta.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto16='" & traducirTexto(bd_anterior, "Cantidad") & "'")
-            bdInformes.GrabacionBD("update informes set texto17='" & traducirTexto(bd_anterior, "Ventas Detalladas por Empleados") & "'")
-            bdInformes.GrabacionBD("update informes set texto18='" & traducirTexto(bd_anterior, "Total Descuentos") & "'")
-            bdInformes.GrabacionBD("update informes set texto19='" & traducirTexto(bd_anterior, "Total Recargos") & "'")
-            bdInformes.GrabacionBD("update informes set texto16='" & traducirTexto(bd_anterior, "Total Gastos") & "'")
+            bdInformes.GrabacionBD("update informes set texto14='" & Replace(traducirTexto(bd_anterior, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto15='" & Replace(traducirTexto(bd_anterior, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto16='" & Replace(traducirTexto(bd_anterior, "Cantidad"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto17='" & Replace(traducirTexto(bd_anterior, "Ventas Detalladas por Empleados"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto18='" & Replace(traducirTexto(bd_anterior, "Total Descuentos"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto19='" & Replace(traducirTexto(bd_anterior, "Total Recargos"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto16='" & Replace(traducirTexto(bd_anterior, "Total Gastos"), "'", "''") & "'")
         Else
             bdInformes.GrabacionBD("update informes set texto26='Fecha'")
             bdInformes.GrabacionBD("update informes set texto25='Numero'")
@@ -180,9 +180,9 @@ Partial Public Class Ventas
         ' hold.
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     TEXTO34= '" & Replace(Emp_Dir, "'", "''") & "'")
         If idiomaTrad.ToUpper <> "CASTELLANO" Then
-            bdInformes.GrabacionBD("update informes set texto14='" & traducirTexto(bd_anterior, "Desde") & " " & desde.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto15='" & traducirTexto(bd_anterior, "Hasta") & " " & hasta.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto17='" & traducirTexto(bd_anterior, "Empleado Del Mes") & "'")
+            bdInformes.GrabacionBD("update informes set texto14='" & Replace(traducirTexto(bd_anterior, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto15='" & Replace(traducirTexto(bd_anterior, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto17='" & Replace(traducirTexto(bd_anterior, "Empleado Del Mes"), "'", "''") & "'")
         Else
             bdInformes.GrabacionBD("update informes set texto14='Desde " & desde.ToShortDateString & "'")
             bdInformes.GrabacionBD("update informes set texto15='Hasta " & hasta.ToShortDateString & "'")
@@ -231,11 +231,11 @@ Partial Public Class Ventas
         drInfor.Close()
 
         DaInformes.Update(DTInformes)
-        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     TEXTO34= '" & Replace(Emp_Dir, "'", "''") & "',                     fecha1= #" & desde.ToShortDateString & "#,                     fecha2= #" & hasta.ToShortDateString & "#")
+        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     TEXTO34= '" & Replace(Emp_Dir, "'", "''") & "',                     fecha1= #" & Format(desde, formatoFecha) & "#,                     fecha2= #" & Format(hasta, formatoFecha) & "#")
         If idiomaTrad.ToUpper <> "CASTELLANO" Then
-            bdInformes.GrabacionBD("update informes set texto14='" & traducirTexto(bd_anterior, "Desde") & " " & desde.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto15='" & traducirTexto(bd_anterior, "Hasta") & " " & hasta.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto17='" & traducirTexto(bd_anterior, "Gastos") & "'")
+            bdInformes.GrabacionBD("update informes set texto14='" & Replace(traducirTexto(bd_anterior, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto15='" & Replace(traducirTexto(bd_anterior, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto17='" & Replace(traducirTexto(bd_anterior, "Gastos"), "'", "''") & "'")
         Else
             bdInformes.GrabacionBD("update informes set texto14='Desde " & desde.ToShortDateString & "'")
             bdInformes.GrabacionBD("update informes set texto15='Hasta " & hasta.ToShortDateString & "'")
@@ -322,18 +322,18 @@ Partial Public Class Ventas
             drInfor.Close()
         End If
         DaInformes.Update(DTInformes)
-        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     TEXTO34= '" & Replace(Emp_Dir, "'", "''") & "',                     fecha1= #" & desde.ToShortDateString & "#,                     fecha2= #" & hasta.ToShortDateString & "#")
+        bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     TEXTO34= '" & Replace(Emp_Dir, "'", "''") & "',                     fecha1= #" & Format(desde, formatoFecha) & "#,                     fecha2= #" & Format(hasta, formatoFecha) & "#")
         If idiomaTrad.ToUpper <> "CASTELLANO" Then
-            bdInformes.GrabacionBD("update informes set texto26='" & traducirTexto(bd_anterior, "Fecha") & "'")
-            bdInformes.GrabacionBD("update informes set texto25='" & traducirTexto(bd_anterior, "Numero") & "'")
-            bdInformes.GrabacionBD("update informes set texto26='" & traducirTexto(bd_anterior, "Cant.") & "'")
-            bdInformes.GrabacionBD("update informes set texto2='" & traducirTexto(bd_anterior, "Hora") & "'")
-            bdInformes.GrabacionBD("update informes set texto26='" & traducirTexto(bd_anterior, "Producto") & "'")
-            bdInformes.GrabacionBD("update informes set texto27='" & traducirTexto(bd_anterior, "Empleado") & "'")
-            bdInformes.GrabacionBD("update informes set texto13='" & traducirTexto(bd_anterior, "Totalizado por Forma de Pago") & "'")
-            bdInformes.GrabacionBD("update informes set texto14='" & traducirTexto(bd_anterior, "Desde") & " " & desde.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto15='" & traducirTexto(bd_anterior, "Hasta") & " " & hasta.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto17='" & traducirTexto(bd_anterior, "Ventas Detalladas por Empleados") & "'")
+            bdInformes.GrabacionBD("update informes set texto26='" & Replace(traducirTexto(bd_anterior, "Fecha"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto25='" & Replace(traducirTexto(bd_anterior, "Numero"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto26='" & Replace(traducirTexto(bd_anterior, "Cant."), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto2='" & Replace(traducirTexto(bd_anterior, "Hora"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto26='" & Replace(traducirTexto(bd_anterior, "Producto"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto27='" & Replace(traducirTexto(bd_anterior, "Empleado"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto13='" & Replace(traducirTexto(bd_anterior, "Totalizado por Forma de Pago"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto14='" & Replace(traducirTexto(bd_anterior, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto15='" & Replace(traducirTexto(bd_anterior, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto17='" & Replace(traducirTexto(bd_anterior, "Ventas Detalladas por Empleados"), "'", "''") & "'")
 
         Else
             bdInformes.GrabacionBD("update informes set texto26='Fecha'")
@@ -408,9 +408,9 @@ Partial Public Class Ventas
         DaInformes.Update(DTInformes)
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "',                     TEXTO34= '" & Replace(Emp_Dir, "'", "''") & "'")
         If idiomaTrad.ToUpper <> "CASTELLANO" Then
-            bdInformes.GrabacionBD("update informes set texto14='" & traducirTexto(bd_anterior, "Desde") & " " & desde.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto15='" & traducirTexto(bd_anterior, "Hasta") & " " & hasta.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto17='" & traducirTexto(bd_anterior, "Relacion de Propinas") & "'")
+            bdInformes.GrabacionBD("update informes set texto14='" & Replace(traducirTexto(bd_anterior, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto15='" & Replace(traducirTexto(bd_anterior, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto17='" & Replace(traducirTexto(bd_anterior, "Relacion de Propinas"), "'", "''") & "'")
 
         Else
             bdInformes.GrabacionBD("update informes set texto14='Desde " & desde.ToShortDateString & "'")

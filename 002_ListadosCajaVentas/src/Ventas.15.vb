@@ -176,8 +176,8 @@ Partial Public Class Ventas
         ' including the new ones.
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "', " &
                    "                    TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "', " &
-                   "                    fecha1= #" & desde.ToShortDateString + "#, " &
-                   "                    fecha2= #" & hasta.ToShortDateString + "#")
+                   "                    fecha1= #" & Format(desde, formatoFecha) + "#, " &
+                   "                    fecha2= #" & Format(hasta, formatoFecha) + "#")
         ' Outside Spanish, the labels are translated, and single quotes in the translation are
         ' doubled so the SQL literal stays closed.
         If idiomaTrad.ToUpper <> "CASTELLANO" Then
@@ -309,6 +309,9 @@ Partial Public Class Ventas
             fila("Numerico4") = dr2("descuentoDet")
             fila("Numerico3") = dr2("impuestoDet")
             fila("doble1") = dr2("precioDet") + dr2("recargoDet") - dr2("descuentoDet")
+            t_ventas_imp_sinincluir = t_ventas_imp_sinincluir + fila("Numerico2")
+            t_impuesto = t_impuesto + dr2("impuestoDet")
+            t_descuento = t_descuento + dr2("descuentoDet")
 
             ' Product cost is multiplied by the units sold and accumulated into t_patatas, which
             ' is stored in numerico9.
@@ -354,7 +357,7 @@ Partial Public Class Ventas
 
                 nombre_cliente = Principal.ObtenerNomClienteYNIFxCodigo(bd_anterior, dr2("cliente"), nif)
 
-                fila("texto21") = "Facturas"
+                fila("texto21") = "Boletas"
                 fila("texto24") = telefono
                 fila("texto25") = pobl
                 fila("texto23") = entidad
@@ -379,6 +382,9 @@ Partial Public Class Ventas
                 fila("Numerico4") = dr2("descuentoDet")
                 fila("Numerico3") = dr2("impuestoDet")
                 fila("doble1") = dr2("precioDet") + dr2("recargoDet") - dr2("descuentoDet")
+                t_ventas_imp_sinincluir = t_ventas_imp_sinincluir + fila("Numerico2")
+                t_impuesto = t_impuesto + dr2("impuestoDet")
+                t_descuento = t_descuento + dr2("descuentoDet")
 
                 t_patatas = t_patatas + Principal.obtenerCosteProdxCodigo(bd_anterior, dr2("codigo")) * dr2("unidades")
 
@@ -422,8 +428,8 @@ Partial Public Class Ventas
 
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Principal.Emp_Nombre, "'", "''") & "', " &
                                "                    TEXTO34= '" & Replace(Principal.Emp_Dir, "'", "''") & "', " &
-                               "                    fecha1= #" & desde.ToShortDateString + "#, " &
-                               "                    fecha2= #" & hasta.ToShortDateString + "#")
+                               "                    fecha1= #" & Format(desde, formatoFecha) + "#, " &
+                               "                    fecha2= #" & Format(hasta, formatoFecha) + "#")
 
     End Sub
 

@@ -136,7 +136,7 @@ Partial Public Class Ventas
                 Dim nomForma As String = obtenerNomFormaPagoXCodigo(bd_anterior, buscador("Pago"))
 
                 'Asiganamos el valor del informes
-                drInformes("texto21") = "Facturas"
+                drInformes("texto21") = "Boletas"
                 drInformes("FECHA3") = Format(buscador("fechaVenta"), "d")
                 drInformes("Numerico1") = buscador("Numero")
                 drInformes("texto10") = buscador("Numero")
@@ -196,12 +196,11 @@ Partial Public Class Ventas
         bdInformes.GrabacionBD("update informes set numerico16= " + Replace(gastosTotales, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico18= " + Replace(dto, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico20 = - " + Replace(compras, ",", "."))
-        ' The header dates use the machine's short date format, not formatoFecha as the queries
-        ' do, so both must be readable by the provider.
+        ' The header dates use formatoFecha, as the queries do.
         bdInformes.GrabacionBD("update informes set texto35= '" + Replace(Emp_Nombre, "'", "''") + "',                     " & _
                         "TEXTO34= '" + Replace(Emp_Dir, "'", "''") + "',                     " & _
-                        "fecha1= #" + Me.desde.ToShortDateString() + "#,                     " & _
-                        "fecha2= #" + Me.hasta.ToShortDateString() + "#")
+                        "fecha1= #" + Format(Me.desde, Me.formatoFecha) + "#,                     " & _
+                        "fecha2= #" + Format(Me.hasta, Me.formatoFecha) + "#")
     End Sub
 
 
@@ -371,8 +370,8 @@ Partial Public Class Ventas
         bdInformes.GrabacionBD("update informes set numerico20 = - " + Replace(compras, ",", "."))
         bdInformes.GrabacionBD("update informes set texto35= '" + Replace(Emp_Nombre, "'", "''") + "',                     " & _
                         "TEXTO34= '" + Replace(Emp_Dir, "'", "''") + "',                     " & _
-                        "fecha1= #" + Me.desde.ToShortDateString() + "#,                     " & _
-                        "fecha2= #" + Me.hasta.ToShortDateString() + "#")
+                        "fecha1= #" + Format(Me.desde, Me.formatoFecha) + "#,                     " & _
+                        "fecha2= #" + Format(Me.hasta, Me.formatoFecha) + "#")
     End Sub
 
 End Class

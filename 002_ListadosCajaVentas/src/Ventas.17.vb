@@ -99,8 +99,8 @@ Partial Public Class Ventas
             drin("Numerico2") = drifn3("total") + drifn3("recargo") - drifn3("descuento") - drifn3("impuesto")
             On Error GoTo 0
             drin("Numerico4") = drifn3("descuento")
-            ' Amount with tax, e.g. 100 + 5 - 10 = 95.
-            drin("numerico1") = drifn3("total") + drifn3("recargo") - drifn3("descuento")
+            ' Amount with tax, e.g. 100 + 5 - 10 = 95. A null surcharge or discount counts as 0.
+            drin("numerico1") = drifn3("total") + IIf(IsDBNull(drifn3("recargo")), 0, drifn3("recargo")) - IIf(IsDBNull(drifn3("descuento")), 0, drifn3("descuento"))
             drin("Numerico3") = drifn3("recargo")
             drin("numerico5") = 0
             ' Zero or negative tips are stored as 0.
@@ -129,24 +129,24 @@ Partial Public Class Ventas
         ' Any language other than Castellano, in any letter case, takes its labels from
         ' traducirTexto.
         If idiomaTrad.ToUpper <> "CASTELLANO" Then
-            bdInformes.GrabacionBD("update informes set texto26='" & traducirTexto(bd_anterior, "Fecha") & "'")
-            bdInformes.GrabacionBD("update informes set texto25='" & traducirTexto(bd_anterior, "Numero") & "'")
-            bdInformes.GrabacionBD("update informes set texto22='" & traducirTexto(bd_anterior, "Propina") & "'")
-            bdInformes.GrabacionBD("update informes set texto30='" & traducirTexto(bd_anterior, "Importe") & "'")
-            bdInformes.GrabacionBD("update informes set texto31='" & traducirTexto(bd_anterior, "Impuesto") & "'")
-            bdInformes.GrabacionBD("update informes set texto32='" & traducirTexto(bd_anterior, "Total General") & "'")
-            bdInformes.GrabacionBD("update informes set texto27='" & traducirTexto(bd_anterior, "Total Gastos") & "'")
-            bdInformes.GrabacionBD("update informes set texto28='" & traducirTexto(bd_anterior, "C. Inicial") & "'")
-            bdInformes.GrabacionBD("update informes set texto29='" & traducirTexto(bd_anterior, "Total Retiradas") & "'")
-            bdInformes.GrabacionBD("update informes set texto20='" & traducirTexto(bd_anterior, "Total General") & "'")
-            bdInformes.GrabacionBD("update informes set texto23='" & traducirTexto(bd_anterior, "Descuento") & "'")
-            bdInformes.GrabacionBD("update informes set texto24='" & traducirTexto(bd_anterior, "recargo") & "'")
-            bdInformes.GrabacionBD("update informes set texto13='" & traducirTexto(bd_anterior, "Totalizado por Forma de Pago") & "'")
+            bdInformes.GrabacionBD("update informes set texto26='" & Replace(traducirTexto(bd_anterior, "Fecha"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto25='" & Replace(traducirTexto(bd_anterior, "Numero"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto22='" & Replace(traducirTexto(bd_anterior, "Propina"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto30='" & Replace(traducirTexto(bd_anterior, "Importe"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto31='" & Replace(traducirTexto(bd_anterior, "Impuesto"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto32='" & Replace(traducirTexto(bd_anterior, "Total General"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto27='" & Replace(traducirTexto(bd_anterior, "Total Gastos"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto28='" & Replace(traducirTexto(bd_anterior, "C. Inicial"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto29='" & Replace(traducirTexto(bd_anterior, "Total Retiradas"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto20='" & Replace(traducirTexto(bd_anterior, "Total General"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto23='" & Replace(traducirTexto(bd_anterior, "Descuento"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto24='" & Replace(traducirTexto(bd_anterior, "recargo"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto13='" & Replace(traducirTexto(bd_anterior, "Totalizado por Forma de Pago"), "'", "''") & "'")
             ' The dates are written in the current culture's short date format.
-            bdInformes.GrabacionBD("update informes set texto14='" & traducirTexto(bd_anterior, "Desde") & " " & desde.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto15='" & traducirTexto(bd_anterior, "Hasta") & " " & hasta.ToShortDateString & "'")
-            bdInformes.GrabacionBD("update informes set texto16='" & traducirTexto(bd_anterior, "Cantidad") & "'")
-            bdInformes.GrabacionBD("update informes set texto17='" & traducirTexto(bd_anterior, "Ventas Generales por Dia") & "'")
+            bdInformes.GrabacionBD("update informes set texto14='" & Replace(traducirTexto(bd_anterior, "Desde"), "'", "''") & " " & desde.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto15='" & Replace(traducirTexto(bd_anterior, "Hasta"), "'", "''") & " " & hasta.ToShortDateString & "'")
+            bdInformes.GrabacionBD("update informes set texto16='" & Replace(traducirTexto(bd_anterior, "Cantidad"), "'", "''") & "'")
+            bdInformes.GrabacionBD("update informes set texto17='" & Replace(traducirTexto(bd_anterior, "Ventas Generales por Dia"), "'", "''") & "'")
         Else
             bdInformes.GrabacionBD("update informes set texto26='Fecha'")
             bdInformes.GrabacionBD("update informes set texto25='Numero'")

@@ -52,6 +52,18 @@ Public Class PrincipalTests
     End Sub
 
     <Fact>
+    Public Sub LocalizarCliente_y_ObtenerTlfCli_sin_telefono_dan_vacio()
+        Dim bd As New BaseDatos()
+        bd.Datos("Insert into clientes (codigo, nombre) values (5, 'Eva')",
+                 "Insert into cabecera_factura (numero, cliente) values (1, 5)")
+        Dim telefono As String = "-1"
+
+        Principal.LocalizarCliente(bd.Ventas, 5, telefono)
+
+        Assert.Equal({"", ""}, {telefono, Principal.ObtenerTlfCli(bd.Ventas, "1")})
+    End Sub
+
+    <Fact>
     Public Sub ObtenerCodigoEmpleadosVentaCompartida_codigos_y_nombres_en_orden_o_menos_uno()
         Dim bd As New BaseDatos()
         bd.Datos("Insert into empleados (codigo, nombre, apellidos) values (3, 'Luis', 'Gil')",

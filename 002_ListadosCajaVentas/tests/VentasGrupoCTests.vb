@@ -85,6 +85,17 @@ Public Class VentasGrupoCTests
     End Sub
 
     <Fact>
+    Public Sub Reservas_de_un_mes_al_siguiente_solo_las_del_intervalo()
+        Dim bd = Base()
+        bd.Datos("Insert into reservas (fecha, hora, nombre, telefono, mesa, numcomensales) values (#02/01/2026#, #02/01/2026 20:00:00#, 'Eva', '600', 'M5', 2)")
+
+        bd.Listado(#12/28/2025#, #1/12/2026#).CrearInformeReservas()
+
+        ' Luis on 01/03 and Eva on 01/12 are in range; Eva's booking on 02/01 is not.
+        Assert.Equal({"03/01/2026", "12/01/2026"}, Columna(bd, "texto21").Cast(Of String).OrderBy(Function(f) f))
+    End Sub
+
+    <Fact>
     Public Sub ProductosSinVentas_quita_los_que_llegan_al_minimo_y_anota_las_ventas_del_resto()
         Dim bd = Base()
 
@@ -129,6 +140,16 @@ Public Class VentasGrupoCTests
         Assert.Equal({1.0, 2.0}, {filas(3)("numerico5"), filas(4)("numerico5")})
         ' 2.75 + 10 + 2 less the discounts 1 and 2.
         Assert.Equal({"11.75", "VENTAS X FAMILIAS", "Bar Uno"}, {filas(4)("texto26"), filas(4)("texto17"), filas(4)("texto8")})
+    End Sub
+
+    <Fact>
+    Public Sub VentasPorFamilias_en_otro_idioma_tambien_guarda_el_total()
+        Dim bd = Base()
+
+        Informe(bd, "INGLES").crearInformeVentasPorFamilias()
+
+        ' 2.75 + 10 + 2 less the discount of 1.
+        Assert.All(Columna(bd, "texto26"), Sub(total) Assert.Equal("13.75", total))
     End Sub
 
     <Fact>

@@ -55,6 +55,8 @@ Public Class VentasGrupoDTests
         Assert.Equal({2.5, 0.0}, {filas(1)("doble1"), filas(1)("numerico8")})
         For Each fila As DataRow In filas
             Assert.Equal({6.0, 4.5}, {fila("numerico9"), fila("numerico16")})
+            ' Sales with tax 11.5 + 2.5, without tax 9 + 2.5, discounts 1.
+            Assert.Equal({14.0, 11.5, 1.0}, {fila("numerico13"), fila("numerico14"), fila("numerico17")})
             Assert.Equal(Dia, fila("fecha1"))
         Next
     End Sub
@@ -127,6 +129,17 @@ Public Class VentasGrupoDTests
             Assert.Equal({100.0, 10.5, 7.0}, {fila("numerico12"), fila("numerico11"), fila("numerico13")})
             Assert.Equal({"Ventas Generales por Dia", "Desde 01/13/2026"}, {fila("texto17"), fila("texto14")})
         Next
+    End Sub
+
+    <Fact>
+    Public Sub ResumenVentasRepDominicana_recargo_y_descuento_nulos_cuentan_como_cero()
+        Dim bd As New BaseDatos()
+        bd.Datos("Insert into cabecera_factura (numero, fechaventa, total, impuesto, borrar) values (1, #01/13/2026#, 100, 18, false)",
+                 "Insert into FacturaTipoRepDom (NroFactura, CFC, tipo) values (1, 555, 1)")
+
+        bd.Listado(Dia, Dia).crearInformeResumenVentasRepDominicana()
+
+        Assert.Equal(100.0, bd.Filas()(0)("numerico1"))
     End Sub
 
     <Fact>
