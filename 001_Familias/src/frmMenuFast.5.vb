@@ -20,8 +20,8 @@ Partial Public Class frmMenuFast
                     _levelLimit = -1
                 End If
 
-                Val_impuestomenufast = IIf(txt_impuesto.Text.Length < 1, LocalizedStrings.GetString(4364), txt_impuesto.Text)
-                Val_preciomenufast = IIf(txt_pvp.Text.Length < 1, LocalizedStrings.GetString(4364), txt_pvp.Text)
+                Val_impuestomenufast = IIf(txt_impuesto.Text.Length < 1, LocalizedStrings.GetString(4364), Replace(txt_impuesto.Text, "'", "''"))
+                Val_preciomenufast = IIf(txt_pvp.Text.Length < 1, LocalizedStrings.GetString(4364), Replace(txt_pvp.Text, "'", "''"))
                 _estadoActivo = True
                 _rutaImagen = ""
                 _auxText = ""
@@ -40,27 +40,28 @@ Partial Public Class frmMenuFast
 
                 _codigoFamilia = ObtenerCodigo()
 
+                ' Quotes in the typed text are doubled so each value stays inside its quotes.
                 consultaWEbService = LocalizedStrings.GetString(7582) & _codigoFamilia & LocalizedStrings.GetString(7597)
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7600) & txt_nombre_menu.Text & LocalizedStrings.GetString(7597)
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7615) & _auxText & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7600) & Replace(txt_nombre_menu.Text, "'", "''") & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7615) & Replace(_auxText, "'", "''") & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7630) & 0 & LocalizedStrings.GetString(7597)
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7645) & txt_posicionpantalla_menu.Text & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7645) & Replace(txt_posicionpantalla_menu.Text, "'", "''") & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(16187) & Val_preciomenufast & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7673) & _levelLimit & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7702) & _familyColorTag & LocalizedStrings.GetString(7597)
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7715) & IIf(txt_descripcionnumerica_menu.Text.Length = 0, 0, txt_descripcionnumerica_menu.Text) & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7715) & IIf(txt_descripcionnumerica_menu.Text.Length = 0, 0, Replace(txt_descripcionnumerica_menu.Text, "'", "''")) & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7742) & _estadoActivo & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7753) & Val_impuestomenufast & LocalizedStrings.GetString(7597)
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7772) & IIf(txtCoste.Text.Length < 1, LocalizedStrings.GetString(4364), txtCoste.Text) & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7772) & IIf(txtCoste.Text.Length < 1, LocalizedStrings.GetString(4364), Replace(txtCoste.Text, "'", "''")) & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7785) & 1 & LocalizedStrings.GetString(7597)
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7804) & IIf(txtNumProd1.Text.Length < 1, LocalizedStrings.GetString(4364), txtNumProd1.Text) & LocalizedStrings.GetString(7597)
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7835) & IIf(txtNumProd2.Text.Length < 1, LocalizedStrings.GetString(4364), txtNumProd2.Text) & LocalizedStrings.GetString(7597)
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7866) & IIf(txtNumProd3.Text.Length < 1, LocalizedStrings.GetString(4364), txtNumProd3.Text) & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7804) & IIf(txtNumProd1.Text.Length < 1, LocalizedStrings.GetString(4364), Replace(txtNumProd1.Text, "'", "''")) & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7835) & IIf(txtNumProd2.Text.Length < 1, LocalizedStrings.GetString(4364), Replace(txtNumProd2.Text, "'", "''")) & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7866) & IIf(txtNumProd3.Text.Length < 1, LocalizedStrings.GetString(4364), Replace(txtNumProd3.Text, "'", "''")) & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7891) & IIf(chbasexmenu.Checked, False, True) & LocalizedStrings.GetString(7597)
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(20198) & IIf(txtNivel1.Text.Length < 1, LocalizedStrings.GetString(20050), txtNivel1.Text) & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(20198) & IIf(txtNivel1.Text.Length < 1, LocalizedStrings.GetString(20050), Replace(txtNivel1.Text, "'", "''")) & LocalizedStrings.GetString(7597)
 
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(20225) & IIf(txtNivel2.Text.Length < 1, LocalizedStrings.GetString(20100), txtNivel2.Text) & LocalizedStrings.GetString(7597)
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(20252) & IIf(txtNivel3.Text.Length < 1, LocalizedStrings.GetString(20152), txtNivel3.Text) & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(20225) & IIf(txtNivel2.Text.Length < 1, LocalizedStrings.GetString(20100), Replace(txtNivel2.Text, "'", "''")) & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(20252) & IIf(txtNivel3.Text.Length < 1, LocalizedStrings.GetString(20152), Replace(txtNivel3.Text, "'", "''")) & LocalizedStrings.GetString(7597)
 
                 'zona: INSERT en el caso de la nueva. Pero en la modificacion utiliza UPDATE
                 If List_zonas.SelectedValue > 0 Then
@@ -78,8 +79,8 @@ Partial Public Class frmMenuFast
             If (comprobarSiExiste() = False) Then
 
 
-                Val_impuestomenufast = IIf(txt_impuesto.Text.Length < 1, LocalizedStrings.GetString(4364), txt_impuesto.Text)
-                Val_preciomenufast = IIf(txt_pvp.Text.Length < 1, LocalizedStrings.GetString(4364), txt_pvp.Text)
+                Val_impuestomenufast = IIf(txt_impuesto.Text.Length < 1, LocalizedStrings.GetString(4364), Replace(txt_impuesto.Text, "'", "''"))
+                Val_preciomenufast = IIf(txt_pvp.Text.Length < 1, LocalizedStrings.GetString(4364), Replace(txt_pvp.Text, "'", "''"))
                 _estadoActivo = True
                 _auxText = ""
 
@@ -102,29 +103,29 @@ Partial Public Class frmMenuFast
                     _levelLimit = -1
                 End If
 
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7600) & txt_nombre_menu.Text & LocalizedStrings.GetString(7597)
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7615) & _auxText & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7600) & Replace(txt_nombre_menu.Text, "'", "''") & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7615) & Replace(_auxText, "'", "''") & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7630) & 0 & LocalizedStrings.GetString(7597)
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7645) & txt_posicionpantalla_menu.Text & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7645) & Replace(txt_posicionpantalla_menu.Text, "'", "''") & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(16187) & Val_preciomenufast & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7673) & _levelLimit & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7702) & _familyColorTag & LocalizedStrings.GetString(7597)
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7715) & IIf(txt_descripcionnumerica_menu.Text.Length = 0, 0, txt_descripcionnumerica_menu.Text) & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7715) & IIf(txt_descripcionnumerica_menu.Text.Length = 0, 0, Replace(txt_descripcionnumerica_menu.Text, "'", "''")) & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7742) & _estadoActivo & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7753) & Val_impuestomenufast & LocalizedStrings.GetString(7597)
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7772) & IIf(txtCoste.Text.Length < 1, LocalizedStrings.GetString(4364), txtCoste.Text) & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7772) & IIf(txtCoste.Text.Length < 1, LocalizedStrings.GetString(4364), Replace(txtCoste.Text, "'", "''")) & LocalizedStrings.GetString(7597)
 
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7785) & 1 & LocalizedStrings.GetString(7597)
 
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7804) & IIf(txtNumProd1.Text.Length < 1, LocalizedStrings.GetString(4364), txtNumProd1.Text) & LocalizedStrings.GetString(7597)
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7835) & IIf(txtNumProd2.Text.Length < 1, LocalizedStrings.GetString(4364), txtNumProd2.Text) & LocalizedStrings.GetString(7597)
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7866) & IIf(txtNumProd3.Text.Length < 1, LocalizedStrings.GetString(4364), txtNumProd3.Text) & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7804) & IIf(txtNumProd1.Text.Length < 1, LocalizedStrings.GetString(4364), Replace(txtNumProd1.Text, "'", "''")) & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7835) & IIf(txtNumProd2.Text.Length < 1, LocalizedStrings.GetString(4364), Replace(txtNumProd2.Text, "'", "''")) & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7866) & IIf(txtNumProd3.Text.Length < 1, LocalizedStrings.GetString(4364), Replace(txtNumProd3.Text, "'", "''")) & LocalizedStrings.GetString(7597)
 
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7891) & IIf(chbasexmenu.Checked, False, True) & LocalizedStrings.GetString(7597)
 
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(20198) & IIf(txtNivel1.Text.Length < 1, LocalizedStrings.GetString(20050), txtNivel1.Text) & LocalizedStrings.GetString(7597)
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(20225) & IIf(txtNivel2.Text.Length < 1, LocalizedStrings.GetString(20100), txtNivel2.Text) & LocalizedStrings.GetString(7597)
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(20252) & IIf(txtNivel3.Text.Length < 1, LocalizedStrings.GetString(20152), txtNivel3.Text) & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(20198) & IIf(txtNivel1.Text.Length < 1, LocalizedStrings.GetString(20050), Replace(txtNivel1.Text, "'", "''")) & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(20225) & IIf(txtNivel2.Text.Length < 1, LocalizedStrings.GetString(20100), Replace(txtNivel2.Text, "'", "''")) & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(20252) & IIf(txtNivel3.Text.Length < 1, LocalizedStrings.GetString(20152), Replace(txtNivel3.Text, "'", "''")) & LocalizedStrings.GetString(7597)
 
 
                 'zona

@@ -116,11 +116,12 @@ Partial Public Class frmMenuFast
             _activeTextBox.SelectionStart = _activeTextBox.Text.Length
 
             Dim b As Button = tecla
+            ' A one-character tag is the character typed; the named keys BORRAR and BARRA_ESPA are backspace and space.
             If (b.Tag.Length > 1) Then
-                If (b.Tag = False) Then
+                If (b.Tag = "BORRAR") Then
                     tecl = 8
                 Else
-                    If (b.Tag = False) Then tecl = 32
+                    If (b.Tag = "BARRA_ESPA") Then tecl = 32
                 End If
             Else
                 obj = b.Tag
