@@ -160,7 +160,8 @@ Partial Public Class frmGenerica
 
             ocultoGenerica = reader.Item(LocalizedStrings.ObtenerMensaje(5967))
 
-            ' Hidden families fill no fields and do not load their products.
+            ' Hidden families fill no fields: the boxes are cleared and their own products listed,
+            ' so the screen never keeps another family's data under this code.
             If ocultoGenerica = False Then
                 lb_tipofamilia.Text = LocalizedStrings.ObtenerMensaje(5976)
                 ' This is stored in the shared message so the next screen load and family change
@@ -216,6 +217,9 @@ Partial Public Class frmGenerica
                 End If
 
                 ' The product list is reloaded only after the family's fields are filled.
+                cargarproductos()
+            Else
+                limpiarcajas()
                 cargarproductos()
             End If
         End While

@@ -161,9 +161,9 @@ Partial Public Class frmGenerica
 
     Private Function DescriptionExists()
         Dim existe As Boolean = False
-        ' A non-numeric code is reported as not existing, so only numeric codes are checked
-        ' against generic families (GENERICA = -1).
-        If Not IsNumeric(txt_descripcionnumerica.Text) Then Return existe
+        ' A non-numeric code is reported as existing, so the caller rejects it; only numeric
+        ' codes are checked against generic families (GENERICA = -1).
+        If Not IsNumeric(txt_descripcionnumerica.Text) Then Return True
         Dim sql As String = "select * from BUSQUEDAFAMILIAS where GENERICA=-1 and NUMERICO= " & txt_descripcionnumerica.Text
         Dim dr As DataTableReader = _connectionHelper.ConsultaBD_DataTableReader(sql)
         If dr.Read = True Then
@@ -226,7 +226,7 @@ Partial Public Class frmGenerica
 
             sql = "codigo = '" & _lastKey & "', "
             sql = sql & "descripcion = '" & txt_nombrefamilia.Text.Replace("'", "''") & "', "
-            sql = sql & "imagen = '" & _secondaryText & "', "
+            sql = sql & "imagen = '" & _secondaryText.Replace("'", "''") & "', "
             sql = sql & "precio = '" & False & "', "
             sql = sql & "posicion = '" & txt_posicionpantalla.Text.Replace("'", "''") & "', "
             sql = sql & "tarifa = '" & tarifa & "', "
@@ -269,7 +269,7 @@ Partial Public Class frmGenerica
 
 
                 sql = sql & "descripcion = '" & Me.txt_nombrefamilia.Text.Replace("'", "''") & "', "
-                sql = sql & "imagen = '" & _secondaryText & "', "
+                sql = sql & "imagen = '" & _secondaryText.Replace("'", "''") & "', "
                 sql = sql & "precio = '" & False & "', "
                 sql = sql & "posicion = '" & txt_posicionpantalla.Text.Replace("'", "''") & "', "
                 sql = sql & "mostrarcaja = '" & _initialLevel & "', "

@@ -92,9 +92,9 @@ Partial Public Class frmGenerica
     ''' True when the family already has this product at this level. It also shows the error
     ''' message, so callers do not repeat it.
     ''' </summary>
-    Public Function existeProducto(codFamilia As Long, codProducto As Long, nivel As Long) As Boolean
+    Public Function existeProducto(codFamilia As Long, codProducto As String, nivel As Long) As Boolean
         Dim encontrado As Boolean = False
-        Dim sql As String = "select * from productos_familia_restaurante where ID_ITEM=" & codFamilia & " and producto_bar_codigo_barras=" & codProducto & " and nivel=" & nivel
+        Dim sql As String = "select * from productos_familia_restaurante where ID_ITEM=" & codFamilia & " and producto_bar_codigo_barras='" & codProducto.Replace("'", "''") & "' and nivel=" & nivel
         Dim dt As DataTableReader = _connectionHelper.ConsultaBD_DataTableReader(sql)
 
         If dt.Read Then

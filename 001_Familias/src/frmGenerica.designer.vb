@@ -948,7 +948,7 @@ Partial Class frmGenerica
         Me.KeyDigit0.Name = "bt_0"
         Me.KeyDigit0.Size = New System.Drawing.Size(60, 119)
         Me.KeyDigit0.TabIndex = 272
-        Me.KeyDigit0.Tag = "-"
+        Me.KeyDigit0.Tag = "0"
         Me.KeyDigit0.UseVisualStyleBackColor = True
         'Button33
         Me.Button33.FlatStyle = System.Windows.Forms.FlatStyle.Flat
