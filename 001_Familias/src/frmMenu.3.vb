@@ -102,17 +102,17 @@ Partial Public Class frmMenu
 
         ' The previous type text stays on screen unless the row read below is a comanda family.
         lb_tipofamilia_1.Text = _familyTypeText
-        _familyCode = codFamilia
 
         Dim bool_mostrarencaja As Boolean
         Dim consulta_SQL As String = "SELECT * FROM Familias WHERE [Cod_Familia]=" & codFamilia
         Dim reader As DataTableReader = _connectionHelper.ConsultaBD_DataTableReader(consulta_SQL)
 
-        ' Only a family with esComanda set fills the form and product lists. Any other family
-        ' leaves the previous values visible.
+        ' Only a family with esComanda set fills the form and product lists and becomes
+        ' _familyCode. Any other family leaves the previous values, and their code, in use.
         While reader.Read()
             Dim es_comanda As Boolean = CBool(reader("esComanda"))
             If es_comanda Then
+                _familyCode = codFamilia
                 lb_tipofamilia_1.Text = "FAMILIA COMANDERO"
                 _familyTypeText = lb_tipofamilia_1.Text
                 txt_nombre_menu.Text = reader("Nombre")
@@ -177,9 +177,9 @@ Partial Public Class frmMenu
         Dim listaObjetos As New List(Of Object)
         PanelTactilprimerplato_1.Visible = True
 
-        ' The rows are filtered by _familyCode, not by the parameter. MostrarDatosFamilia sets
-        ' _familyCode before it calls this method.
-        Dim consulta_SQL As String = "SELECT * FROM MenuProductos WHERE ID_Familia=" & _familyCode
+        ' The rows are the first course (Nop 1) of _familyCode, not of the parameter.
+        ' MostrarDatosFamilia sets _familyCode before it calls this method.
+        Dim consulta_SQL As String = "SELECT * FROM MenuProductos WHERE ID_Familia=" & _familyCode & " AND Nop=1"
         Dim reader As DataTableReader = _connectionHelper.ConsultaBD_DataTableReader(consulta_SQL)
 
         While reader.Read()
@@ -265,7 +265,7 @@ Partial Public Class frmMenu
     Sub cargarproductossegundo(codFamilia As Long)
         Dim listaObjetos As New List(Of Object)
 
-        Dim consulta_SQL As String = "SELECT * FROM MenuProductos WHERE ID_Familia=" & _familyCode
+        Dim consulta_SQL As String = "SELECT * FROM MenuProductos WHERE ID_Familia=" & _familyCode & " AND Nop=2"
         Dim reader As DataTableReader = _connectionHelper.ConsultaBD_DataTableReader(consulta_SQL)
 
         While reader.Read()

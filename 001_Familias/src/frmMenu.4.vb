@@ -17,9 +17,9 @@ Partial Public Class frmMenu
         Dim listaproductomenu As New List(Of Object)
 
         Dim sql As String
-        ' This lists every product whose codFamilias equals the given code; the code is joined
-        ' into the SQL as a number.
-        sql = "select *from productos where codFamilias=" & codFamilia
+        ' This lists the products assigned to the given menu as course 3 (menu and orden_menu, as
+        ' the removal below uses); the code is joined into the SQL as a number.
+        sql = "select *from productos where menu=" & codFamilia & " and orden_menu=3"
 
 
         Dim DTReadertercer As DataTableReader
@@ -183,6 +183,8 @@ Partial Public Class frmMenu
     REM============================================
 
     Dim _itemLimitChecker As UtilidadesNet.Utilidades1Net
+    ' True when the last onSaveClick saved the family; onAcceptClick adds products only then.
+    Dim _familySaved As Boolean
 
     'Variable para controlar el modo
     'navegación = "" , puede trabajar normalmente
@@ -294,8 +296,9 @@ Partial Public Class frmMenu
         End If
         'guardamos la familia actual
         onSaveClick(Me.bt_aceptar, Nothing)
+        If Not _familySaved Then Exit Sub
 
-        ' This runs after the save attempt and switches to the product-assignment layout.
+        ' This runs after a successful save and switches to the product-assignment layout.
         AñadirProductos()
         ' bt_anadir_primero is passed as sender so the handler acts as if the first-course button
         ' had been pressed.
@@ -445,7 +448,8 @@ Partial Public Class frmMenu
         End If
         ' Only after a successful save do we reload families, show the saved one and lock the
         ' fields again.
-        If guardarCambios() Then
+        _familySaved = guardarCambios()
+        If _familySaved Then
             CargarFamilias(True)
             ' lblCodFamilia.Tag must hold the family code here, or CType fails.
             MostrarDatosFamilia(CType(lblCodFamilia.Tag, Long))

@@ -228,9 +228,8 @@ Partial Public Class frmMenu
             Dim Codigo = grid_productos.Rows(fila).Cells.Item(0).Value.ToString
             Dim NombreProducto = grid_productos.Rows(fila).Cells.Item(1).Value.ToString
 
-            ' The duplicate check uses the family in the label tag, while the insert below uses
-            ' _familyCode.
-            If existeProducto(lblCodFamilia.Tag, Codigo, _courseNumber) = True Then
+            ' The duplicate check and the insert below both use _familyCode, the menu on screen.
+            If existeProducto(_familyCode, Codigo, _courseNumber) = True Then
 
             Else
 

@@ -1186,7 +1186,7 @@ Partial Class frmMenu
         Me.bt_anadir_postre.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.bt_anadir_postre.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.bt_anadir_postre.ForeColor = System.Drawing.Color.Black
-        Me.bt_anadir_postre.Image = Global.App.AppResources._1plato45x45
+        Me.bt_anadir_postre.Image = Global.App.AppResources._3plato45x45
         Me.bt_anadir_postre.Location = New System.Drawing.Point(487, 234)
         Me.bt_anadir_postre.Name = "bt_anadir_postre"
         Me.bt_anadir_postre.Size = New System.Drawing.Size(90, 66)
@@ -1222,7 +1222,7 @@ Partial Class frmMenu
         Me.bt_anadir_primero.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.bt_anadir_primero.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.bt_anadir_primero.ForeColor = System.Drawing.Color.Black
-        Me.bt_anadir_primero.Image = Global.App.AppResources._3plato45x45
+        Me.bt_anadir_primero.Image = Global.App.AppResources._1plato45x45
         Me.bt_anadir_primero.Location = New System.Drawing.Point(487, 32)
         Me.bt_anadir_primero.Name = "bt_anadir_primero"
         Me.bt_anadir_primero.Size = New System.Drawing.Size(90, 66)

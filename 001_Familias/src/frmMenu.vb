@@ -145,6 +145,7 @@ Partial Public Class frmMenu
 
                 If archivo.Length > 0 Then
                     Dim cadenaDeConexion As String = App.LocalizedStrings.GetString(534) & archivo
+                    Dim conexionAnterior As OleDb.OleDbConnection = _dbConnection
 
                     _dbConnection = New System.Data.OleDb.OleDbConnection(cadenaDeConexion)
 
@@ -153,7 +154,9 @@ Partial Public Class frmMenu
                         _dbConnection.Open()
 
                     Catch ex As Exception
-
+                        ' The previous connection stays in use, and the handler below shows the error.
+                        _dbConnection = conexionAnterior
+                        Throw
                     End Try
                 End If
             Catch ex As Exception
