@@ -329,7 +329,7 @@ Partial Public Class frmMenuFast
         Me.bt_anadir_postre.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.bt_anadir_postre.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.bt_anadir_postre.ForeColor = System.Drawing.Color.Black
-        Me.bt_anadir_postre.Image = Global.App.AppResources._1plato45x45
+        Me.bt_anadir_postre.Image = Global.App.AppResources._3plato45x45
         Me.bt_anadir_postre.Location = New System.Drawing.Point(474, 254)
         Me.bt_anadir_postre.Name = "bt_anadir_postre"
         Me.bt_anadir_postre.Size = New System.Drawing.Size(87, 89)
@@ -387,7 +387,7 @@ Partial Public Class frmMenuFast
         Me.bt_anadir_primero.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.bt_anadir_primero.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.bt_anadir_primero.ForeColor = System.Drawing.Color.Black
-        Me.bt_anadir_primero.Image = Global.App.AppResources._3plato45x45
+        Me.bt_anadir_primero.Image = Global.App.AppResources._1plato45x45
         Me.bt_anadir_primero.Location = New System.Drawing.Point(477, 30)
         Me.bt_anadir_primero.Name = "bt_anadir_primero"
         Me.bt_anadir_primero.Size = New System.Drawing.Size(84, 74)
