@@ -138,7 +138,11 @@ Partial Public Class frmGenerica
         Return boolError
     End Function
 
+    ' True when the last OnSaveClick saved the family; AceptarClick opens the product panel only then.
+    Dim _familySaved As Boolean
+
     Private Sub OnSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_aceptar.Click
+        _familySaved = False
         If _defaultCaption = CREAR Then
             ' The duplicate check runs only when creating and only when a code was typed; an empty
             ' code is saved as 0.
@@ -151,7 +155,8 @@ Partial Public Class frmGenerica
         End If
         ' guardarCambios stays False when validation fails or the caption is neither CREAR nor
         ' MODIFICAR, so the form then stays in edit mode.
-        If guardarCambios() Then
+        _familySaved = guardarCambios()
+        If _familySaved Then
             CargarFamilias(True)
             MostrarDatosFamilia(lblCodFamilia.Tag)
             ModoNavegacion()

@@ -461,10 +461,10 @@ Partial Public Class frmGenerica
 
     Private Sub AceptarClick(sender As Object, e As EventArgs) Handles btnAñadir.Click
         ' The family is saved before the product panel opens, so lblCodFamilia.Tag holds its code
-        ' when products are attached.
+        ' when products are attached; a refused save opens no panel.
         If ValidateFamilyForm() = False Then
             OnSaveClick(bt_aceptar, Nothing)
-            AñadirProductos()
+            If _familySaved Then AñadirProductos()
         End If
 
     End Sub
