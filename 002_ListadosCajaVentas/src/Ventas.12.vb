@@ -31,17 +31,19 @@ Partial Public Class Ventas
         Dim fMes As String = Month(hasta)
         Dim fDia As String = hasta.Day
 
+        ' The booking's date as yyyymmdd, so a range across months or years compares as one number.
+        Dim enFechas As String = "(Year([Fecha]) * 10000 + month([Fecha]) * 100 + day([Fecha])) between " &
+                (iAno * 10000 + iMes * 100 + iDia) & " and " & (fAno * 10000 + fMes * 100 + fDia)
+
         sql = "SELECT distinct(telefono) " &
                 " From reservas " &
-                " WHERE (Year([Fecha]) * 10000 + month([Fecha]) * 100 + day([Fecha])) between " &
-                (iAno * 10000 + iMes * 100 + iDia) & " and " & (fAno * 10000 + fMes * 100 + fDia)
+                " WHERE " & enFechas
 
         dr = bd_anterior.ConsultaBD_DataTableReader(sql)
         While dr.Read
             ' Only the bookings of this phone within the range are listed. Quotes are doubled so
             ' the phone can sit inside the SQL literal.
-            dr2 = bd_anterior.ConsultaBD_DataTableReader("Select * from reservas where telefono = '" & Replace(dr.Item("telefono") & "", "'", "''") & "'" &
-                " and (Year([Fecha]) * 10000 + month([Fecha]) * 100 + day([Fecha])) between " & (iAno * 10000 + iMes * 100 + iDia) & " and " & (fAno * 10000 + fMes * 100 + fDia))
+            dr2 = bd_anterior.ConsultaBD_DataTableReader("Select * from reservas where telefono = '" & Replace(dr.Item("telefono") & "", "'", "''") & "' and " & enFechas)
             While dr2.Read
                 Dim dRow As DataRow = dttabla.NewRow
                 dRow.Item("texto21") = Format(dr2.Item("fecha"), "dd/MM/yyyy")
