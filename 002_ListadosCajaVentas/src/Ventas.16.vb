@@ -95,6 +95,10 @@ Partial Public Class Ventas
             drInformes("Numerico3") = buscador("impuestodet")
             ' Gross line amount. For example, 12.10 + recargo 1 - descuento 0.50 = 12.60.
             drInformes("doble1") = buscador("preciodet") + buscador("recargodet") - buscador("descuentodet")
+            ivaTotal = ivaTotal + buscador("impuestodet")
+            dto = dto + buscador("descuentodet")
+            recargo = recargo + buscador("recargodet")
+            baseImpoñible = baseImpoñible + buscador("preciodet") - buscador("impuestodet") - buscador("recargodet") - buscador("descuentodet")
 
             ' Cost is added up over every line read, boletas included. It needs one lookup per
             ' line, so long ranges mean many queries.
@@ -154,6 +158,10 @@ Partial Public Class Ventas
                 End If
                 drInformes("Numerico3") = buscador("impuestodet")
                 drInformes("doble1") = buscador("preciodet") + buscador("recargodet") - buscador("descuentodet")
+                ivaTotal = ivaTotal + buscador("impuestodet")
+                dto = dto + buscador("descuentodet")
+                recargo = recargo + buscador("recargodet")
+                baseImpoñible = baseImpoñible + buscador("preciodet") - buscador("impuestodet") - buscador("recargodet") - buscador("descuentodet")
 
                 CosteVtas = CosteVtas + (obtenerCosteProdxCodigo(bd_anterior, buscador("codigo")) * buscador("unidades"))
 
@@ -183,6 +191,7 @@ Partial Public Class Ventas
         End If
         buscador.Close()
 
+        ' Each base has its surcharge and discount taken off; both are added back here.
         baseImpoñible = baseImpoñible + recargo + dto
 
         'Actualizacion final del informe
@@ -289,6 +298,10 @@ Partial Public Class Ventas
             drInformes("Numerico4") = buscador("descuento")
             drInformes("Numerico3") = buscador("impuesto")
             drInformes("doble1") = buscador("total") + buscador("recargo") - buscador("descuento")
+            ivaTotal = ivaTotal + buscador("impuesto")
+            dto = dto + buscador("descuento")
+            recargo = recargo + buscador("recargo")
+            baseImpoñible = baseImpoñible + buscador("total") - buscador("impuesto") - buscador("recargo") - buscador("descuento")
 
             dtInformes.Rows.Add(drInformes)
 
@@ -338,6 +351,10 @@ Partial Public Class Ventas
                 drInformes("Numerico4") = buscador("descuento")
                 drInformes("Numerico3") = buscador("impuesto")
                 drInformes("doble1") = buscador("total") + buscador("recargo") - buscador("descuento")
+                ivaTotal = ivaTotal + buscador("impuesto")
+                dto = dto + buscador("descuento")
+                recargo = recargo + buscador("recargo")
+                baseImpoñible = baseImpoñible + buscador("total") - buscador("impuesto") - buscador("recargo") - buscador("descuento")
 
                 dtInformes.Rows.Add(drInformes)
 
@@ -359,6 +376,7 @@ Partial Public Class Ventas
         End If
         buscador.Close()
 
+        ' Each base has its surcharge and discount taken off; both are added back here.
         baseImpoñible = baseImpoñible + recargo + dto
 
         'Actualizacion final del informe

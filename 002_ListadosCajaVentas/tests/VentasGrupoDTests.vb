@@ -79,6 +79,7 @@ Public Class VentasGrupoDTests
         Assert.Equal({"Ana", "Cafe", "Tarjeta"}, {filas(0)("texto2"), filas(0)("texto3"), filas(0)("texto4")})
         Assert.Equal({10.0, 2.5, 2.5, 13.0}, {filas(0)("numerico2"), filas(0)("numerico8"), filas(0)("numerico3"), filas(0)("doble1")})
         Assert.Equal({8.0, 4.5}, {filas(0)("numerico9"), filas(0)("numerico16")})
+        Assert.Equal({10.0, 2.5, 0.5}, {filas(0)("numerico13"), filas(0)("numerico14"), filas(0)("numerico18")})
         Assert.Equal(Dia, filas(0)("fecha3"))
     End Sub
 
@@ -99,6 +100,8 @@ Public Class VentasGrupoDTests
         Assert.Equal({"Cliente Generico", ""}, {filas(1)("texto2"), filas(1)("texto30")})
         For Each fila As DataRow In filas
             Assert.Equal({2.0, 4.5}, {fila("numerico17"), fila("numerico16")})
+            ' Bases 85 and 10 with the surcharge 5 and discount 10 added back, tax 21, discount 10.
+            Assert.Equal({110.0, 21.0, 10.0}, {fila("numerico13"), fila("numerico14"), fila("numerico18")})
             Assert.Equal(Dia, fila("fecha3"))
         Next
     End Sub
