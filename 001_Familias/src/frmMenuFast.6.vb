@@ -24,7 +24,7 @@ Partial Public Class frmMenuFast
                 If App.ConnectionChecks.EsNegocioDefinido(_conexion) AndAlso App.ConnectionChecks.EsRestaurante(_conexion) Then
                     Dim conex = New FacturacionElectronicaPV.ConexionNet(_conexion._conexion)
                     If FuncionesComunes.ComprobarImpuesto(conex, CDbl(txt_impuesto.Text), False) = False Then
-                        Dim result = MsgBox(My_Resources.Resources.ImpuestoIncorrecto + txt_impuesto.Text + My_Resources.Resources.ImpuestoIncorrectoFactura, MsgBoxStyle.Information, My_Resources.Resources.Avis)
+                        Dim result = MsgBox(My.Resources.ImpuestoIncorrecto + txt_impuesto.Text + My.Resources.ImpuestoIncorrectoFactura, MsgBoxStyle.Information, My.Resources.Avis)
                         txt_impuesto.Focus()
                         Return True
                     End If
@@ -40,12 +40,12 @@ Partial Public Class frmMenuFast
                 If txt_posicionpantalla_menu.Text.Length > 0 Then
                     If txt_descripcionnumerica_menu.Text.Length > 0 Then
                     Else
-                        MsgBox(My_Resources.Resources.Camposobl, MsgBoxStyle.Information, My_Resources.Resources.Avis)
+                        MsgBox(My.Resources.Camposobl, MsgBoxStyle.Information, My.Resources.Avis)
                         txt_descripcionnumerica_menu.Focus()
                         validar = True
                     End If
                 Else
-                    MsgBox(My_Resources.Resources.Pospantinc, MsgBoxStyle.Information, My_Resources.Resources.Avis)
+                    MsgBox(My.Resources.Pospantinc, MsgBoxStyle.Information, My.Resources.Avis)
                     validar = True
                     txt_posicionpantalla_menu.Focus()
                 End If
@@ -53,7 +53,7 @@ Partial Public Class frmMenuFast
                 _levelLimit = 1
             End If
         Else
-            Dim result = MsgBox(My_Resources.Resources.CampoNulo, MsgBoxStyle.Information, My_Resources.Resources.Avis)
+            Dim result = MsgBox(My.Resources.CampoNulo, MsgBoxStyle.Information, My.Resources.Avis)
             validar = True
             txt_nombre_menu.Focus()
         End If
@@ -240,7 +240,7 @@ Partial Public Class frmMenuFast
         Dim Path As String
         Dim opFDialog As New OpenFileDialog
 
-        opFDialog.Title = My_Resources.Resources.CargaImagen
+        opFDialog.Title = My.Resources.CargaImagen
         opFDialog.InitialDirectory = Application.StartupPath & "\Menu"
         opFDialog.Filter = "JPEG (*.jpeg;*.Jpg)|*.jpeg;*.Jpg|Bitmap (*.Bmp)|*.Bmp|XP Icons(*.ico)|*.ico|GIF (*.Gif)|*.gif |PNG (*.Png)|*.png"
         opFDialog.FilterIndex = 1
@@ -259,7 +259,7 @@ Partial Public Class frmMenuFast
                         Dim image2 = New Bitmap(image, btnNuevaFamilia.Width, btnNuevaFamilia.Height)
                         btnNuevaFamilia.Image = image2
                     Else
-                        Dim result = MsgBox(My_Resources.Resources.TamanoImagen, MsgBoxStyle.Information, My_Resources.Resources.Aviso)
+                        Dim result = MsgBox(My.Resources.TamanoImagen, MsgBoxStyle.Information, My.Resources.Aviso)
                     End If
                 End If
             End If
@@ -322,13 +322,13 @@ Partial Public Class frmMenuFast
 
         ' Menu 1 can never be deleted.
         If lblCodFamilia.Tag = 1 Then
-            Dim result = MsgBox(My_Resources.Resources.Noborrarprima, MsgBoxStyle.OkOnly, Nothing)
+            Dim result = MsgBox(My.Resources.Noborrarprima, MsgBoxStyle.OkOnly, Nothing)
         Else
-            resp_borrar_famil = MsgBox(My_Resources.Resources.EstasSeguroDeBorrarFamilia + _familiaNombre + My_Resources.Resources.QuesteTieneProductos, MsgBoxStyle.OkCancel, Nothing)
+            resp_borrar_famil = MsgBox(My.Resources.EstasSeguroDeBorrarFamilia + _familiaNombre + My.Resources.QuesteTieneProductos, MsgBoxStyle.OkCancel, Nothing)
             ' 1 is the value MsgBox returns for OK. Cancel leaves the menu and its products
             ' untouched.
             If resp_borrar_famil = 1 Then
-                Dim result = MsgBox(My_Resources.Resources.ElArticulo + _familiaNombre + My_Resources.Resources.Eliminadocorrec, MsgBoxStyle.OkOnly, Nothing)
+                Dim result = MsgBox(My.Resources.ElArticulo + _familiaNombre + My.Resources.Eliminadocorrec, MsgBoxStyle.OkOnly, Nothing)
                 ' The menu row is removed first, then every product assigned to it.
                 _conexion.Delete_BD_Local("Familias", "", False, "WHERE Familia ='" & lblCodFamilia.Tag & "'")
                 _conexion.Delete_BD_Local("ArticulosWeb", "", False, "WHERE nFamilia ='" & lblCodFamilia.Tag & "'")

@@ -230,7 +230,7 @@ Partial Public Class frmMenuFast
     ''' </summary>
     Function comprobarSiExiste() As Boolean
         If txt_descripcionnumerica_menu.Text.Length > 0 AndAlso existeNombreProducto() Then
-            MsgBox("Ya existe un artículo con la descripción numérica " & txt_descripcionnumerica_menu.Text, MsgBoxStyle.Information, My_Resources.Resources.Avis)
+            MsgBox("Ya existe un artículo con la descripción numérica " & txt_descripcionnumerica_menu.Text, MsgBoxStyle.Information, My.Resources.Avis)
             Return True
         End If
         Return False
