@@ -44,7 +44,7 @@ Partial Public Class frmMenu
         _connectionHelper = New ConexionNet(_dbConnection)
         Dim aplicacion As String
         aplicacion = System.Windows.Forms.Application.StartupPath
-        _itemLimitChecker = New Utilidades1Net(_connectionHelper, _avisoTitle, _avisoSubtitle, _databaseName, aplicacion)
+        _itemLimitChecker = New Utilidades1Net(_connectionHelper, _disco, _procesador, _databaseName, aplicacion)
 
         Lb_familiaseleccionada_menu.Text = ""
         PantallaInicial()

@@ -204,7 +204,7 @@ Partial Public Class frmMenu
             ModoCambios()
         Else
 
-            Dim formAviso As New Avisos.frmAvisoLimite(_dbConnection, _avisoTitle, _avisoSubtitle, _resizer, _avisoFooter, "familias")
+            Dim formAviso As New Avisos.frmAvisoLimite(_dbConnection, _disco, _procesador, _resizer, _idiomaTrad, "familias")
             formAviso.ShowDialog()
         End If
 

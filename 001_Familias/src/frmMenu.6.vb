@@ -160,7 +160,7 @@ Partial Public Class frmMenu
         Dim tipo_licencia As String = _itemLimitChecker.ObtenerTipoLic()
         ' An expired licence shows the expiry notice and nothing is deleted.
         If tipo_licencia = "CADUCADO" Then
-            Dim Avisos = New Avisos.frmModCaducado(_dbConnection, _avisoTitle, _avisoSubtitle, _resizer, _avisoFooter)
+            Dim Avisos = New Avisos.frmModCaducado(_dbConnection, _disco, _procesador, _resizer, _idiomaTrad)
             Dim DIA = Avisos.ShowDialog
         Else
             Dim sNombre As String = ""
@@ -249,7 +249,7 @@ Partial Public Class frmMenu
 
     Private Sub OnLicenseCheckLoad(sender As Object, e As EventArgs) Handles Me.Shown
         If Not IsLicenseValid() Then
-            Dim Avisos = New Avisos.frmModCaducado(_dbConnection, _avisoTitle, _avisoSubtitle, _resizer, _avisoFooter)
+            Dim Avisos = New Avisos.frmModCaducado(_dbConnection, _disco, _procesador, _resizer, _idiomaTrad)
             Dim DIA = Avisos.ShowDialog
             ' The shared instance is cleared before closing, so a closed form is not handed out
             ' again.

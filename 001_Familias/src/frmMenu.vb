@@ -8,13 +8,13 @@ Partial Public Class frmMenu
 
         _dbConnection = conexion
         _connectionHelper = New UtilidadesNet.ConexionNet(_dbConnection)
-        _avisoTitle = disco
-        _avisoSubtitle = proc
+        _disco = disco
+        _procesador = proc
 
         ' The colorizer key joins the assembly name and this form's full type name.
-        _colorizer = New UtilidadesNet.ColorearNet(_dbConnection, _avisoTitle, _avisoSubtitle, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & App.LocalizedStrings.GetString(4614) & Me.GetType.ToString)
-        _resizer = New UtilidadesNet.RedimensionarNet(_dbConnection, _avisoTitle, _avisoSubtitle)
-        _avisoFooter = idiomaTrad
+        _colorizer = New UtilidadesNet.ColorearNet(_dbConnection, _disco, _procesador, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & App.LocalizedStrings.GetString(4614) & Me.GetType.ToString)
+        _resizer = New UtilidadesNet.RedimensionarNet(_dbConnection, _disco, _procesador)
+        _idiomaTrad = idiomaTrad
         _diskProcessorKey = disco & proc
         AbroConexionInformes()
         _databaseName = obtenerNombreBD()
@@ -30,13 +30,13 @@ Partial Public Class frmMenu
 
         ' The disk and processor keys must be read first, because the resizer and colorizer below
         ' are built with them.
-        ObtenerDisco_Procesador(_avisoTitle, _avisoSubtitle)
+        ObtenerDisco_Procesador(_disco, _procesador)
         _connectionHelper = UtilidadesNet.ConexionNet.AbrirConexion
         _dbConnection = _connectionHelper._conexion
-        _resizer = New UtilidadesNet.RedimensionarNet(_dbConnection, _avisoTitle, _avisoSubtitle)
-        _colorizer = New UtilidadesNet.ColorearNet(_dbConnection, _avisoTitle, _avisoSubtitle, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & App.LocalizedStrings.GetString(4614) & Me.GetType.ToString)
+        _resizer = New UtilidadesNet.RedimensionarNet(_dbConnection, _disco, _procesador)
+        _colorizer = New UtilidadesNet.ColorearNet(_dbConnection, _disco, _procesador, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & App.LocalizedStrings.GetString(4614) & Me.GetType.ToString)
 
-        _diskProcessorKey = _avisoTitle & _avisoSubtitle
+        _diskProcessorKey = _disco & _procesador
         AbroConexionInformes()
         _databaseName = obtenerNombreBD()
         lanzarPrincipal()
@@ -104,7 +104,7 @@ Partial Public Class frmMenu
     Private Sub ApplyTranslation()
 
         ' The form is translated only when the language differs from the one in string 513.
-        If _avisoFooter <> App.LocalizedStrings.GetString(513) Then
+        If _idiomaTrad <> App.LocalizedStrings.GetString(513) Then
 
             _translator = New UtilidadesNet.IdiomasNet()
             _translator.TraducirFormulario(_dbConnection, Me)
@@ -249,13 +249,13 @@ Partial Public Class frmMenu
     Private _dbConnection As OleDb.OleDbConnection
     Private _reportConnection As OleDb.OleDbConnection
     Private _colorizer As UtilidadesNet.ColorearNet
-    Private _avisoTitle As String
-    Private _avisoSubtitle As String
+    Private _disco As String
+    Private _procesador As String
     Private _resizer As UtilidadesNet.RedimensionarNet
     Private _formWidth As Double
     Private _formHeight As Double
     Private _textColor As Color
-    Private _avisoFooter As String
+    Private _idiomaTrad As String
     Private _translator As UtilidadesNet.IdiomasNet
     Private _diskProcessorKey As String
     Private _databaseName As String
