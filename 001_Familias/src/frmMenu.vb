@@ -189,20 +189,20 @@ Partial Public Class frmMenu
         procesador = ""
         Dim strConnect As String
         strConnect = App.LocalizedStrings.GetString(534) & Application.StartupPath & App.LocalizedStrings.GetString(627)
-        Dim ADM_connect As New OleDb.OleDbConnection(strConnect)
+        Dim conexionBD As New OleDb.OleDbConnection(strConnect)
         ' If the database cannot be opened, the exception leaves this method and the constructor
         ' that called it.
-        ADM_connect.Open()
+        conexionBD.Open()
 
-        Dim conexion As New UtilidadesNet.ConexionNet(ADM_connect)
+        Dim conexion As New UtilidadesNet.ConexionNet(conexionBD)
 
-        Dim DaviReader As DataTableReader = conexion.ConsultaBD_DataTableReader(App.LocalizedStrings.GetString(969))
+        Dim reader As DataTableReader = conexion.ConsultaBD_DataTableReader(App.LocalizedStrings.GetString(969))
         ' Only the first row is used.
-        If DaviReader.Read Then
-            disco = DaviReader(App.LocalizedStrings.GetString(1030))
-            procesador = DaviReader(App.LocalizedStrings.GetString(1041))
+        If reader.Read Then
+            disco = reader(App.LocalizedStrings.GetString(1030))
+            procesador = reader(App.LocalizedStrings.GetString(1041))
         End If
-        ADM_connect.Close()
+        conexionBD.Close()
 
     End Sub
 
