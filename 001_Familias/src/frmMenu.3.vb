@@ -155,8 +155,8 @@ Partial Public Class frmMenu
                         End If
                         ' The file name is kept in the Tag even when the file is missing, so the
                         ' reference is not lost.
-                        _currentReportName = reader("Imagen")
-                        picimagenfamiliamenu.Tag = _currentReportName
+                        _nombreImagen = reader("Imagen")
+                        picimagenfamiliamenu.Tag = _nombreImagen
                     End If
                 Else
                     picimagenfamiliamenu.Image = Nothing

@@ -39,17 +39,17 @@ Partial Public Class frmMenu
                 _activeFlag = True
                 ' These are cleared so that a family saved without a picture stores an empty image
                 ' name.
-                _currentReportPath = ""
-                _currentReportName = ""
+                _rutaImagen = ""
+                _nombreImagen = ""
                 If Me.picimagenfamiliamenu.Tag <> "" Then 'si hemos escogido alguna imagen
                     ' If the picture copy fails, the error is ignored and the file name is still
                     ' saved.
                     On Error Resume Next
-                    _currentReportPath = Me.picimagenfamiliamenu.Tag
-                    _currentReportName = Path.GetFileName(_currentReportPath)
+                    _rutaImagen = Me.picimagenfamiliamenu.Tag
+                    _nombreImagen = Path.GetFileName(_rutaImagen)
                     ' The picture is copied into the imagenes folder under the application, and
                     ' only its file name goes into the row.
-                    FileCopy(_currentReportPath, Application.StartupPath & "\imagenes\" & _currentReportName)
+                    FileCopy(_rutaImagen, Application.StartupPath & "\imagenes\" & _nombreImagen)
                     On Error GoTo 0
                 End If
                 ' The id is taken before the row is built. The same value is written to the label
@@ -58,7 +58,7 @@ Partial Public Class frmMenu
                 _insert = "id='" & _familyCode & "',"
                 ' Single quotes are doubled so the text stays inside the quoted value.
                 _insert = _insert & "Nombre='" & Replace(txt_nombre_menu.Text, "'", "''") & "',"
-                _insert = _insert & "Img_producto='" & Replace(_currentReportName, "'", "''") & "',"
+                _insert = _insert & "Img_producto='" & Replace(_nombreImagen, "'", "''") & "',"
                 _insert = _insert & "Cod_Tecla='" & 0 & "',"
                 _insert = _insert & "Nivel='" & Replace(txt_posicionpantalla_menu.Text, "'", "''") & "',"
                 _insert = _insert & "pvp='" & Replace(_pvp, "'", "''") & "',"
@@ -93,14 +93,14 @@ Partial Public Class frmMenu
                 ' With no new picture chosen, the image path and name keep their current values.
                 If Me.picimagenfamiliamenu.Tag <> "" Then
                     On Error Resume Next
-                    _currentReportPath = Me.picimagenfamiliamenu.Tag
-                    _currentReportName = Path.GetFileName(_currentReportPath)
-                    FileCopy(_currentReportPath, Application.StartupPath & "\imagenes\" & _currentReportName)
+                    _rutaImagen = Me.picimagenfamiliamenu.Tag
+                    _nombreImagen = Path.GetFileName(_rutaImagen)
+                    FileCopy(_rutaImagen, Application.StartupPath & "\imagenes\" & _nombreImagen)
                     On Error GoTo 0
                 End If
                 ' No id is listed here. The row is found through the WHERE clause on _familyCode.
                 _insert = _insert & "Nombre='" & Replace(txt_nombre_menu.Text, "'", "''") & "',"
-                _insert = _insert & "Img_producto='" & Replace(_currentReportName, "'", "''") & "',"
+                _insert = _insert & "Img_producto='" & Replace(_nombreImagen, "'", "''") & "',"
                 _insert = _insert & "Cod_Tecla='" & 0 & "',"
                 _insert = _insert & "Nivel='" & Replace(txt_posicionpantalla_menu.Text, "'", "''") & "',"
                 _insert = _insert & "pvp='" & Replace(_pvp, "'", "''") & "',"

@@ -270,8 +270,8 @@ Partial Public Class frmMenu
     Private _boxVisibility As Integer = 3
     Private _maxLevel As Integer = 2
     Private _editMode As String = App.LocalizedStrings.GetString(5112)
-    Private _currentReportName As String = ""
-    Private _currentReportPath As String = ""
+    Private _nombreImagen As String = ""
+    Private _rutaImagen As String = ""
     Private _checks As New UtilidadesNet.ComprobacionesNet
     Private _bindingSource As New BindingSource
 #End Region
