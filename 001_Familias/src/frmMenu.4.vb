@@ -183,7 +183,7 @@ Partial Public Class frmMenu
     REM============================================
 
     Dim _itemLimitChecker As UtilidadesNet.Utilidades1Net
-    ' True when the last onSaveClick saved the family; onAcceptClick adds products only then.
+    ' True when the last onSaveClick saved the family; onAddProductsClick adds products only then.
     Dim _familySaved As Boolean
 
     'Variable para controlar el modo
@@ -288,7 +288,7 @@ Partial Public Class frmMenu
     Private Sub onExitClick(sender As Object, e As EventArgs) Handles bt_salir.Click
         Close()
     End Sub
-    Private Sub onAcceptClick(sender As Object, e As EventArgs) Handles btnAñadir.Click
+    Private Sub onAddProductsClick(sender As Object, e As EventArgs) Handles btnAñadir.Click
         ' True means invalid input; nothing is saved and the layout stays as it is.
         If validateInputs() = True Then
             'aparece un mensaje de error para que no pueda navegar

@@ -10,7 +10,7 @@ Partial Public Class frmMenu
     ''' On the bt_salir1 click this returns to browse mode, resets the course buttons and disables
     ''' the data fields.
     ''' </summary>
-    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles bt_salir1.Click
+    Private Sub OnProductListExitClick(sender As Object, e As EventArgs) Handles bt_salir1.Click
         ModoNavegacion()
         ColorearBotones()
         deshabilitardatos()
@@ -156,7 +156,7 @@ Partial Public Class frmMenu
         sender.BackColor = _colorizer.ObtenercolorTextBox
     End Sub
 
-    Private Sub HandleLicenseCheck(sender As Object, e As EventArgs) Handles cmdeliminar.Click
+    Private Sub onDeleteFamilyClick(sender As Object, e As EventArgs) Handles cmdeliminar.Click
         Dim tipo_licencia As String = _itemLimitChecker.ObtenerTipoLic()
         ' An expired licence shows the expiry notice and nothing is deleted.
         If tipo_licencia = "CADUCADO" Then
@@ -348,11 +348,11 @@ Partial Public Class frmMenu
 
     End Sub
 
-    Private Sub HandleSpacerEventOne(sender As Object, e As EventArgs) Handles PictureBox5.Click
+    Private Sub PictureBox5_Click(sender As Object, e As EventArgs) Handles PictureBox5.Click
 
     End Sub
 
-    Private Sub HandleSpacerEventTwo(sender As Object, e As EventArgs) Handles PictureBox3.Click
+    Private Sub PictureBox3_Click(sender As Object, e As EventArgs) Handles PictureBox3.Click
 
     End Sub
 
