@@ -10,7 +10,7 @@ Partial Public Class frmMenu
 
     Dim _familyTypeText As String
     Dim _colorButtonTag As String
-    Dim _pendingFamilyName As String
+    Dim _selectedFamilyName As String
     Dim _defaultButtonColor As Color
 
     Sub CargarFamilias(Optional bandera As Boolean = False)
@@ -80,7 +80,7 @@ Partial Public Class frmMenu
                 ' The selected family code is kept in the label's Tag, and the click handler reads
                 ' it back through CLng.
                 lblCodFamilia.Tag = CType(listaObjetos(0), ObjetoPanel).Valor
-                _pendingFamilyName = CType(listaObjetos(0), ObjetoPanel).TextoLabel
+                _selectedFamilyName = CType(listaObjetos(0), ObjetoPanel).TextoLabel
                 _defaultButtonColor = CType(listaObjetos(0), ObjetoPanel).BackColor
                 MostrarDatosFamilia(CLng(lblCodFamilia.Tag))
             End If
@@ -89,7 +89,7 @@ Partial Public Class frmMenu
     End Sub
     Sub objPanel_Familias_Click(ByVal sender As Object, ByVal contenedor As ObjetoPanel) Handles objPanel_Familias.ClickBoton
         lblCodFamilia.Tag = contenedor.Valor
-        _pendingFamilyName = contenedor.TextoLabel
+        _selectedFamilyName = contenedor.TextoLabel
         _defaultButtonColor = contenedor.BackColor
         MostrarDatosFamilia(CLng(lblCodFamilia.Tag))
 

@@ -173,9 +173,9 @@ Partial Public Class frmMenu
                 RespSalir = MsgBox("Esta Familia no se puede eliminar.",
                    MsgBoxStyle.OkOnly, )
             Else
-                Respuesta = MsgBox("¿Está seguro de que desea eliminar la Familia " & _pendingFamilyName & " ?", MsgBoxStyle.OkCancel)
+                Respuesta = MsgBox("¿Está seguro de que desea eliminar la Familia " & _selectedFamilyName & " ?", MsgBoxStyle.OkCancel)
                 If Respuesta = MsgBoxResult.Ok Then
-                    MsgBox("La Familia " & _pendingFamilyName & " ha sido eliminada")
+                    MsgBox("La Familia " & _selectedFamilyName & " ha sido eliminada")
 
                     ' Prices in Familias_PVP are removed first, then the row in
                     ' Producto_TipoLocal. Both use the family code held in lblCodFamilia.Tag.
