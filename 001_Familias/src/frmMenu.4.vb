@@ -440,7 +440,7 @@ Partial Public Class frmMenu
                 If descriptionExists() Then
                     ' This message is only informative; saving still goes ahead below even if the
                     ' number is already used.
-                    Dim newmagic As MsgBoxResult = MsgBox("Este número magico ya esta siendo utilizado", MsgBoxStyle.Information, "Cambio en Número magico")
+                    MsgBox("Este número magico ya esta siendo utilizado", MsgBoxStyle.Information, "Cambio en Número magico")
 
                 End If
             End If

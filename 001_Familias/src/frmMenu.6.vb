@@ -57,7 +57,7 @@ Partial Public Class frmMenu
             ' ToArgb gives a signed Integer, which is kept as decimal text. Opaque red, for
             ' example, becomes "-65536".
             cod_color = abrir1.Color.ToArgb
-            color_txt = CStr(cod_color)
+            color_txt = cod_color
 
             If color_txt.Length > 0 Then
                 sender.Text = color_txt                           'Muestro el código del color en el botón.
@@ -98,8 +98,7 @@ Partial Public Class frmMenu
                         Dim bitImg As New Bitmap(b, btnNuevaFamilia.Width, btnNuevaFamilia.Height)
                         btnNuevaFamilia.Image = bitImg
                     Else
-                        Dim Resp As MsgBoxResult
-                        Resp = MsgBox("TAMAÑO NO VÁLIDO." & vbCr & "El tamaño de la imagen debe ser inferior a 50 kb" & vbCr & "Por favor, introduzca una nueva imagen.", MsgBoxStyle.Information, "ERROR TAMAÑO")
+                        MsgBox("TAMAÑO NO VÁLIDO." & vbCr & "El tamaño de la imagen debe ser inferior a 50 kb" & vbCr & "Por favor, introduzca una nueva imagen.", MsgBoxStyle.Information, "ERROR TAMAÑO")
                     End If
                 End If
 
@@ -145,7 +144,7 @@ Partial Public Class frmMenu
         ' clear it, so the keyboard can still type into it after its buttons take focus.
         _focusedTextBox = CType(sender, TextBox)
         sender.BackColor = _colorizer.ObtenerColor_Foco
-        Dim a = sender.Focus
+        sender.Focus()
     End Sub
     Private Sub ApplyTextBoxColor(sender As Object, e As EventArgs) Handles txt_impuesto.LostFocus,
                                                                              txt_pvp.LostFocus,
@@ -169,8 +168,7 @@ Partial Public Class frmMenu
             sNombre = sNombre + " WHERE Familias_Codigo = " + _lastResult + " AND producto_tipo = "
             ' The family with code 1 can never be deleted.
             If lblCodFamilia.Tag = 1 Then
-                Dim RespSalir As MsgBoxResult
-                RespSalir = MsgBox("Esta Familia no se puede eliminar.",
+                MsgBox("Esta Familia no se puede eliminar.",
                    MsgBoxStyle.OkOnly, )
             Else
                 Respuesta = MsgBox("¿Está seguro de que desea eliminar la Familia " & _selectedFamilyName & " ?", MsgBoxStyle.OkCancel)
@@ -221,7 +219,7 @@ Partial Public Class frmMenu
         ' Enter or Tab moves to the number field. All boxes are reset to the normal colour, then
         ' that field is highlighted.
         If Asc(e.KeyChar) = Windows.Forms.Keys.Enter Or (Asc(e.KeyChar) = Windows.Forms.Keys.Tab) Then
-            Dim a = txt_descripcionnumerica_menu.Focus
+            txt_descripcionnumerica_menu.Focus()
             colorcajatexto()
             txt_descripcionnumerica_menu.BackColor = color_foco
         End If

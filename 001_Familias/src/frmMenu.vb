@@ -160,7 +160,7 @@ Partial Public Class frmMenu
                     End Try
                 End If
             Catch ex As Exception
-                Dim result As System.Windows.Forms.DialogResult = MessageBox.Show(App.LocalizedStrings.GetString(837) & ex.Message)
+                MessageBox.Show(App.LocalizedStrings.GetString(837) & ex.Message)
             End Try
         Else
             ' Si el usuario hace clic en "cancelar", no hacemos nada.
