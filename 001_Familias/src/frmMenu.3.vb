@@ -245,7 +245,7 @@ Partial Public Class frmMenu
         ' OK returns 1 (MsgBoxResult.Ok). Cancel returns 2, and nothing is deleted.
         Dim resp As String = MsgBox("¿Desea eliminar el elemento 1er Plato del menú?", MsgBoxStyle.OkCancel)
 
-        If resp = 1 Then
+        If resp = MsgBoxResult.Ok Then
 
             ' Nop 1 marks first-course rows. The delete matches product, course and family
             ' together, so the same product in another course or menu is kept.
@@ -325,7 +325,7 @@ Partial Public Class frmMenu
         nombre_producto = contenedor.TextoLabel
         Dim resp As String = MsgBox("¿Desea eliminar el elemento 2do Plato del menú?", MsgBoxStyle.OkCancel)
 
-        If resp = 1 Then
+        If resp = MsgBoxResult.Ok Then
 
             ' Nop 2 marks second-course rows, so only this course's entry for the product is
             ' removed.

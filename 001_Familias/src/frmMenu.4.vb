@@ -66,7 +66,7 @@ Partial Public Class frmMenu
                 ' The stored integer is read as ARGB and its alpha is forced to 255 so the tile is
                 ' always opaque. For example, 16711680 (alpha 0) becomes solid red instead of
                 ' invisible.
-                ObjetoPanelTerc.ColorBoton = Color.FromArgb((255), Color.FromArgb(CInt(DTReadertercer("Color"))))
+                ObjetoPanelTerc.ColorBoton = Color.FromArgb(255, Color.FromArgb(CInt(DTReadertercer("Color"))))
                 ObjetoPanelTerc.ColorLetraBoton = Color.Black
 
                 ObjetoPanelTerc.TextoBoton = IIf(IsDBNull(DTReadertercer("day")), "", DTReadertercer("day"))
@@ -117,7 +117,7 @@ Partial Public Class frmMenu
 
         ' MsgBox returns 1 for OK and 2 for Cancel; only OK removes the product.
         terminar = MsgBox("¿Quiere quitar el producto del menu actual?", MsgBoxStyle.OkCancel)
-        If terminar = 1 Then
+        If terminar = MsgBoxResult.Ok Then
 
             'tipo de plato del tercer plato
             Dim Tipo_plato As Integer = 3
