@@ -4,7 +4,7 @@ Partial Public Class frmMenu
     Inherits System.Windows.Forms.Form
 
     Private _courseNumber As Integer
-    Private _activeFlag As String
+    Private _mostrarNumeroProducto As String
 
 
     Public Function guardarCambios() As Boolean
@@ -36,7 +36,7 @@ Partial Public Class frmMenu
                 ' one.
                 _Impuesto = IIf(txt_impuesto.Text.Length = 0, 0, txt_impuesto.Text)
                 _pvp = txt_pvp.Text
-                _activeFlag = True
+                _mostrarNumeroProducto = True
                 ' These are cleared so that a family saved without a picture stores an empty image
                 ' name.
                 _rutaImagen = ""
@@ -65,7 +65,7 @@ Partial Public Class frmMenu
                 _insert = _insert & "Mostrar_Caja='" & _boxVisibility & "',"
                 _insert = _insert & "Color_letra='" & _colorButtonTag & "',"
                 _insert = _insert & "Denominacion_numerica='" & IIf(txt_descripcionnumerica_menu.Text.Length = 0, 0, Replace(txt_descripcionnumerica_menu.Text, "'", "''")) & "',"
-                _insert = _insert & "Mostrar_Numero_producto='" & _activeFlag & "',"
+                _insert = _insert & "Mostrar_Numero_producto='" & _mostrarNumeroProducto & "',"
                 _insert = _insert & "Impuesto='" & Replace(_Impuesto, "'", "''") & "',"
                 _insert = _insert & "Tamano_letra='" & _nivel & "',"
                 _insert = _insert & "Posicion_X='" & 0 & "',"
@@ -89,7 +89,7 @@ Partial Public Class frmMenu
                 End If
                 _Impuesto = IIf(txt_impuesto.Text.Length = 0, 0, txt_impuesto.Text)
                 _pvp = txt_pvp.Text
-                _activeFlag = True
+                _mostrarNumeroProducto = True
                 ' With no new picture chosen, the image path and name keep their current values.
                 If Me.picimagenfamiliamenu.Tag <> "" Then
                     On Error Resume Next
@@ -107,7 +107,7 @@ Partial Public Class frmMenu
                 _insert = _insert & "Mostrar_Caja='" & _boxVisibility & "',"
                 _insert = _insert & "Color_letra='" & _colorButtonTag & "',"
                 _insert = _insert & "Denominacion_numerica='" & IIf(txt_descripcionnumerica_menu.Text.Length = 0, 0, Replace(txt_descripcionnumerica_menu.Text, "'", "''")) & "',"
-                _insert = _insert & "Mostrar_Numero_producto='" & _activeFlag & "',"
+                _insert = _insert & "Mostrar_Numero_producto='" & _mostrarNumeroProducto & "',"
                 _insert = _insert & "Impuesto='" & Replace(_Impuesto, "'", "''") & "',"
                 _insert = _insert & "Tamano_letra='" & 0 & "',"
                 _insert = _insert & "Posicion_X='" & 0 & "',"
