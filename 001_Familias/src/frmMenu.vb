@@ -8,13 +8,13 @@ Partial Public Class frmMenu
 
         _dbConnection = conexion
         _connectionHelper = New UtilidadesNet.ConexionNet(_dbConnection)
-        _avisoTitle = disco
-        _avisoSubtitle = proc
+        _disco = disco
+        _procesador = proc
 
         ' The colorizer key joins the assembly name and this form's full type name.
-        _colorizer = New UtilidadesNet.ColorearNet(_dbConnection, _avisoTitle, _avisoSubtitle, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & App.LocalizedStrings.GetString(4614) & Me.GetType.ToString)
-        _resizer = New UtilidadesNet.RedimensionarNet(_dbConnection, _avisoTitle, _avisoSubtitle)
-        _avisoFooter = idiomaTrad
+        _colorizer = New UtilidadesNet.ColorearNet(_dbConnection, _disco, _procesador, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & App.LocalizedStrings.GetString(4614) & Me.GetType.ToString)
+        _resizer = New UtilidadesNet.RedimensionarNet(_dbConnection, _disco, _procesador)
+        _idiomaTrad = idiomaTrad
         _diskProcessorKey = disco & proc
         AbroConexionInformes()
         _databaseName = obtenerNombreBD()
@@ -30,13 +30,13 @@ Partial Public Class frmMenu
 
         ' The disk and processor keys must be read first, because the resizer and colorizer below
         ' are built with them.
-        ObtenerDisco_Procesador(_avisoTitle, _avisoSubtitle)
+        ObtenerDisco_Procesador(_disco, _procesador)
         _connectionHelper = UtilidadesNet.ConexionNet.AbrirConexion
         _dbConnection = _connectionHelper._conexion
-        _resizer = New UtilidadesNet.RedimensionarNet(_dbConnection, _avisoTitle, _avisoSubtitle)
-        _colorizer = New UtilidadesNet.ColorearNet(_dbConnection, _avisoTitle, _avisoSubtitle, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & App.LocalizedStrings.GetString(4614) & Me.GetType.ToString)
+        _resizer = New UtilidadesNet.RedimensionarNet(_dbConnection, _disco, _procesador)
+        _colorizer = New UtilidadesNet.ColorearNet(_dbConnection, _disco, _procesador, System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & App.LocalizedStrings.GetString(4614) & Me.GetType.ToString)
 
-        _diskProcessorKey = _avisoTitle & _avisoSubtitle
+        _diskProcessorKey = _disco & _procesador
         AbroConexionInformes()
         _databaseName = obtenerNombreBD()
         lanzarPrincipal()
@@ -104,7 +104,7 @@ Partial Public Class frmMenu
     Private Sub ApplyTranslation()
 
         ' The form is translated only when the language differs from the one in string 513.
-        If _avisoFooter <> App.LocalizedStrings.GetString(513) Then
+        If _idiomaTrad <> App.LocalizedStrings.GetString(513) Then
 
             _translator = New UtilidadesNet.IdiomasNet()
             _translator.TraducirFormulario(_dbConnection, Me)
@@ -160,7 +160,7 @@ Partial Public Class frmMenu
                     End Try
                 End If
             Catch ex As Exception
-                Dim result As System.Windows.Forms.DialogResult = MessageBox.Show(App.LocalizedStrings.GetString(837) & ex.Message)
+                MessageBox.Show(App.LocalizedStrings.GetString(837) & ex.Message)
             End Try
         Else
             ' Si el usuario hace clic en "cancelar", no hacemos nada.
@@ -189,20 +189,20 @@ Partial Public Class frmMenu
         procesador = ""
         Dim strConnect As String
         strConnect = App.LocalizedStrings.GetString(534) & Application.StartupPath & App.LocalizedStrings.GetString(627)
-        Dim ADM_connect As New OleDb.OleDbConnection(strConnect)
+        Dim conexionBD As New OleDb.OleDbConnection(strConnect)
         ' If the database cannot be opened, the exception leaves this method and the constructor
         ' that called it.
-        ADM_connect.Open()
+        conexionBD.Open()
 
-        Dim conexion As New UtilidadesNet.ConexionNet(ADM_connect)
+        Dim conexion As New UtilidadesNet.ConexionNet(conexionBD)
 
-        Dim DaviReader As DataTableReader = conexion.ConsultaBD_DataTableReader(App.LocalizedStrings.GetString(969))
+        Dim reader As DataTableReader = conexion.ConsultaBD_DataTableReader(App.LocalizedStrings.GetString(969))
         ' Only the first row is used.
-        If DaviReader.Read Then
-            disco = DaviReader(App.LocalizedStrings.GetString(1030))
-            procesador = DaviReader(App.LocalizedStrings.GetString(1041))
+        If reader.Read Then
+            disco = reader(App.LocalizedStrings.GetString(1030))
+            procesador = reader(App.LocalizedStrings.GetString(1041))
         End If
-        ADM_connect.Close()
+        conexionBD.Close()
 
     End Sub
 
@@ -249,13 +249,13 @@ Partial Public Class frmMenu
     Private _dbConnection As OleDb.OleDbConnection
     Private _reportConnection As OleDb.OleDbConnection
     Private _colorizer As UtilidadesNet.ColorearNet
-    Private _avisoTitle As String
-    Private _avisoSubtitle As String
+    Private _disco As String
+    Private _procesador As String
     Private _resizer As UtilidadesNet.RedimensionarNet
     Private _formWidth As Double
     Private _formHeight As Double
     Private _textColor As Color
-    Private _avisoFooter As String
+    Private _idiomaTrad As String
     Private _translator As UtilidadesNet.IdiomasNet
     Private _diskProcessorKey As String
     Private _databaseName As String
@@ -270,8 +270,8 @@ Partial Public Class frmMenu
     Private _boxVisibility As Integer = 3
     Private _maxLevel As Integer = 2
     Private _editMode As String = App.LocalizedStrings.GetString(5112)
-    Private _currentReportName As String = ""
-    Private _currentReportPath As String = ""
+    Private _nombreImagen As String = ""
+    Private _rutaImagen As String = ""
     Private _checks As New UtilidadesNet.ComprobacionesNet
     Private _bindingSource As New BindingSource
 #End Region

@@ -10,7 +10,7 @@ Partial Public Class frmMenu
 
     Dim _familyTypeText As String
     Dim _colorButtonTag As String
-    Dim _pendingFamilyName As String
+    Dim _selectedFamilyName As String
     Dim _defaultButtonColor As Color
 
     Sub CargarFamilias(Optional bandera As Boolean = False)
@@ -80,7 +80,7 @@ Partial Public Class frmMenu
                 ' The selected family code is kept in the label's Tag, and the click handler reads
                 ' it back through CLng.
                 lblCodFamilia.Tag = CType(listaObjetos(0), ObjetoPanel).Valor
-                _pendingFamilyName = CType(listaObjetos(0), ObjetoPanel).TextoLabel
+                _selectedFamilyName = CType(listaObjetos(0), ObjetoPanel).TextoLabel
                 _defaultButtonColor = CType(listaObjetos(0), ObjetoPanel).BackColor
                 MostrarDatosFamilia(CLng(lblCodFamilia.Tag))
             End If
@@ -89,7 +89,7 @@ Partial Public Class frmMenu
     End Sub
     Sub objPanel_Familias_Click(ByVal sender As Object, ByVal contenedor As ObjetoPanel) Handles objPanel_Familias.ClickBoton
         lblCodFamilia.Tag = contenedor.Valor
-        _pendingFamilyName = contenedor.TextoLabel
+        _selectedFamilyName = contenedor.TextoLabel
         _defaultButtonColor = contenedor.BackColor
         MostrarDatosFamilia(CLng(lblCodFamilia.Tag))
 
@@ -155,8 +155,8 @@ Partial Public Class frmMenu
                         End If
                         ' The file name is kept in the Tag even when the file is missing, so the
                         ' reference is not lost.
-                        _currentReportName = reader("Imagen")
-                        picimagenfamiliamenu.Tag = _currentReportName
+                        _nombreImagen = reader("Imagen")
+                        picimagenfamiliamenu.Tag = _nombreImagen
                     End If
                 Else
                     picimagenfamiliamenu.Image = Nothing
@@ -245,7 +245,7 @@ Partial Public Class frmMenu
         ' OK returns 1 (MsgBoxResult.Ok). Cancel returns 2, and nothing is deleted.
         Dim resp As String = MsgBox("¿Desea eliminar el elemento 1er Plato del menú?", MsgBoxStyle.OkCancel)
 
-        If resp = 1 Then
+        If resp = MsgBoxResult.Ok Then
 
             ' Nop 1 marks first-course rows. The delete matches product, course and family
             ' together, so the same product in another course or menu is kept.
@@ -325,7 +325,7 @@ Partial Public Class frmMenu
         nombre_producto = contenedor.TextoLabel
         Dim resp As String = MsgBox("¿Desea eliminar el elemento 2do Plato del menú?", MsgBoxStyle.OkCancel)
 
-        If resp = 1 Then
+        If resp = MsgBoxResult.Ok Then
 
             ' Nop 2 marks second-course rows, so only this course's entry for the product is
             ' removed.

@@ -10,7 +10,7 @@ Partial Public Class frmMenu
     ''' On the bt_salir1 click this returns to browse mode, resets the course buttons and disables
     ''' the data fields.
     ''' </summary>
-    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles bt_salir1.Click
+    Private Sub OnProductListExitClick(sender As Object, e As EventArgs) Handles bt_salir1.Click
         ModoNavegacion()
         ColorearBotones()
         deshabilitardatos()
@@ -57,7 +57,7 @@ Partial Public Class frmMenu
             ' ToArgb gives a signed Integer, which is kept as decimal text. Opaque red, for
             ' example, becomes "-65536".
             cod_color = abrir1.Color.ToArgb
-            color_txt = CStr(cod_color)
+            color_txt = cod_color
 
             If color_txt.Length > 0 Then
                 sender.Text = color_txt                           'Muestro el código del color en el botón.
@@ -98,8 +98,7 @@ Partial Public Class frmMenu
                         Dim bitImg As New Bitmap(b, btnNuevaFamilia.Width, btnNuevaFamilia.Height)
                         btnNuevaFamilia.Image = bitImg
                     Else
-                        Dim Resp As MsgBoxResult
-                        Resp = MsgBox("TAMAÑO NO VÁLIDO." & vbCr & "El tamaño de la imagen debe ser inferior a 50 kb" & vbCr & "Por favor, introduzca una nueva imagen.", MsgBoxStyle.Information, "ERROR TAMAÑO")
+                        MsgBox("TAMAÑO NO VÁLIDO." & vbCr & "El tamaño de la imagen debe ser inferior a 50 kb" & vbCr & "Por favor, introduzca una nueva imagen.", MsgBoxStyle.Information, "ERROR TAMAÑO")
                     End If
                 End If
 
@@ -145,7 +144,7 @@ Partial Public Class frmMenu
         ' clear it, so the keyboard can still type into it after its buttons take focus.
         _focusedTextBox = CType(sender, TextBox)
         sender.BackColor = _colorizer.ObtenerColor_Foco
-        Dim a = sender.Focus
+        sender.Focus()
     End Sub
     Private Sub ApplyTextBoxColor(sender As Object, e As EventArgs) Handles txt_impuesto.LostFocus,
                                                                              txt_pvp.LostFocus,
@@ -156,11 +155,11 @@ Partial Public Class frmMenu
         sender.BackColor = _colorizer.ObtenercolorTextBox
     End Sub
 
-    Private Sub HandleLicenseCheck(sender As Object, e As EventArgs) Handles cmdeliminar.Click
+    Private Sub onDeleteFamilyClick(sender As Object, e As EventArgs) Handles cmdeliminar.Click
         Dim tipo_licencia As String = _itemLimitChecker.ObtenerTipoLic()
         ' An expired licence shows the expiry notice and nothing is deleted.
         If tipo_licencia = "CADUCADO" Then
-            Dim Avisos = New Avisos.frmModCaducado(_dbConnection, _avisoTitle, _avisoSubtitle, _resizer, _avisoFooter)
+            Dim Avisos = New Avisos.frmModCaducado(_dbConnection, _disco, _procesador, _resizer, _idiomaTrad)
             Dim DIA = Avisos.ShowDialog
         Else
             Dim sNombre As String = ""
@@ -169,13 +168,12 @@ Partial Public Class frmMenu
             sNombre = sNombre + " WHERE Familias_Codigo = " + _lastResult + " AND producto_tipo = "
             ' The family with code 1 can never be deleted.
             If lblCodFamilia.Tag = 1 Then
-                Dim RespSalir As MsgBoxResult
-                RespSalir = MsgBox("Esta Familia no se puede eliminar.",
+                MsgBox("Esta Familia no se puede eliminar.",
                    MsgBoxStyle.OkOnly, )
             Else
-                Respuesta = MsgBox("¿Está seguro de que desea eliminar la Familia " & _pendingFamilyName & " ?", MsgBoxStyle.OkCancel)
+                Respuesta = MsgBox("¿Está seguro de que desea eliminar la Familia " & _selectedFamilyName & " ?", MsgBoxStyle.OkCancel)
                 If Respuesta = MsgBoxResult.Ok Then
-                    MsgBox("La Familia " & _pendingFamilyName & " ha sido eliminada")
+                    MsgBox("La Familia " & _selectedFamilyName & " ha sido eliminada")
 
                     ' Prices in Familias_PVP are removed first, then the row in
                     ' Producto_TipoLocal. Both use the family code held in lblCodFamilia.Tag.
@@ -221,7 +219,7 @@ Partial Public Class frmMenu
         ' Enter or Tab moves to the number field. All boxes are reset to the normal colour, then
         ' that field is highlighted.
         If Asc(e.KeyChar) = Windows.Forms.Keys.Enter Or (Asc(e.KeyChar) = Windows.Forms.Keys.Tab) Then
-            Dim a = txt_descripcionnumerica_menu.Focus
+            txt_descripcionnumerica_menu.Focus()
             colorcajatexto()
             txt_descripcionnumerica_menu.BackColor = color_foco
         End If
@@ -249,7 +247,7 @@ Partial Public Class frmMenu
 
     Private Sub OnLicenseCheckLoad(sender As Object, e As EventArgs) Handles Me.Shown
         If Not IsLicenseValid() Then
-            Dim Avisos = New Avisos.frmModCaducado(_dbConnection, _avisoTitle, _avisoSubtitle, _resizer, _avisoFooter)
+            Dim Avisos = New Avisos.frmModCaducado(_dbConnection, _disco, _procesador, _resizer, _idiomaTrad)
             Dim DIA = Avisos.ShowDialog
             ' The shared instance is cleared before closing, so a closed form is not handed out
             ' again.
@@ -348,11 +346,11 @@ Partial Public Class frmMenu
 
     End Sub
 
-    Private Sub HandleSpacerEventOne(sender As Object, e As EventArgs) Handles PictureBox5.Click
+    Private Sub PictureBox5_Click(sender As Object, e As EventArgs) Handles PictureBox5.Click
 
     End Sub
 
-    Private Sub HandleSpacerEventTwo(sender As Object, e As EventArgs) Handles PictureBox3.Click
+    Private Sub PictureBox3_Click(sender As Object, e As EventArgs) Handles PictureBox3.Click
 
     End Sub
 

@@ -66,7 +66,7 @@ Partial Public Class frmMenu
                 ' The stored integer is read as ARGB and its alpha is forced to 255 so the tile is
                 ' always opaque. For example, 16711680 (alpha 0) becomes solid red instead of
                 ' invisible.
-                ObjetoPanelTerc.ColorBoton = Color.FromArgb((255), Color.FromArgb(CInt(DTReadertercer("Color"))))
+                ObjetoPanelTerc.ColorBoton = Color.FromArgb(255, Color.FromArgb(CInt(DTReadertercer("Color"))))
                 ObjetoPanelTerc.ColorLetraBoton = Color.Black
 
                 ObjetoPanelTerc.TextoBoton = IIf(IsDBNull(DTReadertercer("day")), "", DTReadertercer("day"))
@@ -117,7 +117,7 @@ Partial Public Class frmMenu
 
         ' MsgBox returns 1 for OK and 2 for Cancel; only OK removes the product.
         terminar = MsgBox("¿Quiere quitar el producto del menu actual?", MsgBoxStyle.OkCancel)
-        If terminar = 1 Then
+        If terminar = MsgBoxResult.Ok Then
 
             'tipo de plato del tercer plato
             Dim Tipo_plato As Integer = 3
@@ -183,7 +183,7 @@ Partial Public Class frmMenu
     REM============================================
 
     Dim _itemLimitChecker As UtilidadesNet.Utilidades1Net
-    ' True when the last onSaveClick saved the family; onAcceptClick adds products only then.
+    ' True when the last onSaveClick saved the family; onAddProductsClick adds products only then.
     Dim _familySaved As Boolean
 
     'Variable para controlar el modo
@@ -204,7 +204,7 @@ Partial Public Class frmMenu
             ModoCambios()
         Else
 
-            Dim formAviso As New Avisos.frmAvisoLimite(_dbConnection, _avisoTitle, _avisoSubtitle, _resizer, _avisoFooter, "familias")
+            Dim formAviso As New Avisos.frmAvisoLimite(_dbConnection, _disco, _procesador, _resizer, _idiomaTrad, "familias")
             formAviso.ShowDialog()
         End If
 
@@ -288,7 +288,7 @@ Partial Public Class frmMenu
     Private Sub onExitClick(sender As Object, e As EventArgs) Handles bt_salir.Click
         Close()
     End Sub
-    Private Sub onAcceptClick(sender As Object, e As EventArgs) Handles btnAñadir.Click
+    Private Sub onAddProductsClick(sender As Object, e As EventArgs) Handles btnAñadir.Click
         ' True means invalid input; nothing is saved and the layout stays as it is.
         If validateInputs() = True Then
             'aparece un mensaje de error para que no pueda navegar
@@ -440,7 +440,7 @@ Partial Public Class frmMenu
                 If descriptionExists() Then
                     ' This message is only informative; saving still goes ahead below even if the
                     ' number is already used.
-                    Dim newmagic As MsgBoxResult = MsgBox("Este número magico ya esta siendo utilizado", MsgBoxStyle.Information, "Cambio en Número magico")
+                    MsgBox("Este número magico ya esta siendo utilizado", MsgBoxStyle.Information, "Cambio en Número magico")
 
                 End If
             End If
