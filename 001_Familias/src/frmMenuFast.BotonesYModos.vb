@@ -16,7 +16,7 @@ Partial Public Class frmMenuFast
     ''' </summary>
     Private Sub cmdnuevo_Click(sender As Object, e As EventArgs) Handles cmdnuevo.Click
         If _utilidades.ComprobarLimiteItems("Familias") Then
-            Dim aviso As New Avisos.frmAvisoLimite(_dbConnection, _diskName, _licenseSerial, _resizer, Application.StartupPath, "Familias")
+            Dim aviso As New Avisos.frmAvisoLimite(_dbConnection, _disco, _procesador, _resizer, Application.StartupPath, "Familias")
             aviso.ShowDialog()
             Exit Sub
         End If

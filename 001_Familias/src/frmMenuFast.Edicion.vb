@@ -310,7 +310,7 @@ Partial Public Class frmMenuFast
         ' With the "Esencial" licence, menus cannot be deleted. The licence notice is shown
         ' instead.
         If sLicActiva = "Esencial" Then
-            Dim frmlic = New Avisos.frmModCaducado(_dbConnection, _diskName, _licenseSerial, _resizer, _licenseOwner)
+            Dim frmlic = New Avisos.frmModCaducado(_dbConnection, _disco, _procesador, _resizer, _idiomaTrad)
             frmlic.ShowDialog()
             Exit Sub
         End If

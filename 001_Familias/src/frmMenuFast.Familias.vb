@@ -29,7 +29,7 @@ Partial Public Class frmMenuFast
         ' The connection and utilities must exist before PantallaInicial, because the zone and
         ' family queries run through _conexion.
         _conexion = New ConexionNet(_dbConnection)
-        _utilidades = New Utilidades1Net(_conexion, _diskName, _licenseSerial, _databaseName, Application.StartupPath)
+        _utilidades = New Utilidades1Net(_conexion, _disco, _procesador, _databaseName, Application.StartupPath)
         PantallaInicial()
         LineaHorizontal1.ColorLinea = color_linea
         Label16.ForeColor = Color.FromArgb(192, 64, 0)

@@ -68,7 +68,7 @@ Partial Public Class frmMenuFast
         ' A licence type of 3 counts as valid without a date check; any other type is checked by
         ' date.
         If ((IsLicenseValid())) = False Then
-            Dim frmCaducadoOpciones As New frmModCaducado(_dbConnection, _diskName, _licenseSerial, _resizer, _licenseOwner)
+            Dim frmCaducadoOpciones As New frmModCaducado(_dbConnection, _disco, _procesador, _resizer, _idiomaTrad)
             frmCaducadoOpciones.ShowDialog()
             ' Clears the shared instance so it no longer points at this form once it is closed.
             _instance = Nothing

@@ -9,11 +9,11 @@ Partial Public Class frmMenuFast
 
     Dim _resizer As UtilidadesNet.RedimensionarNet
     Dim _colorizer As UtilidadesNet.ColorearNet
-    Dim _diskName As String
-    Dim _licenseSerial As String
+    Dim _disco As String
+    Dim _procesador As String
     Dim _originalWidth As Double
     Dim _originalHeight As Double
-    Dim _licenseOwner As String
+    Dim _idiomaTrad As String
     Dim _diskProcessorKey As String
     Dim _databaseName As String
     Dim _translator As UtilidadesNet.IdiomasNet
@@ -52,13 +52,13 @@ Partial Public Class frmMenuFast
     Sub New(ByVal conexion As OleDb.OleDbConnection, ByVal disco As String, ByVal proc As String, ByVal idiomaTrad As String, Optional ByVal _ConPrecio As Boolean = False)
         _dbConnection = conexion
         _conexion = New ConexionNet(_dbConnection)
-        _diskName = disco
-        _licenseSerial = proc
+        _disco = disco
+        _procesador = proc
         _baseMenuFlag = _ConPrecio
-        _colorizer = New ColorearNet(_dbConnection, _diskName, _licenseSerial, Reflection.Assembly.GetExecutingAssembly().GetName().Name & LocalizedStrings.ObtenerSimbolo(4614) & Me.GetType().ToString())
-        _resizer = New RedimensionarNet(_dbConnection, _diskName, _licenseSerial)
-        _licenseOwner = idiomaTrad
-        _diskProcessorKey = _diskName & _licenseSerial
+        _colorizer = New ColorearNet(_dbConnection, _disco, _procesador, Reflection.Assembly.GetExecutingAssembly().GetName().Name & LocalizedStrings.ObtenerSimbolo(4614) & Me.GetType().ToString())
+        _resizer = New RedimensionarNet(_dbConnection, _disco, _procesador)
+        _idiomaTrad = idiomaTrad
+        _diskProcessorKey = _disco & _procesador
 
         ' This only builds the report connection; it is not opened here.
         AbroConexionInformes()
@@ -70,14 +70,14 @@ Partial Public Class frmMenuFast
     End Sub
 
     Sub New()
-        ' This fills _diskName and _licenseSerial by reference before the resizer and colorizer
+        ' This fills _disco and _procesador by reference before the resizer and colorizer
         ' receive them. If the query returns no row, both stay empty.
-        ObtenerDisco_Procesador(_diskName, _licenseSerial)
+        ObtenerDisco_Procesador(_disco, _procesador)
         _conexion = ConexionNet.AbrirConexion()
         _dbConnection = _conexion._conexion
-        _resizer = New RedimensionarNet(_dbConnection, _diskName, _licenseSerial)
-        _colorizer = New ColorearNet(_dbConnection, _diskName, _licenseSerial, Reflection.Assembly.GetExecutingAssembly().GetName().Name & LocalizedStrings.ObtenerSimbolo(4614) & Me.GetType().ToString())
-        _diskProcessorKey = _diskName & _licenseSerial
+        _resizer = New RedimensionarNet(_dbConnection, _disco, _procesador)
+        _colorizer = New ColorearNet(_dbConnection, _disco, _procesador, Reflection.Assembly.GetExecutingAssembly().GetName().Name & LocalizedStrings.ObtenerSimbolo(4614) & Me.GetType().ToString())
+        _diskProcessorKey = _disco & _procesador
         AbroConexionInformes()
         _databaseName = obtenerNombreBD()
         lanzarPrincipal()
@@ -139,7 +139,7 @@ Partial Public Class frmMenuFast
     End Sub
 
     Private Sub TranslateFormIfNeeded()
-        If _licenseOwner <> LocalizedStrings.ObtenerSimbolo(513) Then
+        If _idiomaTrad <> LocalizedStrings.ObtenerSimbolo(513) Then
             _translator = New UtilidadesNet.IdiomasNet
             _translator.TraducirFormulario(_dbConnection, Me)
         End If
