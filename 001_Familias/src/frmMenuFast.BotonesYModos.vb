@@ -20,7 +20,7 @@ Partial Public Class frmMenuFast
             aviso.ShowDialog()
             Exit Sub
         End If
-        _mensajeInicial = LocalizedStrings.GetString(407)
+        _modoEdicion = LocalizedStrings.GetString(407)
         limpiarcajas()
         habilitardatos()
         ModoCambios()

@@ -34,9 +34,9 @@ Partial Public Class frmMenuFast
 
 
         If txt_nombre_menu.Text.Length > 0 Then
-            ' When the level limit is zero or less, the position and numeric description are not
-            ' required, and the limit is set to 1.
-            If _levelLimit > 0 Then
+            ' When _mostrarCaja is zero or less, the position and numeric description are not
+            ' required, and _mostrarCaja is set to 1.
+            If _mostrarCaja > 0 Then
                 If txt_posicionpantalla_menu.Text.Length > 0 Then
                     If txt_descripcionnumerica_menu.Text.Length > 0 Then
                     Else
@@ -50,7 +50,7 @@ Partial Public Class frmMenuFast
                     txt_posicionpantalla_menu.Focus()
                 End If
             Else
-                _levelLimit = 1
+                _mostrarCaja = 1
             End If
         Else
             Dim result = MsgBox(My_Resources.Resources.CampoNulo, MsgBoxStyle.Information, My_Resources.Resources.Avis)
@@ -140,7 +140,7 @@ Partial Public Class frmMenuFast
 
     Private Sub cmdmodificar_Click(sender As Object, e As EventArgs) Handles cmdmodificar.Click
 
-        _mensajeInicial = "m"
+        _modoEdicion = "m"
         habilitardatos()
         ModoCambios()
 
@@ -148,7 +148,7 @@ Partial Public Class frmMenuFast
 
     Private Sub bt_cancelar_Click(sender As Object, e As EventArgs) Handles bt_cancelar.Click
 
-        _mensajeInicial = "n"
+        _modoEdicion = "n"
         deshabilitardatos()
         ModoNavegacion()
 

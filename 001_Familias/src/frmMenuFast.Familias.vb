@@ -61,7 +61,7 @@ Partial Public Class frmMenuFast
         cargarzonas()
         ' Called with bandera False, so the first family is selected and its details shown.
         CargarFamilias()
-        _mensajeInicial = LocalizedStrings.Traducir(5112)
+        _modoEdicion = LocalizedStrings.Traducir(5112)
 
         deshabilitardatos()
         'familia

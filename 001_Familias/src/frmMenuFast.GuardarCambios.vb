@@ -12,12 +12,12 @@ Partial Public Class frmMenuFast
         Dim Val_impuestomenufast As String
         Dim Val_preciomenufast As String
 
-        If _mensajeInicial = LocalizedStrings.GetString(407) Then 'insert
+        If _modoEdicion = LocalizedStrings.GetString(407) Then 'insert
             If (comprobarSiExiste() = False) Then
                 If Check_mostrarencaja_si_menu.Checked Then
-                    _levelLimit = 0 ' "" y se deja reflejado en la vista 
+                    _mostrarCaja = 0 ' "" y se deja reflejado en la vista 
                 Else
-                    _levelLimit = -1
+                    _mostrarCaja = -1
                 End If
 
                 Val_impuestomenufast = IIf(txt_impuesto.Text.Length < 1, LocalizedStrings.GetString(4364), Replace(txt_impuesto.Text, "'", "''"))
@@ -47,7 +47,7 @@ Partial Public Class frmMenuFast
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7630) & 0 & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7645) & Replace(txt_posicionpantalla_menu.Text, "'", "''") & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(16187) & Val_preciomenufast & LocalizedStrings.GetString(7597)
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7673) & _levelLimit & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7673) & _mostrarCaja & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7702) & _familyColorTag & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7715) & IIf(txt_descripcionnumerica_menu.Text.Length = 0, 0, Replace(txt_descripcionnumerica_menu.Text, "'", "''")) & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7742) & _estadoActivo & LocalizedStrings.GetString(7597)
@@ -75,7 +75,7 @@ Partial Public Class frmMenuFast
             End If
 
 
-        ElseIf _mensajeInicial = LocalizedStrings.GetString(365) Then
+        ElseIf _modoEdicion = LocalizedStrings.GetString(365) Then
             If (comprobarSiExiste() = False) Then
 
 
@@ -98,9 +98,9 @@ Partial Public Class frmMenuFast
 
 
                 If Check_mostrarencaja_si_menu.Checked Then
-                    _levelLimit = 0 ' "" y se deja reflejado en la vista 
+                    _mostrarCaja = 0 ' "" y se deja reflejado en la vista 
                 Else
-                    _levelLimit = -1
+                    _mostrarCaja = -1
                 End If
 
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7600) & Replace(txt_nombre_menu.Text, "'", "''") & LocalizedStrings.GetString(7597)
@@ -108,7 +108,7 @@ Partial Public Class frmMenuFast
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7630) & 0 & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7645) & Replace(txt_posicionpantalla_menu.Text, "'", "''") & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(16187) & Val_preciomenufast & LocalizedStrings.GetString(7597)
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7673) & _levelLimit & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7673) & _mostrarCaja & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7702) & _familyColorTag & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7715) & IIf(txt_descripcionnumerica_menu.Text.Length = 0, 0, Replace(txt_descripcionnumerica_menu.Text, "'", "''")) & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7742) & _estadoActivo & LocalizedStrings.GetString(7597)

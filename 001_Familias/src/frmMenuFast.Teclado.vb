@@ -128,7 +128,7 @@ Partial Public Class frmMenuFast
 
                 Select Case _activeTextBox.Name
                     Case "ct_buscar", "ct_buscar_n" 'cajas de buscar clientesreservas
-                        obj = _checks.textoNumerico(b.Tag, _activeTextBox, _secondaryLevel)
+                        obj = _checks.textoNumerico(b.Tag, _activeTextBox, _decimales)
                     Case "cel1", "cel2"
                         obj = _checks.textoSoloNumeros(b.Tag)
                     Case Else

@@ -35,9 +35,9 @@ Partial Public Class frmMenuFast
     Dim _conexion As ConexionNet
     Dim _statusText As String = ""
     Dim _codigoFamilia As Long = -1
-    Dim _levelLimit As Integer = 3
-    Dim _secondaryLevel As Integer = 2
-    Dim _mensajeInicial As String = LocalizedStrings.ObtenerSimbolo(5112)
+    Dim _mostrarCaja As Integer = 3
+    Dim _decimales As Integer = 2
+    Dim _modoEdicion As String = LocalizedStrings.ObtenerSimbolo(5112)
     Dim _auxText As String = ""
     Dim _rutaImagen As String = ""
     Dim _checks As New ComprobacionesNet
