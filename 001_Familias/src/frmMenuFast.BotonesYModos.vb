@@ -5,7 +5,7 @@ Partial Public Class frmMenuFast
     Inherits System.Windows.Forms.Form
 
     ''' <summary>The course a product picked in the list goes to: 1, 2 or 3, set by the three ANADIR buttons.</summary>
-    Dim n As Integer
+    Dim _nivelPlato As Integer
     Dim cod_categoria As Long
     ''' <summary>The heading that Label6 shows before the family name, as CargarFamilias writes it.</summary>
     Dim cs_nom_familia As String = LocalizedStrings.Traducir(5647)

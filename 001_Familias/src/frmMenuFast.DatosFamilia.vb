@@ -119,8 +119,8 @@ Partial Public Class frmMenuFast
                             picimagenfamiliamenu.Image = Image.FromFile(Application.StartupPath & LocalizedStrings.cLit(5607) & dt(LocalizedStrings.cLit(5594)))
                             On Error GoTo 0
                         End If
-                        _auxText = dt(LocalizedStrings.cLit(5594))
-                        picimagenfamiliamenu.Tag = _auxText
+                        _nombreImagen = dt(LocalizedStrings.cLit(5594))
+                        picimagenfamiliamenu.Tag = _nombreImagen
                     End If
                 Else
                     picimagenfamiliamenu.Image = Nothing

@@ -104,9 +104,9 @@ Partial Public Class frmMenuFast
             Dim sql As String = ""
 
             ' The level comes from the first course, second course and dessert buttons. Any other
-            ' value of n adds nothing, and each branch reloads only the list for its own level.
-            If Not existeProducto(lblCodFamilia.Tag, codigo, n) Then
-                If n = 1 Then
+            ' value of _nivelPlato adds nothing, and each branch reloads only the list for its own level.
+            If Not existeProducto(lblCodFamilia.Tag, codigo, _nivelPlato) Then
+                If _nivelPlato = 1 Then
                     nivelProducto = 1
 
                     sql = "nFamilia=" & _codigoFamilia & ","
@@ -115,7 +115,7 @@ Partial Public Class frmMenuFast
                     sql &= "Descripcion='" & nombre.Replace("'", "''") & "',"
                     _conexion.Insert_BD_Local("ArticulosWeb", sql, "", False, "")
                     cargarproductosprimer(_codigoFamilia)
-                ElseIf n = 2 Then
+                ElseIf _nivelPlato = 2 Then
                     nivelProducto = 2
 
                     sql = "nFamilia=" & _codigoFamilia & ","
@@ -124,7 +124,7 @@ Partial Public Class frmMenuFast
                     sql &= "Descripcion='" & nombre.Replace("'", "''") & "',"
                     _conexion.Insert_BD_Local("ArticulosWeb", sql, "", False, "")
                     cargarproductossegundo(_codigoFamilia)
-                ElseIf n = 3 Then
+                ElseIf _nivelPlato = 3 Then
                     nivelProducto = 3
 
                     sql = "nFamilia=" & _codigoFamilia & ","
@@ -197,18 +197,18 @@ Partial Public Class frmMenuFast
         ' All three buttons are reset first, so only the button just pressed shows as the selected
         ' level.
         ColorearBotones()
-        n = 1
+        _nivelPlato = 1
         sender.BackColor = _colorizer.ObtenerColor_Foco
     End Sub
 
     Private Sub bt_anadir_segundo_Click(sender As Object, e As EventArgs) Handles bt_anadir_segundo.Click
         ColorearBotones()
-        n = 2
+        _nivelPlato = 2
         sender.BackColor = _colorizer.ObtenerColor_Foco
     End Sub
     Private Sub bt_anadir_postre_Click(sender As Object, e As EventArgs) Handles bt_anadir_postre.Click
         ColorearBotones()
-        n = 3
+        _nivelPlato = 3
         sender.BackColor = _colorizer.ObtenerColor_Foco
     End Sub
 

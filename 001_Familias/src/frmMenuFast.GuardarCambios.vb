@@ -24,15 +24,15 @@ Partial Public Class frmMenuFast
                 Val_preciomenufast = IIf(txt_pvp.Text.Length < 1, LocalizedStrings.GetString(4364), Replace(txt_pvp.Text, "'", "''"))
                 _estadoActivo = True
                 _rutaImagen = ""
-                _auxText = ""
+                _nombreImagen = ""
 
                 If Me.picimagenfamiliamenu.Tag <> "" Then
                     On Error Resume Next
 
                     _rutaImagen = Me.picimagenfamiliamenu.Tag
-                    _auxText = System.IO.Path.GetFileName(_rutaImagen)
+                    _nombreImagen = System.IO.Path.GetFileName(_rutaImagen)
 
-                    FileCopy(_rutaImagen, Application.StartupPath & LocalizedStrings.GetString(5607) & _auxText)
+                    FileCopy(_rutaImagen, Application.StartupPath & LocalizedStrings.GetString(5607) & _nombreImagen)
 
                     On Error GoTo 0
                 End If
@@ -43,7 +43,7 @@ Partial Public Class frmMenuFast
                 ' Quotes in the typed text are doubled so each value stays inside its quotes.
                 consultaWEbService = LocalizedStrings.GetString(7582) & _codigoFamilia & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7600) & Replace(txt_nombre_menu.Text, "'", "''") & LocalizedStrings.GetString(7597)
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7615) & Replace(_auxText, "'", "''") & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7615) & Replace(_nombreImagen, "'", "''") & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7630) & 0 & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7645) & Replace(txt_posicionpantalla_menu.Text, "'", "''") & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(16187) & Val_preciomenufast & LocalizedStrings.GetString(7597)
@@ -82,16 +82,16 @@ Partial Public Class frmMenuFast
                 Val_impuestomenufast = IIf(txt_impuesto.Text.Length < 1, LocalizedStrings.GetString(4364), Replace(txt_impuesto.Text, "'", "''"))
                 Val_preciomenufast = IIf(txt_pvp.Text.Length < 1, LocalizedStrings.GetString(4364), Replace(txt_pvp.Text, "'", "''"))
                 _estadoActivo = True
-                _auxText = ""
+                _nombreImagen = ""
 
 
                 If Me.picimagenfamiliamenu.Tag <> "" Then
                     On Error Resume Next
 
                     _rutaImagen = Me.picimagenfamiliamenu.Tag
-                    _auxText = System.IO.Path.GetFileName(_rutaImagen)
+                    _nombreImagen = System.IO.Path.GetFileName(_rutaImagen)
 
-                    FileCopy(_rutaImagen, Application.StartupPath & LocalizedStrings.GetString(5607) & _auxText)
+                    FileCopy(_rutaImagen, Application.StartupPath & LocalizedStrings.GetString(5607) & _nombreImagen)
 
                     On Error GoTo 0
                 End If
@@ -104,7 +104,7 @@ Partial Public Class frmMenuFast
                 End If
 
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7600) & Replace(txt_nombre_menu.Text, "'", "''") & LocalizedStrings.GetString(7597)
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7615) & Replace(_auxText, "'", "''") & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7615) & Replace(_nombreImagen, "'", "''") & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7630) & 0 & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7645) & Replace(txt_posicionpantalla_menu.Text, "'", "''") & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(16187) & Val_preciomenufast & LocalizedStrings.GetString(7597)

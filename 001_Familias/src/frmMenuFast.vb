@@ -38,7 +38,7 @@ Partial Public Class frmMenuFast
     Dim _mostrarCaja As Integer = 3
     Dim _decimales As Integer = 2
     Dim _modoEdicion As String = LocalizedStrings.ObtenerSimbolo(5112)
-    Dim _auxText As String = ""
+    Dim _nombreImagen As String = ""
     Dim _rutaImagen As String = ""
     Dim _checks As New ComprobacionesNet
     Dim _bindingSource As New BindingSource
