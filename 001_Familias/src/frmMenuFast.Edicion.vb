@@ -67,11 +67,11 @@ Partial Public Class frmMenuFast
         ' Single quotes are doubled so that a name such as O'Hara is matched literally inside the
         ' SQL string.
         Dim sql = "SELECT Descripcion FROM ArticulosWeb WHERE descripcion='" & txt_descripcionnumerica_menu.Text.Replace("'", "''") & "'"
-        Dim dr_datoscliente As DataTableReader = _conexion.ConsultaBD_DataTableReader(sql)
-        If dr_datoscliente.Read() = True Then
+        Dim dr_datos As DataTableReader = _conexion.ConsultaBD_DataTableReader(sql)
+        If dr_datos.Read() = True Then
             existecod = True
         End If
-        dr_datoscliente.Close()
+        dr_datos.Close()
         Return existecod
     End Function
 

@@ -18,12 +18,12 @@ Partial Public Class frmMenuFast
         sender.SelectAll()
 
     End Sub
-    Private Sub TextBoxEnterColor(sender As Object, e As EventArgs) Handles txtNumProd1.LostFocus, txtNumProd3.LostFocus, txtNumProd2.LostFocus
+    Private Sub RestoreColorOnLeave(sender As Object, e As EventArgs) Handles txtNumProd1.LostFocus, txtNumProd3.LostFocus, txtNumProd2.LostFocus
         sender.BackColor = _colorizer.ObtenercolorTextBox
 
 
     End Sub
-    Private Sub HighlightOnLeave(sender As Object, e As EventArgs) Handles txtNivel1.GotFocus, txtNivel3.GotFocus, txtNivel2.GotFocus
+    Private Sub HighlightOnFocus(sender As Object, e As EventArgs) Handles txtNivel1.GotFocus, txtNivel3.GotFocus, txtNivel2.GotFocus
         sender.BackColor = _colorizer.ObtenerColor_Foco
         sender.SelectAll()
 
@@ -155,7 +155,7 @@ Partial Public Class frmMenuFast
         End If
     End Sub
 
-    Private Sub ClearProductImage(sender As Object, e As EventArgs) Handles cmdQuitarImagen.Click
+    Private Sub ClearMenuImage(sender As Object, e As EventArgs) Handles cmdQuitarImagen.Click
         picimagenfamiliamenu.Image = Nothing
         ' The tag is cleared with the image so the two stay in step.
         picimagenfamiliamenu.Tag = ""
