@@ -224,11 +224,9 @@ Partial Public Class frmMenuFast
     Sub objPanel_productosprimer_Click(ByVal sender As Object, ByVal contenedor As PanelTactil2017.ObjetoPanel) Handles objPanel_productosprimer.ClickBoton
 
         Dim Resp As String
-        Dim nombreproducto As String
         Dim codigoproducto As Long
 
         codigoproducto = contenedor.Valor
-        nombreproducto = contenedor.TextoLabel
 
         Resp = MsgBox(LocalizedStrings.cLit(6031), MsgBoxStyle.OkCancel)
 
@@ -238,7 +236,7 @@ Partial Public Class frmMenuFast
             ' Course number stored with the link: 1 for first course, 2 for second.
             Dim t_fam As Integer = 1
 
-            Dim ID As Integer = _conexion.GrabacionBD(LocalizedStrings.cLit(6132) & codigoproducto & LocalizedStrings.cLit(6223) & t_fam & LocalizedStrings.cLit(6252) & _codigoFamilia & LocalizedStrings.cLit(5964))
+            _conexion.GrabacionBD(LocalizedStrings.cLit(6132) & codigoproducto & LocalizedStrings.cLit(6223) & t_fam & LocalizedStrings.cLit(6252) & _codigoFamilia & LocalizedStrings.cLit(5964))
 
             ' Redraws the first-course buttons after the insert. The list is rebuilt for
             ' _codigoFamilia, whatever code is passed here.
@@ -323,11 +321,9 @@ Partial Public Class frmMenuFast
     Sub objPanel_productossegundo_Click(ByVal sender As Object, ByVal contenedor As PanelTactil2017.ObjetoPanel) Handles objPanel_productossegundo.ClickBoton
 
         Dim Resp As String
-        Dim nombreproducto As String
         Dim codigoproducto As Long
 
         codigoproducto = contenedor.Valor
-        nombreproducto = contenedor.TextoLabel
 
         Resp = MsgBox(LocalizedStrings.cLit(6031), MsgBoxStyle.OkCancel)
 
@@ -335,7 +331,7 @@ Partial Public Class frmMenuFast
 
             Dim t_fam As Integer = 2
 
-            Dim ID As Integer = _conexion.GrabacionBD(LocalizedStrings.cLit(6132) & codigoproducto & LocalizedStrings.cLit(6223) & t_fam & LocalizedStrings.cLit(6252) & _codigoFamilia & LocalizedStrings.cLit(5964))
+            _conexion.GrabacionBD(LocalizedStrings.cLit(6132) & codigoproducto & LocalizedStrings.cLit(6223) & t_fam & LocalizedStrings.cLit(6252) & _codigoFamilia & LocalizedStrings.cLit(5964))
 
             cargarproductossegundo(codigoproducto)
 

@@ -86,7 +86,7 @@ Partial Public Class frmMenuFast
 
         If dr_datos.Read() = True Then
             existe = True
-            Dim key = MsgBox("Ya existe el articulo en la familia. ")
+            MsgBox("Ya existe el articulo en la familia. ")
         End If
 
         dr_datos.Read()
