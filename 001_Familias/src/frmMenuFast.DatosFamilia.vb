@@ -231,7 +231,7 @@ Partial Public Class frmMenuFast
         Resp = MsgBox(LocalizedStrings.cLit(6031), MsgBoxStyle.OkCancel)
 
         ' MsgBox returns 1 for OK and 2 for Cancel, so only OK writes the link.
-        If Resp = 1 Then
+        If Resp = MsgBoxResult.Ok Then
 
             ' Course number stored with the link: 1 for first course, 2 for second.
             Dim t_fam As Integer = 1
@@ -327,7 +327,7 @@ Partial Public Class frmMenuFast
 
         Resp = MsgBox(LocalizedStrings.cLit(6031), MsgBoxStyle.OkCancel)
 
-        If Resp = 1 Then
+        If Resp = MsgBoxResult.Ok Then
 
             Dim t_fam As Integer = 2
 

@@ -327,7 +327,7 @@ Partial Public Class frmMenuFast
             resp_borrar_famil = MsgBox(My_Resources.Resources.EstasSeguroDeBorrarFamilia + _familiaNombre + My_Resources.Resources.QuesteTieneProductos, MsgBoxStyle.OkCancel, Nothing)
             ' 1 is the value MsgBox returns for OK. Cancel leaves the menu and its products
             ' untouched.
-            If resp_borrar_famil = 1 Then
+            If resp_borrar_famil = MsgBoxResult.Ok Then
                 Dim result = MsgBox(My_Resources.Resources.ElArticulo + _familiaNombre + My_Resources.Resources.Eliminadocorrec, MsgBoxStyle.OkOnly, Nothing)
                 ' The menu row is removed first, then every product assigned to it.
                 _conexion.Delete_BD_Local("Familias", "", False, "WHERE Familia ='" & lblCodFamilia.Tag & "'")
