@@ -34,9 +34,9 @@ Partial Public Class frmMenuFast
 
 
         If txt_nombre_menu.Text.Length > 0 Then
-            ' When the level limit is zero or less, the position and numeric description are not
-            ' required, and the limit is set to 1.
-            If _levelLimit > 0 Then
+            ' When _mostrarCaja is zero or less, the position and numeric description are not
+            ' required, and _mostrarCaja is set to 1.
+            If _mostrarCaja > 0 Then
                 If txt_posicionpantalla_menu.Text.Length > 0 Then
                     If txt_descripcionnumerica_menu.Text.Length > 0 Then
                     Else
@@ -50,7 +50,7 @@ Partial Public Class frmMenuFast
                     txt_posicionpantalla_menu.Focus()
                 End If
             Else
-                _levelLimit = 1
+                _mostrarCaja = 1
             End If
         Else
             Dim result = MsgBox(My.Resources.CampoNulo, MsgBoxStyle.Information, My.Resources.Avis)
@@ -67,11 +67,11 @@ Partial Public Class frmMenuFast
         ' Single quotes are doubled so that a name such as O'Hara is matched literally inside the
         ' SQL string.
         Dim sql = "SELECT Descripcion FROM ArticulosWeb WHERE descripcion='" & txt_descripcionnumerica_menu.Text.Replace("'", "''") & "'"
-        Dim dr_datoscliente As DataTableReader = _conexion.ConsultaBD_DataTableReader(sql)
-        If dr_datoscliente.Read() = True Then
+        Dim dr_datos As DataTableReader = _conexion.ConsultaBD_DataTableReader(sql)
+        If dr_datos.Read() = True Then
             existecod = True
         End If
-        dr_datoscliente.Close()
+        dr_datos.Close()
         Return existecod
     End Function
 
@@ -86,7 +86,7 @@ Partial Public Class frmMenuFast
 
         If dr_datos.Read() = True Then
             existe = True
-            Dim key = MsgBox("Ya existe el articulo en la familia. ")
+            MsgBox("Ya existe el articulo en la familia. ")
         End If
 
         dr_datos.Read()
@@ -104,9 +104,9 @@ Partial Public Class frmMenuFast
             Dim sql As String = ""
 
             ' The level comes from the first course, second course and dessert buttons. Any other
-            ' value of n adds nothing, and each branch reloads only the list for its own level.
-            If Not existeProducto(lblCodFamilia.Tag, codigo, n) Then
-                If n = 1 Then
+            ' value of _nivelPlato adds nothing, and each branch reloads only the list for its own level.
+            If Not existeProducto(lblCodFamilia.Tag, codigo, _nivelPlato) Then
+                If _nivelPlato = 1 Then
                     nivelProducto = 1
 
                     sql = "nFamilia=" & _codigoFamilia & ","
@@ -115,7 +115,7 @@ Partial Public Class frmMenuFast
                     sql &= "Descripcion='" & nombre.Replace("'", "''") & "',"
                     _conexion.Insert_BD_Local("ArticulosWeb", sql, "", False, "")
                     cargarproductosprimer(_codigoFamilia)
-                ElseIf n = 2 Then
+                ElseIf _nivelPlato = 2 Then
                     nivelProducto = 2
 
                     sql = "nFamilia=" & _codigoFamilia & ","
@@ -124,7 +124,7 @@ Partial Public Class frmMenuFast
                     sql &= "Descripcion='" & nombre.Replace("'", "''") & "',"
                     _conexion.Insert_BD_Local("ArticulosWeb", sql, "", False, "")
                     cargarproductossegundo(_codigoFamilia)
-                ElseIf n = 3 Then
+                ElseIf _nivelPlato = 3 Then
                     nivelProducto = 3
 
                     sql = "nFamilia=" & _codigoFamilia & ","
@@ -140,7 +140,7 @@ Partial Public Class frmMenuFast
 
     Private Sub cmdmodificar_Click(sender As Object, e As EventArgs) Handles cmdmodificar.Click
 
-        _mensajeInicial = "m"
+        _modoEdicion = "m"
         habilitardatos()
         ModoCambios()
 
@@ -148,7 +148,7 @@ Partial Public Class frmMenuFast
 
     Private Sub bt_cancelar_Click(sender As Object, e As EventArgs) Handles bt_cancelar.Click
 
-        _mensajeInicial = "n"
+        _modoEdicion = "n"
         deshabilitardatos()
         ModoNavegacion()
 
@@ -197,18 +197,18 @@ Partial Public Class frmMenuFast
         ' All three buttons are reset first, so only the button just pressed shows as the selected
         ' level.
         ColorearBotones()
-        n = 1
+        _nivelPlato = 1
         sender.BackColor = _colorizer.ObtenerColor_Foco
     End Sub
 
     Private Sub bt_anadir_segundo_Click(sender As Object, e As EventArgs) Handles bt_anadir_segundo.Click
         ColorearBotones()
-        n = 2
+        _nivelPlato = 2
         sender.BackColor = _colorizer.ObtenerColor_Foco
     End Sub
     Private Sub bt_anadir_postre_Click(sender As Object, e As EventArgs) Handles bt_anadir_postre.Click
         ColorearBotones()
-        n = 3
+        _nivelPlato = 3
         sender.BackColor = _colorizer.ObtenerColor_Foco
     End Sub
 
@@ -310,7 +310,7 @@ Partial Public Class frmMenuFast
         ' With the "Esencial" licence, menus cannot be deleted. The licence notice is shown
         ' instead.
         If sLicActiva = "Esencial" Then
-            Dim frmlic = New Avisos.frmModCaducado(_dbConnection, _diskName, _licenseSerial, _resizer, _licenseOwner)
+            Dim frmlic = New Avisos.frmModCaducado(_dbConnection, _disco, _procesador, _resizer, _idiomaTrad)
             frmlic.ShowDialog()
             Exit Sub
         End If
@@ -327,7 +327,7 @@ Partial Public Class frmMenuFast
             resp_borrar_famil = MsgBox(My.Resources.EstasSeguroDeBorrarFamilia + _familiaNombre + My.Resources.QuesteTieneProductos, MsgBoxStyle.OkCancel, Nothing)
             ' 1 is the value MsgBox returns for OK. Cancel leaves the menu and its products
             ' untouched.
-            If resp_borrar_famil = 1 Then
+            If resp_borrar_famil = MsgBoxResult.Ok Then
                 Dim result = MsgBox(My.Resources.ElArticulo + _familiaNombre + My.Resources.Eliminadocorrec, MsgBoxStyle.OkOnly, Nothing)
                 ' The menu row is removed first, then every product assigned to it.
                 _conexion.Delete_BD_Local("Familias", "", False, "WHERE Familia ='" & lblCodFamilia.Tag & "'")

@@ -18,12 +18,12 @@ Partial Public Class frmMenuFast
         sender.SelectAll()
 
     End Sub
-    Private Sub TextBoxEnterColor(sender As Object, e As EventArgs) Handles txtNumProd1.LostFocus, txtNumProd3.LostFocus, txtNumProd2.LostFocus
+    Private Sub RestoreColorOnLeave(sender As Object, e As EventArgs) Handles txtNumProd1.LostFocus, txtNumProd3.LostFocus, txtNumProd2.LostFocus
         sender.BackColor = _colorizer.ObtenercolorTextBox
 
 
     End Sub
-    Private Sub HighlightOnLeave(sender As Object, e As EventArgs) Handles txtNivel1.GotFocus, txtNivel3.GotFocus, txtNivel2.GotFocus
+    Private Sub HighlightOnFocus(sender As Object, e As EventArgs) Handles txtNivel1.GotFocus, txtNivel3.GotFocus, txtNivel2.GotFocus
         sender.BackColor = _colorizer.ObtenerColor_Foco
         sender.SelectAll()
 
@@ -68,7 +68,7 @@ Partial Public Class frmMenuFast
         ' A licence type of 3 counts as valid without a date check; any other type is checked by
         ' date.
         If ((IsLicenseValid())) = False Then
-            Dim frmCaducadoOpciones As New frmModCaducado(_dbConnection, _diskName, _licenseSerial, _resizer, _licenseOwner)
+            Dim frmCaducadoOpciones As New frmModCaducado(_dbConnection, _disco, _procesador, _resizer, _idiomaTrad)
             frmCaducadoOpciones.ShowDialog()
             ' Clears the shared instance so it no longer points at this form once it is closed.
             _instance = Nothing
@@ -128,7 +128,7 @@ Partial Public Class frmMenuFast
 
                 Select Case _activeTextBox.Name
                     Case "ct_buscar", "ct_buscar_n" 'cajas de buscar clientesreservas
-                        obj = _checks.textoNumerico(b.Tag, _activeTextBox, _secondaryLevel)
+                        obj = _checks.textoNumerico(b.Tag, _activeTextBox, _decimales)
                     Case "cel1", "cel2"
                         obj = _checks.textoSoloNumeros(b.Tag)
                     Case Else
@@ -155,7 +155,7 @@ Partial Public Class frmMenuFast
         End If
     End Sub
 
-    Private Sub ClearProductImage(sender As Object, e As EventArgs) Handles cmdQuitarImagen.Click
+    Private Sub ClearMenuImage(sender As Object, e As EventArgs) Handles cmdQuitarImagen.Click
         picimagenfamiliamenu.Image = Nothing
         ' The tag is cleared with the image so the two stay in step.
         picimagenfamiliamenu.Tag = ""

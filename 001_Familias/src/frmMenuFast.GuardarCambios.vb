@@ -12,27 +12,27 @@ Partial Public Class frmMenuFast
         Dim Val_impuestomenufast As String
         Dim Val_preciomenufast As String
 
-        If _mensajeInicial = LocalizedStrings.GetString(407) Then 'insert
+        If _modoEdicion = LocalizedStrings.GetString(407) Then 'insert
             If (comprobarSiExiste() = False) Then
                 If Check_mostrarencaja_si_menu.Checked Then
-                    _levelLimit = 0 ' "" y se deja reflejado en la vista 
+                    _mostrarCaja = 0 ' "" y se deja reflejado en la vista 
                 Else
-                    _levelLimit = -1
+                    _mostrarCaja = -1
                 End If
 
                 Val_impuestomenufast = IIf(txt_impuesto.Text.Length < 1, LocalizedStrings.GetString(4364), Replace(txt_impuesto.Text, "'", "''"))
                 Val_preciomenufast = IIf(txt_pvp.Text.Length < 1, LocalizedStrings.GetString(4364), Replace(txt_pvp.Text, "'", "''"))
                 _estadoActivo = True
                 _rutaImagen = ""
-                _auxText = ""
+                _nombreImagen = ""
 
                 If Me.picimagenfamiliamenu.Tag <> "" Then
                     On Error Resume Next
 
                     _rutaImagen = Me.picimagenfamiliamenu.Tag
-                    _auxText = System.IO.Path.GetFileName(_rutaImagen)
+                    _nombreImagen = System.IO.Path.GetFileName(_rutaImagen)
 
-                    FileCopy(_rutaImagen, Application.StartupPath & LocalizedStrings.GetString(5607) & _auxText)
+                    FileCopy(_rutaImagen, Application.StartupPath & LocalizedStrings.GetString(5607) & _nombreImagen)
 
                     On Error GoTo 0
                 End If
@@ -43,11 +43,11 @@ Partial Public Class frmMenuFast
                 ' Quotes in the typed text are doubled so each value stays inside its quotes.
                 consultaWEbService = LocalizedStrings.GetString(7582) & _codigoFamilia & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7600) & Replace(txt_nombre_menu.Text, "'", "''") & LocalizedStrings.GetString(7597)
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7615) & Replace(_auxText, "'", "''") & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7615) & Replace(_nombreImagen, "'", "''") & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7630) & 0 & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7645) & Replace(txt_posicionpantalla_menu.Text, "'", "''") & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(16187) & Val_preciomenufast & LocalizedStrings.GetString(7597)
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7673) & _levelLimit & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7673) & _mostrarCaja & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7702) & _familyColorTag & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7715) & IIf(txt_descripcionnumerica_menu.Text.Length = 0, 0, Replace(txt_descripcionnumerica_menu.Text, "'", "''")) & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7742) & _estadoActivo & LocalizedStrings.GetString(7597)
@@ -75,40 +75,40 @@ Partial Public Class frmMenuFast
             End If
 
 
-        ElseIf _mensajeInicial = LocalizedStrings.GetString(365) Then
+        ElseIf _modoEdicion = LocalizedStrings.GetString(365) Then
             If (comprobarSiExiste() = False) Then
 
 
                 Val_impuestomenufast = IIf(txt_impuesto.Text.Length < 1, LocalizedStrings.GetString(4364), Replace(txt_impuesto.Text, "'", "''"))
                 Val_preciomenufast = IIf(txt_pvp.Text.Length < 1, LocalizedStrings.GetString(4364), Replace(txt_pvp.Text, "'", "''"))
                 _estadoActivo = True
-                _auxText = ""
+                _nombreImagen = ""
 
 
                 If Me.picimagenfamiliamenu.Tag <> "" Then
                     On Error Resume Next
 
                     _rutaImagen = Me.picimagenfamiliamenu.Tag
-                    _auxText = System.IO.Path.GetFileName(_rutaImagen)
+                    _nombreImagen = System.IO.Path.GetFileName(_rutaImagen)
 
-                    FileCopy(_rutaImagen, Application.StartupPath & LocalizedStrings.GetString(5607) & _auxText)
+                    FileCopy(_rutaImagen, Application.StartupPath & LocalizedStrings.GetString(5607) & _nombreImagen)
 
                     On Error GoTo 0
                 End If
 
 
                 If Check_mostrarencaja_si_menu.Checked Then
-                    _levelLimit = 0 ' "" y se deja reflejado en la vista 
+                    _mostrarCaja = 0 ' "" y se deja reflejado en la vista 
                 Else
-                    _levelLimit = -1
+                    _mostrarCaja = -1
                 End If
 
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7600) & Replace(txt_nombre_menu.Text, "'", "''") & LocalizedStrings.GetString(7597)
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7615) & Replace(_auxText, "'", "''") & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7615) & Replace(_nombreImagen, "'", "''") & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7630) & 0 & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7645) & Replace(txt_posicionpantalla_menu.Text, "'", "''") & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(16187) & Val_preciomenufast & LocalizedStrings.GetString(7597)
-                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7673) & _levelLimit & LocalizedStrings.GetString(7597)
+                consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7673) & _mostrarCaja & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7702) & _familyColorTag & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7715) & IIf(txt_descripcionnumerica_menu.Text.Length = 0, 0, Replace(txt_descripcionnumerica_menu.Text, "'", "''")) & LocalizedStrings.GetString(7597)
                 consultaWEbService = consultaWEbService & LocalizedStrings.GetString(7742) & _estadoActivo & LocalizedStrings.GetString(7597)

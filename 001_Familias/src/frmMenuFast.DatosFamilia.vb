@@ -119,8 +119,8 @@ Partial Public Class frmMenuFast
                             picimagenfamiliamenu.Image = Image.FromFile(Application.StartupPath & LocalizedStrings.cLit(5607) & dt(LocalizedStrings.cLit(5594)))
                             On Error GoTo 0
                         End If
-                        _auxText = dt(LocalizedStrings.cLit(5594))
-                        picimagenfamiliamenu.Tag = _auxText
+                        _nombreImagen = dt(LocalizedStrings.cLit(5594))
+                        picimagenfamiliamenu.Tag = _nombreImagen
                     End If
                 Else
                     picimagenfamiliamenu.Image = Nothing
@@ -224,21 +224,19 @@ Partial Public Class frmMenuFast
     Sub objPanel_productosprimer_Click(ByVal sender As Object, ByVal contenedor As PanelTactil2017.ObjetoPanel) Handles objPanel_productosprimer.ClickBoton
 
         Dim Resp As String
-        Dim nombreproducto As String
         Dim codigoproducto As Long
 
         codigoproducto = contenedor.Valor
-        nombreproducto = contenedor.TextoLabel
 
         Resp = MsgBox(LocalizedStrings.cLit(6031), MsgBoxStyle.OkCancel)
 
         ' MsgBox returns 1 for OK and 2 for Cancel, so only OK writes the link.
-        If Resp = 1 Then
+        If Resp = MsgBoxResult.Ok Then
 
             ' Course number stored with the link: 1 for first course, 2 for second.
             Dim t_fam As Integer = 1
 
-            Dim ID As Integer = _conexion.GrabacionBD(LocalizedStrings.cLit(6132) & codigoproducto & LocalizedStrings.cLit(6223) & t_fam & LocalizedStrings.cLit(6252) & _codigoFamilia & LocalizedStrings.cLit(5964))
+            _conexion.GrabacionBD(LocalizedStrings.cLit(6132) & codigoproducto & LocalizedStrings.cLit(6223) & t_fam & LocalizedStrings.cLit(6252) & _codigoFamilia & LocalizedStrings.cLit(5964))
 
             ' Redraws the first-course buttons after the insert. The list is rebuilt for
             ' _codigoFamilia, whatever code is passed here.
@@ -323,19 +321,17 @@ Partial Public Class frmMenuFast
     Sub objPanel_productossegundo_Click(ByVal sender As Object, ByVal contenedor As PanelTactil2017.ObjetoPanel) Handles objPanel_productossegundo.ClickBoton
 
         Dim Resp As String
-        Dim nombreproducto As String
         Dim codigoproducto As Long
 
         codigoproducto = contenedor.Valor
-        nombreproducto = contenedor.TextoLabel
 
         Resp = MsgBox(LocalizedStrings.cLit(6031), MsgBoxStyle.OkCancel)
 
-        If Resp = 1 Then
+        If Resp = MsgBoxResult.Ok Then
 
             Dim t_fam As Integer = 2
 
-            Dim ID As Integer = _conexion.GrabacionBD(LocalizedStrings.cLit(6132) & codigoproducto & LocalizedStrings.cLit(6223) & t_fam & LocalizedStrings.cLit(6252) & _codigoFamilia & LocalizedStrings.cLit(5964))
+            _conexion.GrabacionBD(LocalizedStrings.cLit(6132) & codigoproducto & LocalizedStrings.cLit(6223) & t_fam & LocalizedStrings.cLit(6252) & _codigoFamilia & LocalizedStrings.cLit(5964))
 
             cargarproductossegundo(codigoproducto)
 

@@ -5,7 +5,7 @@ Partial Public Class frmMenuFast
     Inherits System.Windows.Forms.Form
 
     ''' <summary>The course a product picked in the list goes to: 1, 2 or 3, set by the three ANADIR buttons.</summary>
-    Dim n As Integer
+    Dim _nivelPlato As Integer
     Dim cod_categoria As Long
     ''' <summary>The heading that Label6 shows before the family name, as CargarFamilias writes it.</summary>
     Dim cs_nom_familia As String = LocalizedStrings.Traducir(5647)
@@ -16,11 +16,11 @@ Partial Public Class frmMenuFast
     ''' </summary>
     Private Sub cmdnuevo_Click(sender As Object, e As EventArgs) Handles cmdnuevo.Click
         If _utilidades.ComprobarLimiteItems("Familias") Then
-            Dim aviso As New Avisos.frmAvisoLimite(_dbConnection, _diskName, _licenseSerial, _resizer, Application.StartupPath, "Familias")
+            Dim aviso As New Avisos.frmAvisoLimite(_dbConnection, _disco, _procesador, _resizer, Application.StartupPath, "Familias")
             aviso.ShowDialog()
             Exit Sub
         End If
-        _mensajeInicial = LocalizedStrings.GetString(407)
+        _modoEdicion = LocalizedStrings.GetString(407)
         limpiarcajas()
         habilitardatos()
         ModoCambios()
