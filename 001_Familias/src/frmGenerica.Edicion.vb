@@ -307,7 +307,7 @@ Partial Public Class frmGenerica
             ModoCambios()
             txt_nombrefamilia.Focus()
         Else
-            Dim aviso As New frmAvisoLimite(_dataConnection, _diskName, _processorName, _formResizer, _dataPath, "familias_restaurante")
+            Dim aviso As New frmAvisoLimite(_dataConnection, _diskName, _processorName, _formResizer, _idiomaTrad, "familias_restaurante")
             Dim ok As DialogResult = aviso.ShowDialog()
 
         End If
@@ -433,7 +433,7 @@ Partial Public Class frmGenerica
 
         ' An expired licence blocks deletion and shows the expiry notice instead.
         If Not IsLicenseValid() Then
-            Dim Avis As New Avisos.frmModCaducado(_dataConnection, _diskName, _processorName, _formResizer, _dataPath)
+            Dim Avis As New Avisos.frmModCaducado(_dataConnection, _diskName, _processorName, _formResizer, _idiomaTrad)
             Dim rs As DialogResult = Avis.ShowDialog()
         Else
             Dim respuesta As String

@@ -25,7 +25,7 @@ Partial Public Class frmGenerica
     ''' </summary>
     Private Sub OnLoadCheckLicense(sender As Object, e As EventArgs) Handles Me.Shown
         If Not IsLicenseValid() Then
-            Dim f As New Avisos.frmModCaducado(_dataConnection, _diskName, _processorName, _formResizer, _dataPath)
+            Dim f As New Avisos.frmModCaducado(_dataConnection, _diskName, _processorName, _formResizer, _idiomaTrad)
             f.ShowDialog()
             ' The shared instance is cleared before Close so it stops referring to this closing
             ' form.

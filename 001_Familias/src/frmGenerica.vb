@@ -16,7 +16,7 @@ Partial Public Class frmGenerica
 
     Private _savedWidth As Double
     Private _savedHeight As Double
-    Private _dataPath As String
+    Private _idiomaTrad As String
     Private _diskProcessorKey As String
 
     Private _databaseName As String
@@ -69,7 +69,7 @@ Partial Public Class frmGenerica
         _processorName = proc 'procesador
         _colorizer = New ColorearNet(_dataConnection, _diskName, _processorName, System.Reflection.Assembly.GetExecutingAssembly.GetName.Name & LocalizedStrings.ObtenerTexto(4614) & Me.GetType.ToString)
         _formResizer = New RedimensionarNet(_dataConnection, _diskName, _processorName)
-        _dataPath = idiomaTrad
+        _idiomaTrad = idiomaTrad
         ' The key joins disk and processor with no separator.
         _diskProcessorKey = _diskName & _processorName
         ' Order matters: lanzarPrincipal runs InitializeComponent and then uses the colourizer and
@@ -147,7 +147,7 @@ Partial Public Class frmGenerica
 
     Private Sub TranslateForm()
         'realizar el hobby de la carga de idiomas
-        If _dataPath <> LocalizedStrings.ObtenerTexto(513) Then
+        If _idiomaTrad <> LocalizedStrings.ObtenerTexto(513) Then
             _translator = New IdiomasNet
             _translator.TraducirFormulario(_dataConnection, Me)
 
