@@ -143,11 +143,11 @@ Partial Public Class frmGenerica
     End Sub
 
     ''' <summary>
-    ''' Sets "MODIFICAR" because the key handlers read this caption to decide which keys are
+    ''' Sets "MODIFICAR" because the key handlers read this mode to decide which keys are
     ''' allowed.
     ''' </summary>
     Private Sub NuevaFamiliaClick(sender As Object, e As EventArgs) Handles cmdmodificar.Click
-        _defaultCaption = "MODIFICAR"
+        _editMode = MODIFICAR
         habilitardatos()
         ModoCambios()
         txt_nombrefamilia.Focus()
@@ -299,9 +299,9 @@ Partial Public Class frmGenerica
         ' False means the licence limit has not been reached. Otherwise the limit notice is shown
         ' and no new family is started.
         If _licenseUtilities.ComprobarLimiteItems("familias_restaurante") = False Then
-            ' Sets "NUEVO" because the key handlers read this caption to decide which keys are
+            ' Sets "NUEVO" because the key handlers read this mode to decide which keys are
             ' allowed.
-            _defaultCaption = "NUEVO"
+            _editMode = CREAR
             limpiarcajas()
             habilitardatos()
             ModoCambios()
@@ -342,7 +342,7 @@ Partial Public Class frmGenerica
         End If
         ' In search mode every printable key, digits included, is rejected, and only control keys
         ' pass.
-        If _defaultCaption = "BUSQUEDA" Then
+        If _editMode = "BUSQUEDA" Then
             If Char.IsDigit(e.KeyChar) Then
                 e.Handled = True
             ElseIf Char.IsControl(e.KeyChar) Then
@@ -370,7 +370,7 @@ Partial Public Class frmGenerica
             colorcajatexto()
             txt_posicionpantalla.BackColor = color_foco
         End If
-        If _defaultCaption = "BUSQUEDA" Then
+        If _editMode = "BUSQUEDA" Then
             If Char.IsDigit(e.KeyChar) Then
                 e.Handled = True
             ElseIf Char.IsControl(e.KeyChar) Then
@@ -380,7 +380,7 @@ Partial Public Class frmGenerica
             End If
         End If
         ' While creating or editing, only digits and control keys such as backspace are accepted.
-        If _defaultCaption = "NUEVO" Or _defaultCaption = "MODIFICAR" Then
+        If _editMode = CREAR Or _editMode = MODIFICAR Then
             If Char.IsDigit(e.KeyChar) Then
                 e.Handled = False
             ElseIf Char.IsControl(e.KeyChar) Then
@@ -399,7 +399,7 @@ Partial Public Class frmGenerica
     End Sub
 
     Private Sub PosicionKeyPress(sender As Object, e As KeyPressEventArgs) Handles txt_posicionpantalla.KeyPress
-        If _defaultCaption = "BUSQUEDA" Then
+        If _editMode = "BUSQUEDA" Then
             If Char.IsDigit(e.KeyChar) Then
                 e.Handled = True
             ElseIf Char.IsControl(e.KeyChar) Then
@@ -409,7 +409,7 @@ Partial Public Class frmGenerica
             End If
         End If
         ' While creating or editing, only digits and control keys such as backspace are accepted.
-        If _defaultCaption = "NUEVO" Or _defaultCaption = "MODIFICAR" Then
+        If _editMode = CREAR Or _editMode = MODIFICAR Then
             If Char.IsDigit(e.KeyChar) Then
                 e.Handled = False
             ElseIf Char.IsControl(e.KeyChar) Then

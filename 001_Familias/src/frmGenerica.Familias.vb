@@ -49,7 +49,7 @@ Partial Public Class frmGenerica
         Panel_productosincluidos.Left = Panel_datos_generica.Left + Panel_datos_generica.Width + 1
         Panel_datos_generica.Top = 1
         CargarFamilias()
-        _defaultCaption = LocalizedStrings.ObtenerMensaje(5112)
+        _editMode = LocalizedStrings.ObtenerMensaje(5112)
         ' This runs after CargarFamilias has filled the first family's fields, so they are shown
         ' but disabled.
         deshabilitardatos()

@@ -6,7 +6,7 @@ Imports FacturacionElectronicaPV
 Partial Public Class frmGenerica
     Inherits System.Windows.Forms.Form
 
-    ' Mode captions: cmdnuevo sets "NUEVO", cmdmodificar sets "MODIFICAR".
+    ' Edit modes: cmdnuevo sets "NUEVO", cmdmodificar sets "MODIFICAR".
     Private Const CREAR As String = "NUEVO"
     Private Const MODIFICAR As String = "MODIFICAR"
     Private Const CANCELAR As String = "CANCELAR"
@@ -98,7 +98,7 @@ Partial Public Class frmGenerica
     End Sub
 
     Private Sub OnCancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_cancelar.Click
-        _defaultCaption = CANCELAR
+        _editMode = CANCELAR
         deshabilitardatos()
         ModoNavegacion()
         PantallaInicial()
@@ -143,7 +143,7 @@ Partial Public Class frmGenerica
 
     Private Sub OnSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_aceptar.Click
         _familySaved = False
-        If _defaultCaption = CREAR Then
+        If _editMode = CREAR Then
             ' The duplicate check runs only when creating and only when a code was typed; an empty
             ' code is saved as 0.
             If txt_descripcionnumerica.Text.Length > 0 Then
@@ -153,7 +153,7 @@ Partial Public Class frmGenerica
                 End If
             End If
         End If
-        ' guardarCambios stays False when validation fails or the caption is neither CREAR nor
+        ' guardarCambios stays False when validation fails or the mode is neither CREAR nor
         ' MODIFICAR, so the form then stays in edit mode.
         _familySaved = guardarCambios()
         If _familySaved Then
@@ -195,7 +195,7 @@ Partial Public Class frmGenerica
         Dim descripcion As String = ""
         Dim funcion As String = ""
 
-        If _defaultCaption = CREAR Then    '---> Crear
+        If _editMode = CREAR Then    '---> Crear
 
             '**Comprobamos los campos**
             If ValidateFamilyForm() = True Then
@@ -252,7 +252,7 @@ Partial Public Class frmGenerica
             'FORMIZAR EL LABEL
             lblCodFamilia.Tag = _lastKey
         Else        '---> Modificar
-            If _defaultCaption = MODIFICAR Then
+            If _editMode = MODIFICAR Then
                 If ValidateFamilyForm() = True Then
                     Exit Function
                 End If

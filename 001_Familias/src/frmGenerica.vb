@@ -47,7 +47,7 @@ Partial Public Class frmGenerica
     Dim _initialLevel As Integer = 3
     Dim _secondaryLevel As Integer = 2
 
-    Dim _defaultCaption As String = LocalizedStrings.ObtenerTexto(5112)
+    Dim _editMode As String = LocalizedStrings.ObtenerTexto(5112)
 
     Dim _secondaryText As String = ""
     Dim _tertiaryText As String = ""
