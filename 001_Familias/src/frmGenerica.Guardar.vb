@@ -112,9 +112,9 @@ Partial Public Class frmGenerica
         Dim boolError As Boolean = False
 
         If txt_nombrefamilia.Text.Length > 0 Then
-            ' When _initialLevel is 0 or below, the position is not required, and this branch also
-            ' ticks the show-on-till box and sets _initialLevel to 1 as a side effect.
-            If _initialLevel > 0 Then
+            ' When _mostrarCaja is 0 or below, the position is not required, and this branch also
+            ' ticks the show-on-till box and sets _mostrarCaja to 1 as a side effect.
+            If _mostrarCaja > 0 Then
                 If txt_posicionpantalla.Text.Length > 0 Then
                     '--> Todo Ok
                 Else
@@ -125,7 +125,7 @@ Partial Public Class frmGenerica
                 End If
             Else
                 Check_mostrarcaja_si.Checked = True
-                _initialLevel = 1
+                _mostrarCaja = 1
             End If
         Else
             Dim dialo As MsgBoxResult = MsgBox("ERROR: El nombre de la familia es necesario",
@@ -217,11 +217,11 @@ Partial Public Class frmGenerica
             End If
 
             If Check_mostrarcaja_si.Checked = True Then
-                ' On create, mostrarcaja is 0 when ticked and -1 when not; on modify it takes
-                ' CHECKBOX_SI or CHECKBOX_NO.
-                _initialLevel = 0
+                ' On create, as on modify, mostrarcaja is CHECKBOX_SI (0) when ticked and
+                ' CHECKBOX_NO (-1) when not.
+                _mostrarCaja = CHECKBOX_SI
             Else
-                _initialLevel = -1
+                _mostrarCaja = CHECKBOX_NO
             End If
             forma_venta = CODCLIENTE
             tarifa = LABEL_CODTARIFAGENERICA_PORDEFECTO
@@ -235,7 +235,7 @@ Partial Public Class frmGenerica
             sql = sql & "precio = '" & False & "', "
             sql = sql & "posicion = '" & txt_posicionpantalla.Text.Replace("'", "''") & "', "
             sql = sql & "tarifa = '" & tarifa & "', "
-            sql = sql & "mostrarcaja = '" & _initialLevel & "', "
+            sql = sql & "mostrarcaja = '" & _mostrarCaja & "', "
             sql = sql & "codforma_venta = '" & _codFormaVenta & "', "
             ' An empty numeric code is stored as 0.
             sql = sql & "NUMERICO = '" & IIf(txt_descripcionnumerica.Text.Length = 0, 0, txt_descripcionnumerica.Text.Replace("'", "''")) & "', "
@@ -258,9 +258,9 @@ Partial Public Class frmGenerica
                 End If
 
                 If Check_mostrarcaja_si.Checked = True Then
-                    _initialLevel = CHECKBOX_SI
+                    _mostrarCaja = CHECKBOX_SI
                 Else
-                    _initialLevel = CHECKBOX_NO
+                    _mostrarCaja = CHECKBOX_NO
                 End If
                 _tertiaryText = ""
                 _secondaryText = ""
@@ -277,7 +277,7 @@ Partial Public Class frmGenerica
                 sql = sql & "imagen = '" & _secondaryText.Replace("'", "''") & "', "
                 sql = sql & "precio = '" & False & "', "
                 sql = sql & "posicion = '" & txt_posicionpantalla.Text.Replace("'", "''") & "', "
-                sql = sql & "mostrarcaja = '" & _initialLevel & "', "
+                sql = sql & "mostrarcaja = '" & _mostrarCaja & "', "
                 sql = sql & "codforma_venta = '" & _codFormaVenta & "', "
                 sql = sql & "NUMERICO = '" & IIf(txt_descripcionnumerica.Text.Length = 0, 0, txt_descripcionnumerica.Text.Replace("'", "''")) & "', "
                 sql = sql & "TIPOVENTAFAVORITGENERICO = '" & False & "', "

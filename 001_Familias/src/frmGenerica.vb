@@ -44,7 +44,7 @@ Partial Public Class frmGenerica
 
     Dim _pendingText As String = ""
     Dim _lastKey As Long = -1
-    Dim _initialLevel As Integer = 3
+    Dim _mostrarCaja As Integer = 3
     Dim _secondaryLevel As Integer = 2
 
     Dim _editMode As String = LocalizedStrings.ObtenerTexto(5112)
