@@ -210,8 +210,8 @@ Partial Public Class frmGenerica
 
                     ' The tag keeps the stored file name even when the file is missing or failed
                     ' to load, so the name is not lost from the form.
-                    _secondaryText = reader.Item(LocalizedStrings.ObtenerMensaje(5594))
-                    picimagenfamiliagen.Tag = _secondaryText
+                    _nombreImagen = reader.Item(LocalizedStrings.ObtenerMensaje(5594))
+                    picimagenfamiliagen.Tag = _nombreImagen
                 Else
                     picimagenfamiliagen.Image = Nothing
                 End If

@@ -204,15 +204,15 @@ Partial Public Class frmGenerica
 
 
             'Una vez comprobado ello
-            _tertiaryText = ""
-            _secondaryText = ""
+            _rutaImagen = ""
+            _nombreImagen = ""
             ' Copy errors are ignored, so the stored name may point to a file that was not copied;
             ' cargarproductos checks that the file exists before loading it.
             If picimagenfamiliagen.Tag <> "" Then
                 On Error Resume Next
-                _tertiaryText = picimagenfamiliagen.Tag
-                _secondaryText = IO.Path.GetFileName(_tertiaryText)
-                FileCopy(_tertiaryText, Application.StartupPath & DIRECTORIO_IMG & _secondaryText)
+                _rutaImagen = picimagenfamiliagen.Tag
+                _nombreImagen = IO.Path.GetFileName(_rutaImagen)
+                FileCopy(_rutaImagen, Application.StartupPath & DIRECTORIO_IMG & _nombreImagen)
                 On Error GoTo 0
             End If
 
@@ -231,7 +231,7 @@ Partial Public Class frmGenerica
 
             sql = "codigo = '" & _lastKey & "', "
             sql = sql & "descripcion = '" & txt_nombrefamilia.Text.Replace("'", "''") & "', "
-            sql = sql & "imagen = '" & _secondaryText.Replace("'", "''") & "', "
+            sql = sql & "imagen = '" & _nombreImagen.Replace("'", "''") & "', "
             sql = sql & "precio = '" & False & "', "
             sql = sql & "posicion = '" & txt_posicionpantalla.Text.Replace("'", "''") & "', "
             sql = sql & "tarifa = '" & tarifa & "', "
@@ -262,19 +262,19 @@ Partial Public Class frmGenerica
                 Else
                     _mostrarCaja = CHECKBOX_NO
                 End If
-                _tertiaryText = ""
-                _secondaryText = ""
+                _rutaImagen = ""
+                _nombreImagen = ""
                 If picimagenfamiliagen.Tag <> "" Then
                     On Error Resume Next
-                    _tertiaryText = picimagenfamiliagen.Tag
-                    _secondaryText = IO.Path.GetFileName(_tertiaryText)
-                    FileCopy(_tertiaryText, Application.StartupPath & DIRECTORIO_IMG & _secondaryText)
+                    _rutaImagen = picimagenfamiliagen.Tag
+                    _nombreImagen = IO.Path.GetFileName(_rutaImagen)
+                    FileCopy(_rutaImagen, Application.StartupPath & DIRECTORIO_IMG & _nombreImagen)
                     On Error GoTo 0
                 End If
 
 
                 sql = sql & "descripcion = '" & Me.txt_nombrefamilia.Text.Replace("'", "''") & "', "
-                sql = sql & "imagen = '" & _secondaryText.Replace("'", "''") & "', "
+                sql = sql & "imagen = '" & _nombreImagen.Replace("'", "''") & "', "
                 sql = sql & "precio = '" & False & "', "
                 sql = sql & "posicion = '" & txt_posicionpantalla.Text.Replace("'", "''") & "', "
                 sql = sql & "mostrarcaja = '" & _mostrarCaja & "', "

@@ -49,8 +49,8 @@ Partial Public Class frmGenerica
 
     Dim _editMode As String = LocalizedStrings.ObtenerTexto(5112)
 
-    Dim _secondaryText As String = ""
-    Dim _tertiaryText As String = ""
+    Dim _nombreImagen As String = ""
+    Dim _rutaImagen As String = ""
 
     Dim _firstFlag As Integer = 1
     Dim _secondFlag As Integer = 1
