@@ -120,7 +120,7 @@ Partial Public Class frmGenerica
         idItem = -1
         sql_delete = sql_delete & "ID_ITEM='" & idItem & "'"
 
-        If _lastKey = 1 Then
+        If _codFamilia = 1 Then
             MsgBox("No se puede eliminar la última Familia")
         Else
 
@@ -128,7 +128,7 @@ Partial Public Class frmGenerica
             ' Under OkCancel, OK returns 1. Cancel deletes nothing.
             If respuesta = 1 Then
                 MsgBox("Eliminado correctamente '" & _selectedFamilyName & "'. Ahora me siento mucho mejor", MsgBoxStyle.OkOnly)
-                _connectionHelper.Delete_BD_Local("familias_restaurante", "", False, "ID_ITEM=" & _lastKey)
+                _connectionHelper.Delete_BD_Local("familias_restaurante", "", False, "ID_ITEM=" & _codFamilia)
             End If
 
         End If

@@ -227,9 +227,9 @@ Partial Public Class frmGenerica
             tarifa = LABEL_CODTARIFAGENERICA_PORDEFECTO
             ' The new code is read just before the insert and kept in lblCodFamilia.Tag, so
             ' OnSaveClick reloads this family afterwards.
-            _lastKey = ObtenerCodigo()
+            _codFamilia = ObtenerCodigo()
 
-            sql = "codigo = '" & _lastKey & "', "
+            sql = "codigo = '" & _codFamilia & "', "
             sql = sql & "descripcion = '" & txt_nombrefamilia.Text.Replace("'", "''") & "', "
             sql = sql & "imagen = '" & _nombreImagen.Replace("'", "''") & "', "
             sql = sql & "precio = '" & False & "', "
@@ -250,7 +250,7 @@ Partial Public Class frmGenerica
             _connectionHelper.Insert_BD_Local(tabla_principal, sql, "", False, "")
             guardarCambios = True
             'FORMIZAR EL LABEL
-            lblCodFamilia.Tag = _lastKey
+            lblCodFamilia.Tag = _codFamilia
         Else        '---> Modificar
             If _editMode = MODIFICAR Then
                 If ValidateFamilyForm() = True Then

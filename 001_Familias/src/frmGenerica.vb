@@ -43,7 +43,7 @@ Partial Public Class frmGenerica
     Private _connectionHelper As ConexionNet
 
     Dim _pendingText As String = ""
-    Dim _lastKey As Long = -1
+    Dim _codFamilia As Long = -1
     Dim _mostrarCaja As Integer = 3
     Dim _secondaryLevel As Integer = 2
 
