@@ -146,7 +146,7 @@ Partial Public Class frmGenerica
     ''' Sets "MODIFICAR" because the key handlers read this mode to decide which keys are
     ''' allowed.
     ''' </summary>
-    Private Sub NuevaFamiliaClick(sender As Object, e As EventArgs) Handles cmdmodificar.Click
+    Private Sub ModificarFamiliaClick(sender As Object, e As EventArgs) Handles cmdmodificar.Click
         _editMode = MODIFICAR
         habilitardatos()
         ModoCambios()
@@ -459,10 +459,10 @@ Partial Public Class frmGenerica
         End If
     End Sub
 
-    Private Sub AceptarClick(sender As Object, e As EventArgs) Handles btnAñadir.Click
+    Private Sub AñadirClick(sender As Object, e As EventArgs) Handles btnAñadir.Click
         ' The family is saved before the product panel opens, so lblCodFamilia.Tag holds its code
         ' when products are attached; a refused save opens no panel.
-        If ValidateFamilyForm() = False Then
+        If FamilyFormHasErrors() = False Then
             OnSaveClick(bt_aceptar, Nothing)
             If _familySaved Then AñadirProductos()
         End If

@@ -108,7 +108,7 @@ Partial Public Class frmGenerica
     ''' Función que comprueba que los campos y sus valores son correctos
     ''' </summary>
     ''' <returns>Devuelve un booleano, true si hay error, false si no hay error</returns>
-    Private Function ValidateFamilyForm() As Boolean
+    Private Function FamilyFormHasErrors() As Boolean
         Dim boolError As Boolean = False
 
         If txt_nombrefamilia.Text.Length > 0 Then
@@ -138,7 +138,7 @@ Partial Public Class frmGenerica
         Return boolError
     End Function
 
-    ' True when the last OnSaveClick saved the family; AceptarClick opens the product panel only then.
+    ' True when the last OnSaveClick saved the family; AñadirClick opens the product panel only then.
     Dim _familySaved As Boolean
 
     Private Sub OnSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_aceptar.Click
@@ -198,7 +198,7 @@ Partial Public Class frmGenerica
         If _editMode = CREAR Then    '---> Crear
 
             '**Comprobamos los campos**
-            If ValidateFamilyForm() = True Then
+            If FamilyFormHasErrors() = True Then
                 Exit Function
             End If
 
@@ -253,7 +253,7 @@ Partial Public Class frmGenerica
             lblCodFamilia.Tag = _codFamilia
         Else        '---> Modificar
             If _editMode = MODIFICAR Then
-                If ValidateFamilyForm() = True Then
+                If FamilyFormHasErrors() = True Then
                     Exit Function
                 End If
 
