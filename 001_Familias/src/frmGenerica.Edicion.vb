@@ -72,13 +72,13 @@ Partial Public Class frmGenerica
             ' shows the duplicate message itself.
             If Not existeProducto(lblCodFamilia.Tag, codigo, 0) Then
                 Dim sql As String = ""
-                Dim itemid As Int32 = 0
+                Dim nivel As Int32 = 0
 
                 ' The family code goes in ID_ITEM, the product code (quotes doubled) in the
                 ' barcode field, and the level is always 0.
                 sql = "ID_ITEM='" & lblCodFamilia.Tag & "'"
                 sql = sql + ", producto_bar_codigo_barras='" & codigo.Replace("'", "''") & "'"
-                sql = sql + ", nivel='" & itemid & "'"
+                sql = sql + ", nivel='" & nivel & "'"
 
                 _connectionHelper.Insert_BD_Local("productos_familia_restaurante", sql, "", False, "")
                 ' Reloads the product list so the new link appears straight away.
@@ -216,9 +216,8 @@ Partial Public Class frmGenerica
                         picimagenfamiliagen.Tag = path
                         picimagenfamiliagen.Load(path)
                         Dim bmp As New Bitmap(path)
-                        Dim objbmp2 As New Bitmap(bmp, btnNuevaFamilia.Width, btnNuevaFamilia.Height)
 
-                        btnNuevaFamilia.Image = objbmp2
+                        btnNuevaFamilia.Image = New Bitmap(bmp, btnNuevaFamilia.Width, btnNuevaFamilia.Height)
                     Else
                         MsgBox("La imagen debe tener un tamaño Máximo de 50kb: Aviso", MsgBoxStyle.Information, "Aviso")
                     End If

@@ -118,7 +118,7 @@ Partial Public Class frmGenerica
                 If txt_posicionpantalla.Text.Length > 0 Then
                     '--> Todo Ok
                 Else
-                    Dim dialo As MsgBoxResult = MsgBox("ERROR: Debe especificar la posicion del panel del producto",
+                    MsgBox("ERROR: Debe especificar la posicion del panel del producto",
                              vbInformation, "Error")
                     boolError = True
                     txt_posicionpantalla.Focus()
@@ -128,7 +128,7 @@ Partial Public Class frmGenerica
                 _mostrarCaja = 1
             End If
         Else
-            Dim dialo As MsgBoxResult = MsgBox("ERROR: El nombre de la familia es necesario",
+            MsgBox("ERROR: El nombre de la familia es necesario",
                     vbInformation, "Error")
             boolError = True
             txt_nombrefamilia.Focus()

@@ -44,7 +44,7 @@ Partial Public Class frmGenerica
 
     Private Sub OnSearchTextChanged(sender As Object, e As EventArgs) Handles ct_buscar_n.TextChanged
         ' The grid is refiltered on every change, including when the search box is cleared.
-        Dim F = Filtrar_DataGridView(ct_buscar_n.Text, App.LocalizedStrings.GetString(5566), grid_productos)
+        Filtrar_DataGridView(ct_buscar_n.Text, App.LocalizedStrings.GetString(5566), grid_productos)
     End Sub
 
     Private Sub OnKeyboardButtonClick(sender As Object, e As EventArgs) Handles KeyDigit8.Click, Button24.Click, KeyDigit9.Click, Button25.Click, KeyDigit6.Click, Button26.Click, KeyDigit5.Click, Button27.Click, KeyDigit4.Click, Button28.Click, KeyDigit1.Click, KeyDigit2.Click, KeyDigit3.Click, KeyDigit7.Click, Button32.Click, KeyDigit0.Click, Button33.Click, ButtonClearEntry.Click, Button11.Click, Button13.Click, Button10.Click, Button14.Click, Button9.Click, Button15.Click, Button16.Click, Button17.Click, Button5.Click, Button2.Click, Button21.Click, Button22.Click, Button34.Click, Button35.Click, Button36.Click, Button23.Click, Button29.Click, Button30.Click, Button31.Click, Button12.Click, Button8.Click, Button7.Click, Button6.Click, Button18.Click, Button19.Click, Button20.Click
