@@ -196,16 +196,16 @@ Partial Public Class frmGenerica
     End Function
 
     Private Sub SeleccionarImagenClick(sender As Object, e As EventArgs) Handles picimagenfamiliagen.Click
-        Dim fBGmodal As OpenFileDialog = New OpenFileDialog()
-        fBGmodal.Title = "Seleccione la imagen de " + txt_nombrefamilia.Text
-        fBGmodal.InitialDirectory = Application.StartupPath & "\images_resources"
-        fBGmodal.Filter = "All Files|*.*|Bitmaps|*.bmp|GIFs|*.gif|JPEGs|*.jpg"
-        fBGmodal.FilterIndex = 1
-        fBGmodal.RestoreDirectory = True
+        Dim openFileDialog As OpenFileDialog = New OpenFileDialog()
+        openFileDialog.Title = "Seleccione la imagen de " + txt_nombrefamilia.Text
+        openFileDialog.InitialDirectory = Application.StartupPath & "\images_resources"
+        openFileDialog.Filter = "All Files|*.*|Bitmaps|*.bmp|GIFs|*.gif|JPEGs|*.jpg"
+        openFileDialog.FilterIndex = 1
+        openFileDialog.RestoreDirectory = True
 
-        If fBGmodal.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        If openFileDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
-            Dim path As String = fBGmodal.FileName
+            Dim path As String = openFileDialog.FileName
 
             If path.Length > 0 Then
 

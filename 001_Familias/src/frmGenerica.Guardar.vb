@@ -332,9 +332,9 @@ Partial Public Class frmGenerica
 
         Dim sql As String
         sql = "SELECT codigo as CODIGO_ARTICULO,descripcion as ARTICULO,precio as PRECIO_VENTA,codarticulo as codigo_articulo_folio FROM articulos_local  "
-        Dim dtlibro As DataTable = _connectionHelper.ConsultaBD_DataTable(sql)
+        Dim dtProductos As DataTable = _connectionHelper.ConsultaBD_DataTable(sql)
 
-        grid_productos.DataSource = dtlibro
+        grid_productos.DataSource = dtProductos
         grid_productos.Columns(0).Visible = False
         ' Price, name and folio code share the width 25/50/25 per cent. For example, an 800-pixel
         ' grid gives 200, 400 and 200.
@@ -350,7 +350,7 @@ Partial Public Class frmGenerica
                 row.DefaultCellStyle.BackColor = Color.Yellow
             End If
         Next
-        _bindingSource.DataSource = dtlibro
+        _bindingSource.DataSource = dtProductos
     End Sub
 
 End Class

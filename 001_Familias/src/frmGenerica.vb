@@ -224,10 +224,10 @@ Partial Public Class frmGenerica
         Dim _ConTemporal As New OleDb.OleDbConnection(cadena)
         _ConTemporal.Open()
 
-        Dim creadormantenimiento As New UtilidadesNet.ConexionNet(_ConTemporal)
+        Dim consulta As New UtilidadesNet.ConexionNet(_ConTemporal)
 
         Dim ds As DataTableReader
-        ds = creadormantenimiento.ConsultaBD_DataTableReader(LocalizedStrings.ObtenerTexto(969))
+        ds = consulta.ConsultaBD_DataTableReader(LocalizedStrings.ObtenerTexto(969))
 
 
         ' Only the first row is used; any further rows are ignored.
