@@ -192,7 +192,7 @@ Public Class frmSelTipoFamilia
     End Sub
 
 
-    Private Sub frmOpcionesCobro_ResizeBegin(sender As Object, e As EventArgs) Handles Me.ResizeBegin
+    Private Sub frmSelTipoFamilia_ResizeBegin(sender As Object, e As EventArgs) Handles Me.ResizeBegin
         AnchoForm = Me.Width
         AltoForm = Me.Height
     End Sub
@@ -201,7 +201,7 @@ Public Class frmSelTipoFamilia
     ''' Puts back the size from before the drag so CambiarTamaño can scale every control from the
     ''' old size to the new one.
     ''' </summary>
-    Private Sub frmOpcionesCobro_ResizeEnd(sender As Object, e As EventArgs) Handles Me.ResizeEnd
+    Private Sub frmSelTipoFamilia_ResizeEnd(sender As Object, e As EventArgs) Handles Me.ResizeEnd
         Dim AltoFormulario, AnchoFormulario As Double
         AnchoFormulario = Me.Width
         AltoFormulario = Me.Height
@@ -212,7 +212,7 @@ Public Class frmSelTipoFamilia
         AltoForm = Me.Height
     End Sub
 
-    Private Sub frmOpcionesCobro_Resize(sender As Object, e As EventArgs) Handles Me.Resize
+    Private Sub frmSelTipoFamilia_Resize(sender As Object, e As EventArgs) Handles Me.Resize
 
     End Sub
 
@@ -249,7 +249,7 @@ Public Class frmSelTipoFamilia
 
     End Sub
 
-    Private Sub frmOpcionesCobro_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmSelTipoFamilia_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         m_vb6FormDefInstance = Nothing
 
     End Sub
