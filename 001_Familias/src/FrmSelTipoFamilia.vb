@@ -151,8 +151,7 @@ Public Class frmSelTipoFamilia
                     End Try
                 End If
             Catch Ex As Exception
-                Dim Plogin As DialogResult
-                Plogin = MessageBox.Show("Ha habido un error al cargar la base de datos" & Ex.Message)
+                MessageBox.Show("Ha habido un error al cargar la base de datos" & Ex.Message)
             End Try
         Else
         End If
@@ -183,10 +182,10 @@ Public Class frmSelTipoFamilia
         conexion.Open()
 
         Dim consulta As UtilidadesNet.ConexionNet = New UtilidadesNet.ConexionNet(conexion)
-        Dim DataTablePasaporte As DataTableReader = consulta.ConsultaBD_DataTableReader("select * from datosTPV")
-        If DataTablePasaporte.Read Then
-            disco = CStr(DataTablePasaporte("disco"))
-            procesador = CStr(DataTablePasaporte("procesador"))
+        Dim lector As DataTableReader = consulta.ConsultaBD_DataTableReader("select * from datosTPV")
+        If lector.Read Then
+            disco = CStr(lector("disco"))
+            procesador = CStr(lector("procesador"))
         End If
         conexion.Close()
     End Sub
