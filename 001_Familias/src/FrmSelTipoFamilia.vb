@@ -11,7 +11,7 @@ Public Class frmSelTipoFamilia
     Private Conexion As OleDbConnection
     Private ConexionInformes As OleDbConnection
     Dim objRedimensionar As UtilidadesNet.RedimensionarNet
-    Dim ButtonColors As UtilidadesNet.ColorearNet
+    Dim objColorear As UtilidadesNet.ColorearNet
     Private discoLocal As String
     Private procesador As String
     Dim AltoForm As Double
@@ -35,7 +35,7 @@ Public Class frmSelTipoFamilia
         LocalDatabase = New UtilidadesNet.ConexionNet(Me.Conexion)
         Me.discoLocal = disco
         Me.procesador = proc
-        ButtonColors = New UtilidadesNet.ColorearNet(Me.Conexion, disco, proc, System.Reflection.Assembly.GetExecutingAssembly.GetName().Name & "." & Me.GetType().ToString())
+        objColorear = New UtilidadesNet.ColorearNet(Me.Conexion, disco, proc, System.Reflection.Assembly.GetExecutingAssembly.GetName().Name & "." & Me.GetType().ToString())
         objRedimensionar = New UtilidadesNet.RedimensionarNet(Me.Conexion, disco, proc)
         Me.idiomaTrad = idiomaTrad
         ' The terminal key is the disk and processor strings joined with no separator.
@@ -57,7 +57,7 @@ Public Class frmSelTipoFamilia
         LocalDatabase = UtilidadesNet.ConexionNet.AbrirConexion
         Conexion = LocalDatabase._conexion
         objRedimensionar = New UtilidadesNet.RedimensionarNet(Me.Conexion, discoLocal, procesador)
-        ButtonColors = New UtilidadesNet.ColorearNet(Conexion, discoLocal, procesador, System.Reflection.Assembly.GetExecutingAssembly.GetName().Name & "." & Me.GetType().ToString())
+        objColorear = New UtilidadesNet.ColorearNet(Conexion, discoLocal, procesador, System.Reflection.Assembly.GetExecutingAssembly.GetName().Name & "." & Me.GetType().ToString())
         Me.identificadorTPV = discoLocal & procesador
         AbroConexionInformes()
         NombreBaseDatos = obtenerNombreBD()
@@ -91,26 +91,26 @@ Public Class frmSelTipoFamilia
     ''' </summary>
     Public Sub lanzarPrincipal()
         InitializeComponent()
-        ButtonColors.ColorearFormulario(Me)
+        objColorear.ColorearFormulario(Me)
         objRedimensionar.ObtenerDimensiones(AnchoForm, AltoForm)
         objRedimensionar.CambiarTamaño(Me, Me.Width, Me.Height, AnchoForm, AltoForm)
         AnchoForm = Me.Width
         AltoForm = Me.Height
         TraducirFormulario()
-        colorLetra = ButtonColors.Obtenercolorletra() 'color letra
-        color_padre = ButtonColors.ObtenercolorHijo()
+        colorLetra = objColorear.Obtenercolorletra() 'color letra
+        color_padre = objColorear.ObtenercolorHijo()
 
-        color_resalto = ButtonColors.ObtenerColor_Resalto
-        color_boton = ButtonColors.ObtenercolorFondoBoton()
-        color_marcoboton = ButtonColors.ObtenerColor_MarcoBoton
+        color_resalto = objColorear.ObtenerColor_Resalto
+        color_boton = objColorear.ObtenercolorFondoBoton()
+        color_marcoboton = objColorear.ObtenerColor_MarcoBoton
 
-        color_hijo = ButtonColors.ObtenercolorHijo()
-        color_letra = ButtonColors.Obtenercolorletra()
-        color_cajatexto = ButtonColors.ObtenercolorTextBox()
+        color_hijo = objColorear.ObtenercolorHijo()
+        color_letra = objColorear.Obtenercolorletra()
+        color_cajatexto = objColorear.ObtenercolorTextBox()
 
-        color_foco = ButtonColors.ObtenerColor_Foco
-        color_nieto = ButtonColors.ObtenercolorNieto()
-        color_barra = ButtonColors.ObtenerColor_Barras
+        color_foco = objColorear.ObtenerColor_Foco
+        color_nieto = objColorear.ObtenercolorNieto()
+        color_barra = objColorear.ObtenerColor_Barras
 
     End Sub
 
