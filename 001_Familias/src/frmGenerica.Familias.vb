@@ -235,8 +235,8 @@ Partial Public Class frmGenerica
         res = MsgBox(LocalizedStrings.ObtenerMensaje(6031), MsgBoxStyle.OkCancel)
 
         If res = vbOK Then
-            Dim codigo1 As Integer = 0 'Es el codigo de Enlace que da la BD
-            _connectionHelper.GrabacionBD(LocalizedStrings.ObtenerMensaje(6132) & codigo & LocalizedStrings.ObtenerMensaje(6223) & codigo1 & LocalizedStrings.ObtenerMensaje(6252) & lblCodFamilia.Tag & LocalizedStrings.ObtenerMensaje(5964))
+            Dim codEnlace As Integer = 0 'Es el codigo de Enlace que da la BD
+            _connectionHelper.GrabacionBD(LocalizedStrings.ObtenerMensaje(6132) & codigo & LocalizedStrings.ObtenerMensaje(6223) & codEnlace & LocalizedStrings.ObtenerMensaje(6252) & lblCodFamilia.Tag & LocalizedStrings.ObtenerMensaje(5964))
             ' The list is reloaded after the write so the removed product disappears from the
             ' panel.
             cargarproductos()

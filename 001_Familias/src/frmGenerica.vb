@@ -226,14 +226,14 @@ Partial Public Class frmGenerica
 
         Dim consulta As New UtilidadesNet.ConexionNet(_ConTemporal)
 
-        Dim ds As DataTableReader
-        ds = consulta.ConsultaBD_DataTableReader(LocalizedStrings.ObtenerTexto(969))
+        Dim lector As DataTableReader
+        lector = consulta.ConsultaBD_DataTableReader(LocalizedStrings.ObtenerTexto(969))
 
 
         ' Only the first row is used; any further rows are ignored.
-        If ds.Read = True Then 'si es True es que existe el formulario ya grabado
-            disco = ds(LocalizedStrings.ObtenerTexto(1030))
-            procesador = ds(LocalizedStrings.ObtenerTexto(1041))
+        If lector.Read = True Then 'si es True es que existe el formulario ya grabado
+            disco = lector(LocalizedStrings.ObtenerTexto(1030))
+            procesador = lector(LocalizedStrings.ObtenerTexto(1041))
         End If
         ' This temporary connection is used only for the lookup and is closed here.
         _ConTemporal.Close()
