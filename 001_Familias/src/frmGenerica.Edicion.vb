@@ -72,13 +72,13 @@ Partial Public Class frmGenerica
             ' shows the duplicate message itself.
             If Not existeProducto(lblCodFamilia.Tag, codigo, 0) Then
                 Dim sql As String = ""
-                Dim itemid As Int32 = 0
+                Dim nivel As Int32 = 0
 
                 ' The family code goes in ID_ITEM, the product code (quotes doubled) in the
                 ' barcode field, and the level is always 0.
                 sql = "ID_ITEM='" & lblCodFamilia.Tag & "'"
                 sql = sql + ", producto_bar_codigo_barras='" & codigo.Replace("'", "''") & "'"
-                sql = sql + ", nivel='" & itemid & "'"
+                sql = sql + ", nivel='" & nivel & "'"
 
                 _connectionHelper.Insert_BD_Local("productos_familia_restaurante", sql, "", False, "")
                 ' Reloads the product list so the new link appears straight away.
@@ -120,7 +120,7 @@ Partial Public Class frmGenerica
         idItem = -1
         sql_delete = sql_delete & "ID_ITEM='" & idItem & "'"
 
-        If _lastKey = 1 Then
+        If _codFamilia = 1 Then
             MsgBox("No se puede eliminar la última Familia")
         Else
 
@@ -128,7 +128,7 @@ Partial Public Class frmGenerica
             ' Under OkCancel, OK returns 1. Cancel deletes nothing.
             If respuesta = 1 Then
                 MsgBox("Eliminado correctamente '" & _selectedFamilyName & "'. Ahora me siento mucho mejor", MsgBoxStyle.OkOnly)
-                _connectionHelper.Delete_BD_Local("familias_restaurante", "", False, "ID_ITEM=" & _lastKey)
+                _connectionHelper.Delete_BD_Local("familias_restaurante", "", False, "ID_ITEM=" & _codFamilia)
             End If
 
         End If
@@ -143,11 +143,11 @@ Partial Public Class frmGenerica
     End Sub
 
     ''' <summary>
-    ''' Sets "MODIFICAR" because the key handlers read this caption to decide which keys are
+    ''' Sets "MODIFICAR" because the key handlers read this mode to decide which keys are
     ''' allowed.
     ''' </summary>
-    Private Sub NuevaFamiliaClick(sender As Object, e As EventArgs) Handles cmdmodificar.Click
-        _defaultCaption = "MODIFICAR"
+    Private Sub ModificarFamiliaClick(sender As Object, e As EventArgs) Handles cmdmodificar.Click
+        _editMode = MODIFICAR
         habilitardatos()
         ModoCambios()
         txt_nombrefamilia.Focus()
@@ -196,16 +196,16 @@ Partial Public Class frmGenerica
     End Function
 
     Private Sub SeleccionarImagenClick(sender As Object, e As EventArgs) Handles picimagenfamiliagen.Click
-        Dim fBGmodal As OpenFileDialog = New OpenFileDialog()
-        fBGmodal.Title = "Seleccione la imagen de " + txt_nombrefamilia.Text
-        fBGmodal.InitialDirectory = Application.StartupPath & "\images_resources"
-        fBGmodal.Filter = "All Files|*.*|Bitmaps|*.bmp|GIFs|*.gif|JPEGs|*.jpg"
-        fBGmodal.FilterIndex = 1
-        fBGmodal.RestoreDirectory = True
+        Dim openFileDialog As OpenFileDialog = New OpenFileDialog()
+        openFileDialog.Title = "Seleccione la imagen de " + txt_nombrefamilia.Text
+        openFileDialog.InitialDirectory = Application.StartupPath & "\images_resources"
+        openFileDialog.Filter = "All Files|*.*|Bitmaps|*.bmp|GIFs|*.gif|JPEGs|*.jpg"
+        openFileDialog.FilterIndex = 1
+        openFileDialog.RestoreDirectory = True
 
-        If fBGmodal.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        If openFileDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
-            Dim path As String = fBGmodal.FileName
+            Dim path As String = openFileDialog.FileName
 
             If path.Length > 0 Then
 
@@ -216,9 +216,8 @@ Partial Public Class frmGenerica
                         picimagenfamiliagen.Tag = path
                         picimagenfamiliagen.Load(path)
                         Dim bmp As New Bitmap(path)
-                        Dim objbmp2 As New Bitmap(bmp, btnNuevaFamilia.Width, btnNuevaFamilia.Height)
 
-                        btnNuevaFamilia.Image = objbmp2
+                        btnNuevaFamilia.Image = New Bitmap(bmp, btnNuevaFamilia.Width, btnNuevaFamilia.Height)
                     Else
                         MsgBox("La imagen debe tener un tamaño Máximo de 50kb: Aviso", MsgBoxStyle.Information, "Aviso")
                     End If
@@ -299,15 +298,15 @@ Partial Public Class frmGenerica
         ' False means the licence limit has not been reached. Otherwise the limit notice is shown
         ' and no new family is started.
         If _licenseUtilities.ComprobarLimiteItems("familias_restaurante") = False Then
-            ' Sets "NUEVO" because the key handlers read this caption to decide which keys are
+            ' Sets "NUEVO" because the key handlers read this mode to decide which keys are
             ' allowed.
-            _defaultCaption = "NUEVO"
+            _editMode = CREAR
             limpiarcajas()
             habilitardatos()
             ModoCambios()
             txt_nombrefamilia.Focus()
         Else
-            Dim aviso As New frmAvisoLimite(_dataConnection, _diskName, _processorName, _formResizer, _dataPath, "familias_restaurante")
+            Dim aviso As New frmAvisoLimite(_dataConnection, _diskName, _processorName, _formResizer, _idiomaTrad, "familias_restaurante")
             Dim ok As DialogResult = aviso.ShowDialog()
 
         End If
@@ -342,7 +341,7 @@ Partial Public Class frmGenerica
         End If
         ' In search mode every printable key, digits included, is rejected, and only control keys
         ' pass.
-        If _defaultCaption = "BUSQUEDA" Then
+        If _editMode = "BUSQUEDA" Then
             If Char.IsDigit(e.KeyChar) Then
                 e.Handled = True
             ElseIf Char.IsControl(e.KeyChar) Then
@@ -370,7 +369,7 @@ Partial Public Class frmGenerica
             colorcajatexto()
             txt_posicionpantalla.BackColor = color_foco
         End If
-        If _defaultCaption = "BUSQUEDA" Then
+        If _editMode = "BUSQUEDA" Then
             If Char.IsDigit(e.KeyChar) Then
                 e.Handled = True
             ElseIf Char.IsControl(e.KeyChar) Then
@@ -380,7 +379,7 @@ Partial Public Class frmGenerica
             End If
         End If
         ' While creating or editing, only digits and control keys such as backspace are accepted.
-        If _defaultCaption = "NUEVO" Or _defaultCaption = "MODIFICAR" Then
+        If _editMode = CREAR Or _editMode = MODIFICAR Then
             If Char.IsDigit(e.KeyChar) Then
                 e.Handled = False
             ElseIf Char.IsControl(e.KeyChar) Then
@@ -399,7 +398,7 @@ Partial Public Class frmGenerica
     End Sub
 
     Private Sub PosicionKeyPress(sender As Object, e As KeyPressEventArgs) Handles txt_posicionpantalla.KeyPress
-        If _defaultCaption = "BUSQUEDA" Then
+        If _editMode = "BUSQUEDA" Then
             If Char.IsDigit(e.KeyChar) Then
                 e.Handled = True
             ElseIf Char.IsControl(e.KeyChar) Then
@@ -409,7 +408,7 @@ Partial Public Class frmGenerica
             End If
         End If
         ' While creating or editing, only digits and control keys such as backspace are accepted.
-        If _defaultCaption = "NUEVO" Or _defaultCaption = "MODIFICAR" Then
+        If _editMode = CREAR Or _editMode = MODIFICAR Then
             If Char.IsDigit(e.KeyChar) Then
                 e.Handled = False
             ElseIf Char.IsControl(e.KeyChar) Then
@@ -433,7 +432,7 @@ Partial Public Class frmGenerica
 
         ' An expired licence blocks deletion and shows the expiry notice instead.
         If Not IsLicenseValid() Then
-            Dim Avis As New Avisos.frmModCaducado(_dataConnection, _diskName, _processorName, _formResizer, _dataPath)
+            Dim Avis As New Avisos.frmModCaducado(_dataConnection, _diskName, _processorName, _formResizer, _idiomaTrad)
             Dim rs As DialogResult = Avis.ShowDialog()
         Else
             Dim respuesta As String
@@ -459,10 +458,10 @@ Partial Public Class frmGenerica
         End If
     End Sub
 
-    Private Sub AceptarClick(sender As Object, e As EventArgs) Handles btnAñadir.Click
+    Private Sub AñadirClick(sender As Object, e As EventArgs) Handles btnAñadir.Click
         ' The family is saved before the product panel opens, so lblCodFamilia.Tag holds its code
         ' when products are attached; a refused save opens no panel.
-        If ValidateFamilyForm() = False Then
+        If FamilyFormHasErrors() = False Then
             OnSaveClick(bt_aceptar, Nothing)
             If _familySaved Then AñadirProductos()
         End If

@@ -6,7 +6,7 @@ Imports FacturacionElectronicaPV
 Partial Public Class frmGenerica
     Inherits System.Windows.Forms.Form
 
-    ' Mode captions: cmdnuevo sets "NUEVO", cmdmodificar sets "MODIFICAR".
+    ' Edit modes: cmdnuevo sets "NUEVO", cmdmodificar sets "MODIFICAR".
     Private Const CREAR As String = "NUEVO"
     Private Const MODIFICAR As String = "MODIFICAR"
     Private Const CANCELAR As String = "CANCELAR"
@@ -98,7 +98,7 @@ Partial Public Class frmGenerica
     End Sub
 
     Private Sub OnCancelClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_cancelar.Click
-        _defaultCaption = CANCELAR
+        _editMode = CANCELAR
         deshabilitardatos()
         ModoNavegacion()
         PantallaInicial()
@@ -108,27 +108,27 @@ Partial Public Class frmGenerica
     ''' Función que comprueba que los campos y sus valores son correctos
     ''' </summary>
     ''' <returns>Devuelve un booleano, true si hay error, false si no hay error</returns>
-    Private Function ValidateFamilyForm() As Boolean
+    Private Function FamilyFormHasErrors() As Boolean
         Dim boolError As Boolean = False
 
         If txt_nombrefamilia.Text.Length > 0 Then
-            ' When _initialLevel is 0 or below, the position is not required, and this branch also
-            ' ticks the show-on-till box and sets _initialLevel to 1 as a side effect.
-            If _initialLevel > 0 Then
+            ' When _mostrarCaja is 0 or below, the position is not required, and this branch also
+            ' ticks the show-on-till box and sets _mostrarCaja to 1 as a side effect.
+            If _mostrarCaja > 0 Then
                 If txt_posicionpantalla.Text.Length > 0 Then
                     '--> Todo Ok
                 Else
-                    Dim dialo As MsgBoxResult = MsgBox("ERROR: Debe especificar la posicion del panel del producto",
+                    MsgBox("ERROR: Debe especificar la posicion del panel del producto",
                              vbInformation, "Error")
                     boolError = True
                     txt_posicionpantalla.Focus()
                 End If
             Else
                 Check_mostrarcaja_si.Checked = True
-                _initialLevel = 1
+                _mostrarCaja = 1
             End If
         Else
-            Dim dialo As MsgBoxResult = MsgBox("ERROR: El nombre de la familia es necesario",
+            MsgBox("ERROR: El nombre de la familia es necesario",
                     vbInformation, "Error")
             boolError = True
             txt_nombrefamilia.Focus()
@@ -138,12 +138,12 @@ Partial Public Class frmGenerica
         Return boolError
     End Function
 
-    ' True when the last OnSaveClick saved the family; AceptarClick opens the product panel only then.
+    ' True when the last OnSaveClick saved the family; AñadirClick opens the product panel only then.
     Dim _familySaved As Boolean
 
     Private Sub OnSaveClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_aceptar.Click
         _familySaved = False
-        If _defaultCaption = CREAR Then
+        If _editMode = CREAR Then
             ' The duplicate check runs only when creating and only when a code was typed; an empty
             ' code is saved as 0.
             If txt_descripcionnumerica.Text.Length > 0 Then
@@ -153,7 +153,7 @@ Partial Public Class frmGenerica
                 End If
             End If
         End If
-        ' guardarCambios stays False when validation fails or the caption is neither CREAR nor
+        ' guardarCambios stays False when validation fails or the mode is neither CREAR nor
         ' MODIFICAR, so the form then stays in edit mode.
         _familySaved = guardarCambios()
         If _familySaved Then
@@ -195,47 +195,47 @@ Partial Public Class frmGenerica
         Dim descripcion As String = ""
         Dim funcion As String = ""
 
-        If _defaultCaption = CREAR Then    '---> Crear
+        If _editMode = CREAR Then    '---> Crear
 
             '**Comprobamos los campos**
-            If ValidateFamilyForm() = True Then
+            If FamilyFormHasErrors() = True Then
                 Exit Function
             End If
 
 
             'Una vez comprobado ello
-            _tertiaryText = ""
-            _secondaryText = ""
+            _rutaImagen = ""
+            _nombreImagen = ""
             ' Copy errors are ignored, so the stored name may point to a file that was not copied;
             ' cargarproductos checks that the file exists before loading it.
             If picimagenfamiliagen.Tag <> "" Then
                 On Error Resume Next
-                _tertiaryText = picimagenfamiliagen.Tag
-                _secondaryText = IO.Path.GetFileName(_tertiaryText)
-                FileCopy(_tertiaryText, Application.StartupPath & DIRECTORIO_IMG & _secondaryText)
+                _rutaImagen = picimagenfamiliagen.Tag
+                _nombreImagen = IO.Path.GetFileName(_rutaImagen)
+                FileCopy(_rutaImagen, Application.StartupPath & DIRECTORIO_IMG & _nombreImagen)
                 On Error GoTo 0
             End If
 
             If Check_mostrarcaja_si.Checked = True Then
-                ' On create, mostrarcaja is 0 when ticked and -1 when not; on modify it takes
-                ' CHECKBOX_SI or CHECKBOX_NO.
-                _initialLevel = 0
+                ' On create, as on modify, mostrarcaja is CHECKBOX_SI (0) when ticked and
+                ' CHECKBOX_NO (-1) when not.
+                _mostrarCaja = CHECKBOX_SI
             Else
-                _initialLevel = -1
+                _mostrarCaja = CHECKBOX_NO
             End If
             forma_venta = CODCLIENTE
             tarifa = LABEL_CODTARIFAGENERICA_PORDEFECTO
             ' The new code is read just before the insert and kept in lblCodFamilia.Tag, so
             ' OnSaveClick reloads this family afterwards.
-            _lastKey = ObtenerCodigo()
+            _codFamilia = ObtenerCodigo()
 
-            sql = "codigo = '" & _lastKey & "', "
+            sql = "codigo = '" & _codFamilia & "', "
             sql = sql & "descripcion = '" & txt_nombrefamilia.Text.Replace("'", "''") & "', "
-            sql = sql & "imagen = '" & _secondaryText.Replace("'", "''") & "', "
+            sql = sql & "imagen = '" & _nombreImagen.Replace("'", "''") & "', "
             sql = sql & "precio = '" & False & "', "
             sql = sql & "posicion = '" & txt_posicionpantalla.Text.Replace("'", "''") & "', "
             sql = sql & "tarifa = '" & tarifa & "', "
-            sql = sql & "mostrarcaja = '" & _initialLevel & "', "
+            sql = sql & "mostrarcaja = '" & _mostrarCaja & "', "
             sql = sql & "codforma_venta = '" & _codFormaVenta & "', "
             ' An empty numeric code is stored as 0.
             sql = sql & "NUMERICO = '" & IIf(txt_descripcionnumerica.Text.Length = 0, 0, txt_descripcionnumerica.Text.Replace("'", "''")) & "', "
@@ -250,34 +250,34 @@ Partial Public Class frmGenerica
             _connectionHelper.Insert_BD_Local(tabla_principal, sql, "", False, "")
             guardarCambios = True
             'FORMIZAR EL LABEL
-            lblCodFamilia.Tag = _lastKey
+            lblCodFamilia.Tag = _codFamilia
         Else        '---> Modificar
-            If _defaultCaption = MODIFICAR Then
-                If ValidateFamilyForm() = True Then
+            If _editMode = MODIFICAR Then
+                If FamilyFormHasErrors() = True Then
                     Exit Function
                 End If
 
                 If Check_mostrarcaja_si.Checked = True Then
-                    _initialLevel = CHECKBOX_SI
+                    _mostrarCaja = CHECKBOX_SI
                 Else
-                    _initialLevel = CHECKBOX_NO
+                    _mostrarCaja = CHECKBOX_NO
                 End If
-                _tertiaryText = ""
-                _secondaryText = ""
+                _rutaImagen = ""
+                _nombreImagen = ""
                 If picimagenfamiliagen.Tag <> "" Then
                     On Error Resume Next
-                    _tertiaryText = picimagenfamiliagen.Tag
-                    _secondaryText = IO.Path.GetFileName(_tertiaryText)
-                    FileCopy(_tertiaryText, Application.StartupPath & DIRECTORIO_IMG & _secondaryText)
+                    _rutaImagen = picimagenfamiliagen.Tag
+                    _nombreImagen = IO.Path.GetFileName(_rutaImagen)
+                    FileCopy(_rutaImagen, Application.StartupPath & DIRECTORIO_IMG & _nombreImagen)
                     On Error GoTo 0
                 End If
 
 
                 sql = sql & "descripcion = '" & Me.txt_nombrefamilia.Text.Replace("'", "''") & "', "
-                sql = sql & "imagen = '" & _secondaryText.Replace("'", "''") & "', "
+                sql = sql & "imagen = '" & _nombreImagen.Replace("'", "''") & "', "
                 sql = sql & "precio = '" & False & "', "
                 sql = sql & "posicion = '" & txt_posicionpantalla.Text.Replace("'", "''") & "', "
-                sql = sql & "mostrarcaja = '" & _initialLevel & "', "
+                sql = sql & "mostrarcaja = '" & _mostrarCaja & "', "
                 sql = sql & "codforma_venta = '" & _codFormaVenta & "', "
                 sql = sql & "NUMERICO = '" & IIf(txt_descripcionnumerica.Text.Length = 0, 0, txt_descripcionnumerica.Text.Replace("'", "''")) & "', "
                 sql = sql & "TIPOVENTAFAVORITGENERICO = '" & False & "', "
@@ -332,9 +332,9 @@ Partial Public Class frmGenerica
 
         Dim sql As String
         sql = "SELECT codigo as CODIGO_ARTICULO,descripcion as ARTICULO,precio as PRECIO_VENTA,codarticulo as codigo_articulo_folio FROM articulos_local  "
-        Dim dtlibro As DataTable = _connectionHelper.ConsultaBD_DataTable(sql)
+        Dim dtProductos As DataTable = _connectionHelper.ConsultaBD_DataTable(sql)
 
-        grid_productos.DataSource = dtlibro
+        grid_productos.DataSource = dtProductos
         grid_productos.Columns(0).Visible = False
         ' Price, name and folio code share the width 25/50/25 per cent. For example, an 800-pixel
         ' grid gives 200, 400 and 200.
@@ -350,7 +350,7 @@ Partial Public Class frmGenerica
                 row.DefaultCellStyle.BackColor = Color.Yellow
             End If
         Next
-        _bindingSource.DataSource = dtlibro
+        _bindingSource.DataSource = dtProductos
     End Sub
 
 End Class

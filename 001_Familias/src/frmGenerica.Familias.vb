@@ -49,7 +49,7 @@ Partial Public Class frmGenerica
         Panel_productosincluidos.Left = Panel_datos_generica.Left + Panel_datos_generica.Width + 1
         Panel_datos_generica.Top = 1
         CargarFamilias()
-        _defaultCaption = LocalizedStrings.ObtenerMensaje(5112)
+        _editMode = LocalizedStrings.ObtenerMensaje(5112)
         ' This runs after CargarFamilias has filled the first family's fields, so they are shown
         ' but disabled.
         deshabilitardatos()
@@ -210,8 +210,8 @@ Partial Public Class frmGenerica
 
                     ' The tag keeps the stored file name even when the file is missing or failed
                     ' to load, so the name is not lost from the form.
-                    _secondaryText = reader.Item(LocalizedStrings.ObtenerMensaje(5594))
-                    picimagenfamiliagen.Tag = _secondaryText
+                    _nombreImagen = reader.Item(LocalizedStrings.ObtenerMensaje(5594))
+                    picimagenfamiliagen.Tag = _nombreImagen
                 Else
                     picimagenfamiliagen.Image = Nothing
                 End If
@@ -235,8 +235,8 @@ Partial Public Class frmGenerica
         res = MsgBox(LocalizedStrings.ObtenerMensaje(6031), MsgBoxStyle.OkCancel)
 
         If res = vbOK Then
-            Dim codigo1 As Integer = 0 'Es el codigo de Enlace que da la BD
-            _connectionHelper.GrabacionBD(LocalizedStrings.ObtenerMensaje(6132) & codigo & LocalizedStrings.ObtenerMensaje(6223) & codigo1 & LocalizedStrings.ObtenerMensaje(6252) & lblCodFamilia.Tag & LocalizedStrings.ObtenerMensaje(5964))
+            Dim codEnlace As Integer = 0 'Es el codigo de Enlace que da la BD
+            _connectionHelper.GrabacionBD(LocalizedStrings.ObtenerMensaje(6132) & codigo & LocalizedStrings.ObtenerMensaje(6223) & codEnlace & LocalizedStrings.ObtenerMensaje(6252) & lblCodFamilia.Tag & LocalizedStrings.ObtenerMensaje(5964))
             ' The list is reloaded after the write so the removed product disappears from the
             ' panel.
             cargarproductos()

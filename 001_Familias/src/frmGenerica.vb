@@ -16,7 +16,7 @@ Partial Public Class frmGenerica
 
     Private _savedWidth As Double
     Private _savedHeight As Double
-    Private _dataPath As String
+    Private _idiomaTrad As String
     Private _diskProcessorKey As String
 
     Private _databaseName As String
@@ -43,14 +43,14 @@ Partial Public Class frmGenerica
     Private _connectionHelper As ConexionNet
 
     Dim _pendingText As String = ""
-    Dim _lastKey As Long = -1
-    Dim _initialLevel As Integer = 3
+    Dim _codFamilia As Long = -1
+    Dim _mostrarCaja As Integer = 3
     Dim _secondaryLevel As Integer = 2
 
-    Dim _defaultCaption As String = LocalizedStrings.ObtenerTexto(5112)
+    Dim _editMode As String = LocalizedStrings.ObtenerTexto(5112)
 
-    Dim _secondaryText As String = ""
-    Dim _tertiaryText As String = ""
+    Dim _nombreImagen As String = ""
+    Dim _rutaImagen As String = ""
 
     Dim _firstFlag As Integer = 1
     Dim _secondFlag As Integer = 1
@@ -69,7 +69,7 @@ Partial Public Class frmGenerica
         _processorName = proc 'procesador
         _colorizer = New ColorearNet(_dataConnection, _diskName, _processorName, System.Reflection.Assembly.GetExecutingAssembly.GetName.Name & LocalizedStrings.ObtenerTexto(4614) & Me.GetType.ToString)
         _formResizer = New RedimensionarNet(_dataConnection, _diskName, _processorName)
-        _dataPath = idiomaTrad
+        _idiomaTrad = idiomaTrad
         ' The key joins disk and processor with no separator.
         _diskProcessorKey = _diskName & _processorName
         ' Order matters: lanzarPrincipal runs InitializeComponent and then uses the colourizer and
@@ -147,7 +147,7 @@ Partial Public Class frmGenerica
 
     Private Sub TranslateForm()
         'realizar el hobby de la carga de idiomas
-        If _dataPath <> LocalizedStrings.ObtenerTexto(513) Then
+        If _idiomaTrad <> LocalizedStrings.ObtenerTexto(513) Then
             _translator = New IdiomasNet
             _translator.TraducirFormulario(_dataConnection, Me)
 
@@ -224,16 +224,16 @@ Partial Public Class frmGenerica
         Dim _ConTemporal As New OleDb.OleDbConnection(cadena)
         _ConTemporal.Open()
 
-        Dim creadormantenimiento As New UtilidadesNet.ConexionNet(_ConTemporal)
+        Dim consulta As New UtilidadesNet.ConexionNet(_ConTemporal)
 
-        Dim ds As DataTableReader
-        ds = creadormantenimiento.ConsultaBD_DataTableReader(LocalizedStrings.ObtenerTexto(969))
+        Dim lector As DataTableReader
+        lector = consulta.ConsultaBD_DataTableReader(LocalizedStrings.ObtenerTexto(969))
 
 
         ' Only the first row is used; any further rows are ignored.
-        If ds.Read = True Then 'si es True es que existe el formulario ya grabado
-            disco = ds(LocalizedStrings.ObtenerTexto(1030))
-            procesador = ds(LocalizedStrings.ObtenerTexto(1041))
+        If lector.Read = True Then 'si es True es que existe el formulario ya grabado
+            disco = lector(LocalizedStrings.ObtenerTexto(1030))
+            procesador = lector(LocalizedStrings.ObtenerTexto(1041))
         End If
         ' This temporary connection is used only for the lookup and is closed here.
         _ConTemporal.Close()
