@@ -1,6 +1,7 @@
 Imports Listados_Caja_Ventas
 
-Public Class VentasGrupoBTests
+''' <summary>Sales by zone (also totalled by product) and by hour, cancellations, cash closings, best-selling products and menu products.</summary>
+Public Class VentasZonasHorasYProductosTests
     Private Shared ReadOnly Dia As Date = #1/5/2026#
 
     ''' <summary>Payment methods, room 1 Terraza, table 7, section 1 Bebidas, menu section 2 and products Cafe (10), Agua (20), Menu dia (50), Sopa (11), Filete (12).</summary>

@@ -1,6 +1,7 @@
 Imports Listados_Caja_Ventas
 
-Public Class VentasGrupoATests
+''' <summary>Sales by day, the summary by employee, the cash closing, sales by customer, menus, telephone sales and deliveries.</summary>
+Public Class VentasCajaYRepartosTests
     Private Shared ReadOnly Dia As Date = #1/5/2026#
 
     ''' <summary>A sales database with payment methods, a room, a table, customer 4 and delivery man 2.</summary>

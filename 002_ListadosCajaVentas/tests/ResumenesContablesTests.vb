@@ -1,6 +1,7 @@
 Imports Listados_Caja_Ventas
 
-Public Class VentasGrupoDTests
+''' <summary>The accounting summaries (plain and totalled), kitchen and bar orders, sales by product and employee, and the Dominican Republic sales summary.</summary>
+Public Class ResumenesContablesTests
     Private Shared ReadOnly Dia As Date = #1/13/2026#
 
     Private Const Cliente As String = "Insert into clientes (codigo, nombre, apellidos, cif, telefono, movil, poblacion) values (5, 'Eva', 'Ruiz', 'B123', '911', '600', 'Madrid')"

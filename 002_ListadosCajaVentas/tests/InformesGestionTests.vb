@@ -1,6 +1,7 @@
 Imports Listados_Caja_Ventas
 
-Public Class VentasGrupoCTests
+''' <summary>Bookings, unsold products, taxes charged, sales by family, supplier orders, employee of the month, expenses by employee, promotions and tips.</summary>
+Public Class InformesGestionTests
     Private Shared ReadOnly Desde As Date = #1/5/2026#
     Private Shared ReadOnly Hasta As Date = #1/15/2026#
 
