@@ -216,7 +216,7 @@ Partial Public Class Ventas
                    "  FROM cabecera_factura LEFT JOIN mesas ON cabecera_factura.Mesa = mesas.codigo " &
                    " where fechaventa between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "# and cabecera_factura.borrar=0"
         ' modoCaja 1 selects by sale mode 3. Otherwise the report keeps zones 100 and 200.
-        If Principal.modoCaja = 1 Then
+        If Principal.modoCaja = Principal.Fast Then
             consulta = consulta & "and cabecera_factura.modoventa = 3"
         Else
             consulta = consulta & "and (cabecera_factura.zona_venta = 100 or cabecera_factura.zona_venta = 200)"

@@ -86,7 +86,7 @@ Partial Public Class Ventas
 
             ' In mode 1 the sale mode is shown instead of the table, and a modoventa outside 0 to
             ' 3 leaves texto11 empty.
-            If modoCaja = 1 Then
+            If modoCaja = Fast Then
                 Select Case dr("modoventa")
                     Case 0
                         NDO1("texto11") = "Local"
@@ -238,7 +238,7 @@ Partial Public Class Ventas
                     NDO1("texto3") = "T"
                 End If
 
-                If modoCaja = 1 Then
+                If modoCaja = Fast Then
                     Select Case dr("modoventa")
                         Case 0
                             NDO1("texto11") = "Local"

@@ -113,7 +113,7 @@ Partial Public Class Ventas
 
 
             ' A modoventa outside 0 to 4 matches no case and leaves texto21 empty.
-            If modoCaja = 1 Then
+            If modoCaja = Fast Then
                 Select Case RSConsulta("modoventa")
                     Case 0
                         rowinf("texto21") = "Local"
@@ -134,7 +134,7 @@ Partial Public Class Ventas
             rowinf("texto22") = RSConsulta("Numero")
             rowinf("numerico10") = RSConsulta("Numero")
 
-            If modoCaja = 1 Then
+            If modoCaja = Fast Then
                 If UnicoSalon <> 1 Then
 
                     ' gCocina collects mode 2 (Recogida) and gMostrador collects mode 4, to match
@@ -293,7 +293,7 @@ Partial Public Class Ventas
                 End If
 
 
-                If modoCaja = 1 Then
+                If modoCaja = Fast Then
                     Select Case RSConsulta("modoventa")
                         Case 0
                             rowinf("texto21") = "Local"
@@ -316,7 +316,7 @@ Partial Public Class Ventas
                 rowinf("texto22") = RSConsulta("Numero")
                 rowinf("numerico10") = RSConsulta("Numero")
 
-                If modoCaja = 1 Then
+                If modoCaja = Fast Then
                     If UnicoSalon <> 1 Then
                         Select Case RSConsulta("modoventa")
                             Case 0
@@ -482,7 +482,7 @@ Partial Public Class Ventas
         End If
         ' The per-mode totals go last: the company and heading updates above also write texto35,
         ' texto34, texto32 and texto31.
-        If modoCaja = 1 Then
+        If modoCaja = Fast Then
             bdInformes.GrabacionBD("update informes set texto35 = 'Consumidos en Local      " & FormatNumber(gSalon, 2) & "',  " & _
                                     " texto34 = 'Para Llevar                         " & FormatNumber(gLlevar, 2) & "',  " & _
                                     " texto33 = 'Recogidas en local              " & FormatNumber(gCocina, 2) & "',  " & _

@@ -53,7 +53,7 @@ Partial Public Class Ventas
 
         ' Cash mode 1 selects deliveries by modoventa 3. Any other mode selects them by sales zone
         ' 100.
-        If Principal.modoCaja = 1 Then
+        If Principal.modoCaja = Principal.Fast Then
             sentencia = sentencia & " and cabecera_factura.modoventa = 3"
         Else
             sentencia = sentencia & " and cabecera_factura.zona_venta = 100"

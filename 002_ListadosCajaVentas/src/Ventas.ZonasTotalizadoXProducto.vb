@@ -72,7 +72,7 @@ Partial Public Class Ventas
                     ' With modoCaja = 1 the zone comes from modoventa. Values 0 to 3 get fixed
                     ' labels and 4 looks up the named zone. Any other modoventa leaves texto35
                     ' empty while numerico22 still takes modoventa.
-                    If modoCaja = 1 Then
+                    If modoCaja = Fast Then
                         dr("numerico22") = reader.Item("modoventa")
                         Select Case reader.Item("modoventa")
                             Case 0
@@ -147,7 +147,7 @@ Partial Public Class Ventas
                                 dr("numerico22") = reader.Item("Zona_Venta")
                                 dr("numerico14") = reader.Item("pcoste")
                                 dr("numerico11") = reader.Item("pPrecio")
-                                If modoCaja = 1 Then
+                                If modoCaja = Fast Then
                                     dr("numerico22") = reader.Item("modoventa")
                                     Select Case reader.Item("modoventa")
                                         Case 0
@@ -198,7 +198,7 @@ Partial Public Class Ventas
                     dr("Numerico3") = reader.Item("unidades")
                     dr("numerico5") = reader.Item("detDescuento")
                     dr("numerico6") = reader.Item("detRecargo")
-                    If modoCaja = 1 Then
+                    If modoCaja = Fast Then
                         dr("numerico22") = reader.Item("modoventa")
                         Select Case reader.Item("modoventa")
                             Case 0
@@ -269,7 +269,7 @@ Partial Public Class Ventas
                         dr("Numerico3") = reader.Item("unidades")
                         dr("numerico5") = reader.Item("detDescuento")
                         dr("numerico6") = reader.Item("detRecargo")
-                        If modoCaja = 1 Then
+                        If modoCaja = Fast Then
                             dr("numerico22") = reader.Item("modoventa")
                             Select Case reader.Item("modoventa")
                                 Case 0
@@ -320,7 +320,7 @@ Partial Public Class Ventas
                                     dr("numerico22") = reader.Item("Zona_Venta")
                                     dr("numerico14") = reader.Item("pcoste")
                                     dr("numerico11") = reader.Item("pPrecio")
-                                    If modoCaja = 1 Then
+                                    If modoCaja = Fast Then
                                         dr("numerico22") = reader.Item("modoventa")
                                         Select Case reader.Item("modoventa")
                                             Case 0
@@ -368,7 +368,7 @@ Partial Public Class Ventas
                         dr("Numerico3") = reader.Item("unidades")
                         dr("numerico5") = reader.Item("detDescuento")
                         dr("numerico6") = reader.Item("detRecargo")
-                        If modoCaja = 1 Then
+                        If modoCaja = Fast Then
                             dr("numerico22") = reader.Item("modoventa")
                             Select Case reader.Item("modoventa")
                                 Case 0

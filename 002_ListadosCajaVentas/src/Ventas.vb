@@ -248,7 +248,7 @@ Partial Public Class Ventas
 
             ' With modoCaja 1 the location column comes from modoventa. Values outside 0 to 3
             ' leave texto11 empty.
-            If Principal.modoCaja = 1 Then
+            If Principal.modoCaja = Principal.Fast Then
                 Select Case rs("modoventa")
                     Case 0
                         drNewRowNuevo("texto11") = "Local"
@@ -394,7 +394,7 @@ Partial Public Class Ventas
                 drNewRowNuevo("numerico10") = CLng(rs("Numero"))
 
 
-                If Principal.modoCaja = 1 Then
+                If Principal.modoCaja = Principal.Fast Then
                     Select Case rs("modoventa")
                         Case 0
                             drNewRowNuevo("texto11") = "Local"
