@@ -17,8 +17,8 @@ Partial Public Class Ventas
         Dim strsql As String
         Dim i As Integer
 
-        ' -1 is the value tested before a client name is written to texto11.
-        Dim cliente As String = "-1"
+        ' -1 is the value tested before a customer phone is written to texto11.
+        Dim telefono As String = "-1"
         Dim varEfectivo As Integer = 0
 
         Dim TDO1 As New DataTable
@@ -99,14 +99,14 @@ Partial Public Class Ventas
                 End Select
             Else
                 If (IsDBNull(dr("nummesa"))) Then
-                    ' With no table, zone 100 shows the client name only when LocalizarCliente
-                    ' sets cliente to something other than -1. Other zones show Barra.
+                    ' With no table, zone 100 shows the customer's phone only when LocalizarCliente
+                    ' sets telefono to something other than -1. Other zones show Barra.
                     If dr("Zona_Venta") = 100 Then
 
-                        LocalizarCliente(bd_anterior, dr("cliente"), cliente)
+                        LocalizarCliente(bd_anterior, dr("cliente"), telefono)
 
-                        If cliente <> "-1" Then
-                            NDO1("texto11") = cliente
+                        If telefono <> "-1" Then
+                            NDO1("texto11") = telefono
                         End If
                     Else
                         NDO1("texto11") = "Barra"
@@ -254,10 +254,10 @@ Partial Public Class Ventas
                     If (IsDBNull(dr("nummesa"))) Then
                         If dr("Zona_Venta") = 100 Then
 
-                            LocalizarCliente(bd_anterior, dr("cliente"), cliente)
+                            LocalizarCliente(bd_anterior, dr("cliente"), telefono)
 
-                            If cliente <> "-1" Then
-                                NDO1("texto11") = cliente
+                            If telefono <> "-1" Then
+                                NDO1("texto11") = telefono
                             End If
                         Else
                             NDO1("texto11") = "Barra"

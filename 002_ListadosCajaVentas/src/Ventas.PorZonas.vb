@@ -12,10 +12,10 @@ Partial Public Class Ventas
         Dim RSConsulta As DataTableReader
         Dim sSQL As String
 
-        Dim nombre_cliente As String
+        Dim telefono As String
         ' "-1" is the value the check after LocalizarCliente treats as no customer found. It is
         ' set once here and is not reset for each row.
-        nombre_cliente = "-1"
+        telefono = "-1"
         ' A row paid partly in cash and partly by card gives two rows: the cash amount first, then
         ' the card amount on a copy of the same row.
         Dim VCobrado As Double
@@ -158,12 +158,12 @@ Partial Public Class Ventas
                     End Select
                 End If
             Else
-                ' With no table, zone 100 shows the customer name and any other zone shows Barra.
+                ' With no table, zone 100 shows the customer's phone and any other zone shows Barra.
                 If IsDBNull(RSConsulta("nummesa")) Then
                     If RSConsulta("Zona_Venta") = 100 Then
-                        LocalizarCliente(bd_anterior, RSConsulta("cliente"), nombre_cliente)
-                        If nombre_cliente <> "-1" Then
-                            rowinf("texto11") = nombre_cliente
+                        LocalizarCliente(bd_anterior, RSConsulta("cliente"), telefono)
+                        If telefono <> "-1" Then
+                            rowinf("texto11") = telefono
                         End If
                     Else
                         rowinf("texto11") = "Barra"
@@ -339,9 +339,9 @@ Partial Public Class Ventas
                 Else
                     If IsDBNull(RSConsulta("nummesa")) Then
                         If RSConsulta("Zona_Venta") = 100 Then
-                            LocalizarCliente(bd_anterior, RSConsulta("cliente"), nombre_cliente)
-                            If nombre_cliente <> "-1" Then
-                                rowinf("texto11") = nombre_cliente
+                            LocalizarCliente(bd_anterior, RSConsulta("cliente"), telefono)
+                            If telefono <> "-1" Then
+                                rowinf("texto11") = telefono
                             End If
                         Else
                             rowinf("texto11") = "Barra"

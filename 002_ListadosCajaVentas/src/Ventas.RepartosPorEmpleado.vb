@@ -11,7 +11,7 @@ Partial Public Class Ventas
         Dim sentencia As String
         Dim dr As DataTableReader
         Dim formaPago As String
-        Dim destinoSalida As String
+        Dim telefono As String
         Dim registro As DataRow
         Dim cta_cliente As DataTable
         Dim da_cta_cliente As OleDbDataAdapter
@@ -19,7 +19,7 @@ Partial Public Class Ventas
         Dim contador As Integer
         Dim finalTipo As String
 
-        destinoSalida = "-1"
+        telefono = "-1"
 
         cta_cliente = New DataTable()
         da_cta_cliente = New OleDbDataAdapter("Select * from informes", conexioninformes)
@@ -78,12 +78,12 @@ Partial Public Class Ventas
             registro("Numerico4") = dr("descuento")
             registro("Numerico10") = dr("Numero")
 
-            ' destinoSalida is set once before the loop and never reset, so texto11 is written
+            ' telefono is set once before the loop and never reset, so texto11 is written
             ' only once it differs from "-1".
-            Principal.LocalizarCliente(bd_anterior, CInt(dr("cliente")), destinoSalida)
+            Principal.LocalizarCliente(bd_anterior, CInt(dr("cliente")), telefono)
 
-            If destinoSalida <> "-1" Then
-                registro("texto11") = destinoSalida
+            If telefono <> "-1" Then
+                registro("texto11") = telefono
             End If
 
             registro("FECHA3") = dr("hora")

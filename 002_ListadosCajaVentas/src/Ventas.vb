@@ -188,7 +188,7 @@ Partial Public Class Ventas
         Dim Efectivo As Double = 0
         Dim Recargo As Double = 0
         Dim Impuesto As Double = 0
-        Dim tesoreriaSoloEfectivoAux As String = ""
+        Dim telefono As String = ""
         Dim contador_ As Integer = 0
 
 
@@ -266,9 +266,9 @@ Partial Public Class Ventas
                     ' Zona_Venta 100 takes its label from the client lookup. A result of "-1"
                     ' leaves texto11 empty.
                     If rs("Zona_Venta") = 100 Then
-                        Call LocalizarCliente(bd_anterior, CInt(rs("cliente")), tesoreriaSoloEfectivoAux)
-                        If tesoreriaSoloEfectivoAux <> "-1" Then
-                            drNewRowNuevo("texto11") = tesoreriaSoloEfectivoAux
+                        Call LocalizarCliente(bd_anterior, CInt(rs("cliente")), telefono)
+                        If telefono <> "-1" Then
+                            drNewRowNuevo("texto11") = telefono
                         End If
                     Else
                         drNewRowNuevo("texto11") = "Barra"
@@ -410,9 +410,9 @@ Partial Public Class Ventas
 
                     If rs("nummesa").ToString = "" Or IsDBNull(rs("nummesa").ToString) Then
                         If rs("Zona_Venta") = 100 Then
-                            Call LocalizarCliente(bd_anterior, CInt(rs("cliente")), tesoreriaSoloEfectivoAux)
-                            If tesoreriaSoloEfectivoAux <> "-1" Then
-                                drNewRowNuevo("texto11") = tesoreriaSoloEfectivoAux
+                            Call LocalizarCliente(bd_anterior, CInt(rs("cliente")), telefono)
+                            If telefono <> "-1" Then
+                                drNewRowNuevo("texto11") = telefono
                             End If
                         Else
                             drNewRowNuevo("texto11") = "Barra"
