@@ -16,13 +16,13 @@ Partial Public Class Ventas
         Dim TotalRetiradas As Double = 0
 
 
-        Dim TablaAntenas As New DataTable
+        Dim tablaInformes As New DataTable
         ' Existing rows of informes are loaded, so Update inserts only the rows added below; the
         ' column-named parameters in the insert command follow the informes columns.
-        Dim Adtventas As New OleDb.OleDbDataAdapter("Select * from informes", conexioninformes)
-        Dim comandbuilder As New OleDb.OleDbCommandBuilder(Adtventas)
-        Adtventas.InsertCommand = comandbuilder.GetInsertCommand(True)
-        Adtventas.Fill(TablaAntenas)
+        Dim adInformes As New OleDb.OleDbDataAdapter("Select * from informes", conexioninformes)
+        Dim comandbuilder As New OleDb.OleDbCommandBuilder(adInformes)
+        adInformes.InsertCommand = comandbuilder.GetInsertCommand(True)
+        adInformes.Fill(tablaInformes)
 
         'primeramente sacamos todos los datos del cierre de caja
         If desde = hasta Then
@@ -46,7 +46,7 @@ Partial Public Class Ventas
         consulta = bd_anterior.ConsultaBD_DataTableReader(cadena_texto)
         While consulta.Read
 
-            Dim FilaDatos As DataRow = TablaAntenas.NewRow
+            Dim FilaDatos As DataRow = tablaInformes.NewRow
             If IsDBNull(consulta("impuesto")) Then
                 FilaDatos("doble1") = 0
             Else
@@ -79,13 +79,13 @@ Partial Public Class Ventas
 
             End If
 
-            TablaAntenas.Rows.Add(FilaDatos)
+            tablaInformes.Rows.Add(FilaDatos)
 
         End While 'fin del bucle de la venta
 
         ' Update writes the invoice rows and marks them unchanged, so the later Update inserts
         ' only the receipt rows.
-        Adtventas.Update(TablaAntenas)
+        adInformes.Update(tablaInformes)
 
         'Hacemos el mismo bucle con fra simplificada
 
@@ -98,7 +98,7 @@ Partial Public Class Ventas
             consulta = bd_anterior.ConsultaBD_DataTableReader(cadena_texto)
             While consulta.Read
 
-                Dim FilaDatos As DataRow = TablaAntenas.NewRow
+                Dim FilaDatos As DataRow = tablaInformes.NewRow
                 If IsDBNull(consulta("impuesto")) Then
                     FilaDatos("doble1") = 0
                 Else
@@ -129,12 +129,12 @@ Partial Public Class Ventas
 
                 End If
 
-                TablaAntenas.Rows.Add(FilaDatos)
+                tablaInformes.Rows.Add(FilaDatos)
             End While 'fin del bucle de la boleta
             consulta.Close()
         End If 'si chile o peru
 
-        Adtventas.Update(TablaAntenas)
+        adInformes.Update(tablaInformes)
 
         ' Expenses are summed over the whole range, not only for single-day reports.
         cadena_texto = "Select sum(importe_decimal) as valor from gastos where fecha between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "#"

@@ -21,17 +21,17 @@ Partial Public Class Ventas
         Dim telefono As String = "-1"
         Dim varEfectivo As Integer = 0
 
-        Dim TDO1 As New DataTable
-        Dim dataadapter90 As New OleDb.OleDbDataAdapter("Select * from informes", conexioninformes)
-        Dim commandBuilder90 As New OleDbCommandBuilder(dataadapter90)
+        Dim tablaInformes As New DataTable
+        Dim adInformes As New OleDb.OleDbDataAdapter("Select * from informes", conexioninformes)
+        Dim cbInformes As New OleDbCommandBuilder(adInformes)
 
         ' The insert command must exist before Update, because every row added in the loops is in
         ' the Added state and goes through it.
-        dataadapter90.InsertCommand = commandBuilder90.GetInsertCommand(True)
+        adInformes.InsertCommand = cbInformes.GetInsertCommand(True)
 
         ' Fill loads the rows already in informes. Update then inserts only the new ones, but the
         ' UPDATE statements below (all but the texto23 one) have no WHERE and rewrite every row.
-        dataadapter90.Fill(TDO1)
+        adInformes.Fill(tablaInformes)
 
         ' BETWEEN includes both ends. Dates go inside # delimiters in formatoFecha, and rows with
         ' Borrar other than 0 are left out.
@@ -68,7 +68,7 @@ Partial Public Class Ventas
         While dr.Read
 
 
-            Dim NDO1 As DataRow = TDO1.NewRow
+            Dim NDO1 As DataRow = tablaInformes.NewRow
 
             If IsDBNull(dr("impuesto")) Then
                 NDO1("numerico1") = 0
@@ -155,9 +155,9 @@ Partial Public Class Ventas
                     NDO1("Texto4") = "Efectivo"
                     ' Replaces the net amount set above with the cash share only.
                     NDO1("Numerico2") = dr("efectivo")
-                    TDO1.Rows.Add(NDO1)
+                    tablaInformes.Rows.Add(NDO1)
                     varEfectivo = 1
-                    Dim filaTarjeta As DataRow = TDO1.NewRow()
+                    Dim filaTarjeta As DataRow = tablaInformes.NewRow()
                     filaTarjeta.ItemArray = NDO1.ItemArray
                     NDO1 = filaTarjeta
                 End If
@@ -177,7 +177,7 @@ Partial Public Class Ventas
                 End If
             End If
 
-            TDO1.Rows.Add(NDO1)
+            tablaInformes.Rows.Add(NDO1)
 
         End While
 
@@ -218,7 +218,7 @@ Partial Public Class Ventas
             While dr.Read
 
 
-                Dim NDO1 As DataRow = TDO1.NewRow
+                Dim NDO1 As DataRow = tablaInformes.NewRow
 
                 If IsDBNull(dr("impuesto")) Then
                     NDO1("numerico1") = 0
@@ -296,9 +296,9 @@ Partial Public Class Ventas
                     If varEfectivo = 0 Then
                         NDO1("Texto4") = "Efectivo"
                         NDO1("Numerico2") = dr("efectivo")
-                        TDO1.Rows.Add(NDO1)
+                        tablaInformes.Rows.Add(NDO1)
                         varEfectivo = 1
-                        Dim filaTarjeta As DataRow = TDO1.NewRow()
+                        Dim filaTarjeta As DataRow = tablaInformes.NewRow()
                         filaTarjeta.ItemArray = NDO1.ItemArray
                         NDO1 = filaTarjeta
                     End If
@@ -316,7 +316,7 @@ Partial Public Class Ventas
                     End If
                 End If
 
-                TDO1.Rows.Add(NDO1)
+                tablaInformes.Rows.Add(NDO1)
 
             End While
 
@@ -326,7 +326,7 @@ Partial Public Class Ventas
 
         ' One batch insert after both loops. Nothing is written to informes until both readers are
         ' done.
-        dataadapter90.Update(TDO1)
+        adInformes.Update(tablaInformes)
 
         ' Single quotes are doubled so names containing an apostrophe stay valid SQL string
         ' literals. The dates use formatoFecha, as the queries do.

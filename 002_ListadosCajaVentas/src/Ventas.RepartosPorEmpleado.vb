@@ -13,20 +13,20 @@ Partial Public Class Ventas
         Dim formaPago As String
         Dim telefono As String
         Dim registro As DataRow
-        Dim cta_cliente As DataTable
-        Dim da_cta_cliente As OleDbDataAdapter
-        Dim cb_cta_cliente As OleDbCommandBuilder
+        Dim tablaInformes As DataTable
+        Dim adInformes As OleDbDataAdapter
+        Dim cbInformes As OleDbCommandBuilder
         Dim contador As Integer
         Dim finalTipo As String
 
         telefono = "-1"
 
-        cta_cliente = New DataTable()
-        da_cta_cliente = New OleDbDataAdapter("Select * from informes", conexioninformes)
-        cb_cta_cliente = New OleDbCommandBuilder(da_cta_cliente)
+        tablaInformes = New DataTable()
+        adInformes = New OleDbDataAdapter("Select * from informes", conexioninformes)
+        cbInformes = New OleDbCommandBuilder(adInformes)
         ' Update inserts the new rows with this command, and true maps parameters to column names.
-        da_cta_cliente.InsertCommand = cb_cta_cliente.GetInsertCommand(True)
-        da_cta_cliente.Fill(cta_cliente)
+        adInformes.InsertCommand = cbInformes.GetInsertCommand(True)
+        adInformes.Fill(tablaInformes)
 
         sentencia = "SELECT cabecera_factura.Numero, " &
        "       cabecera_factura.Fecha, " &
@@ -64,7 +64,7 @@ Partial Public Class Ventas
         contador = 0
 
         While dr.Read() = True
-            registro = cta_cliente.NewRow()
+            registro = tablaInformes.NewRow()
 
             ' A null tax is stored as 0 so that the subtraction below has a number to work with.
             If IsDBNull(dr("impuesto")) = True Then
@@ -109,9 +109,9 @@ Partial Public Class Ventas
                 If contador = 0 Then
                     registro("Texto4") = "Efectivo"
                     registro("Numerico2") = dr("efectivo")
-                    cta_cliente.Rows.Add(registro)
+                    tablaInformes.Rows.Add(registro)
                     contador = 1
-                    Dim filaTarjeta As DataRow = cta_cliente.NewRow()
+                    Dim filaTarjeta As DataRow = tablaInformes.NewRow()
                     filaTarjeta.ItemArray = registro.ItemArray
                     registro = filaTarjeta
                 End If
@@ -128,7 +128,7 @@ Partial Public Class Ventas
             End If
 
 
-            cta_cliente.Rows.Add(registro)
+            tablaInformes.Rows.Add(registro)
         End While
 
         ' The reader is closed before the adapter writes back to informes.
@@ -136,7 +136,7 @@ Partial Public Class Ventas
 
         ' Only the rows added in the loop are new, so this inserts those and leaves loaded rows
         ' unchanged.
-        da_cta_cliente.Update(cta_cliente)
+        adInformes.Update(tablaInformes)
 
         ' These updates have no WHERE clause, so every row in informes gets the same values,
         ' including rows loaded before this run. Single quotes are doubled so names stay inside

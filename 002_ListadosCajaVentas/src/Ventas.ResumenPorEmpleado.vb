@@ -9,7 +9,7 @@ Partial Public Class Ventas
         Dim dataadapter As System.Data.OleDb.OleDbDataAdapter
         Dim data As DataTable = New DataTable
         Dim rowX As DataRow
-        Dim MyProveData2 As String
+        Dim sql As String
         Dim MydataTable As DataTableReader = Nothing
         Dim tick As Integer
         Dim ant As Integer = 0
@@ -23,18 +23,18 @@ Partial Public Class Ventas
         dataadapter = New System.Data.OleDb.OleDbDataAdapter("Select * from informes",
                                                              conexioninformes)
 
-        Dim myCommandBuilder2 As System.Data.OleDb.OleDbCommandBuilder
-        myCommandBuilder2 = New System.Data.OleDb.OleDbCommandBuilder(dataadapter)
-        dataadapter.InsertCommand = myCommandBuilder2.GetInsertCommand(True)
+        Dim cbInformes As System.Data.OleDb.OleDbCommandBuilder
+        cbInformes = New System.Data.OleDb.OleDbCommandBuilder(dataadapter)
+        dataadapter.InsertCommand = cbInformes.GetInsertCommand(True)
 
 
         dataadapter.Fill(data)
 
         ' Expenses for the whole range are summed once. When no expense exists, SUM returns null
         ' and montgastoefectivo stays 0.
-        MyProveData2 = "Select sum(importe_decimal) as valor from gastos where fecha between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "#"
+        sql = "Select sum(importe_decimal) as valor from gastos where fecha between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "#"
 
-        MydataTable = bd_anterior.ConsultaBD_DataTableReader(MyProveData2)
+        MydataTable = bd_anterior.ConsultaBD_DataTableReader(sql)
 
         If MydataTable.Read Then
             montgastoefectivo = IIf(IsDBNull(MydataTable.Item("valor")), 0, MydataTable.Item("valor"))
@@ -43,13 +43,13 @@ Partial Public Class Ventas
 
         ' The LEFT JOIN keeps sales that have no matching table. Their nummesa is then null and is
         ' filled in below. Only rows with Borrar=0 are included.
-        MyProveData2 = "Select recargo as rec, total as prec, impuesto as imp, codigo_camarero as codcamarero, camarero as nombrecamarero, " +
+        sql = "Select recargo as rec, total as prec, impuesto as imp, codigo_camarero as codcamarero, camarero as nombrecamarero, " +
         "numero,nummesa,fecha,zona_venta,pago,hora,hora_inicio, efectivo, tarjeta,descuento,fechaventa,MODOVENTA,mesa " +
         "FROM cabecera_factura LEFT JOIN mesas ON cabecera_factura.Mesa = mesas.codigo " +
                 " WHERE cabecera_factura.fechaventa  between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "# " &
                 "AND cabecera_factura.Borrar=0 ORDER BY NUMERO"
 
-        MydataTable = bd_anterior.ConsultaBD_DataTableReader(MyProveData2)
+        MydataTable = bd_anterior.ConsultaBD_DataTableReader(sql)
         tick = 0
         While MydataTable.Read
             rowX = data.NewRow()
@@ -183,13 +183,13 @@ Partial Public Class Ventas
         ' carry "F". Apart from the source table and that mark, each row is built exactly as in
         ' the invoice loop above.
         If ChilePeru = True Then
-            MyProveData2 = "Select recargo as rec, total as prec, impuesto as imp, codigo_camarero as codcamarero, camarero as nombrecamarero, " +
+            sql = "Select recargo as rec, total as prec, impuesto as imp, codigo_camarero as codcamarero, camarero as nombrecamarero, " +
         "numero,nummesa,fecha,zona_venta,pago,hora,hora_inicio, efectivo, tarjeta,descuento,fechaventa,MODOVENTA,mesa " +
         "FROM cabecera_boleta LEFT JOIN mesas ON cabecera_boleta.Mesa = mesas.codigo " +
                 " WHERE cabecera_boleta.fechaventa  between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "# " &
                 "AND cabecera_boleta.Borrar=0 ORDER BY NUMERO"
 
-            MydataTable = bd_anterior.ConsultaBD_DataTableReader(MyProveData2)
+            MydataTable = bd_anterior.ConsultaBD_DataTableReader(sql)
             tick = 0
             While MydataTable.Read
                 rowX = data.NewRow()
