@@ -15,7 +15,7 @@ Partial Public Class Ventas
         Dim readerzonas As DataTableReader
         Dim MenuOrden As String = "-1"
         Dim MenuOrden2 As Integer = 0
-        Dim codigoproducto As String, descrpoducto As String
+        Dim nombreGrupo As String, codGrupo As String
 
         ' dtInfor holds any rows already stored in informes as well as the new ones added below.
         Dim dtInfor As New DataTable
@@ -114,11 +114,11 @@ Partial Public Class Ventas
                     ' detRecargo 0, detDescuento 2, pcoste 4 and unidades 3 give (20 + 0 - 2) - 4 * 3 = 6.
                     dr("numerico15") = (reader.Item("precio") + reader.Item("detRecargo") - reader.Item("detDescuento")) - (reader.Item("pcoste") * reader.Item("unidades"))
                     dtInfor.Rows.Add(dr)
-                    ' codigoproducto takes the menu's producto and descrpoducto takes its codigo.
+                    ' nombreGrupo takes the menu's producto and codGrupo takes its codigo.
                     ' Component rows copy both into texto21 and texto22 so they group under the
                     ' same keys as the menu row.
-                    codigoproducto = reader.Item("producto")
-                    descrpoducto = reader.Item("codigo")
+                    nombreGrupo = reader.Item("producto")
+                    codGrupo = reader.Item("codigo")
 
                     ' Component rows come after their menu line because the query orders by
                     ' num_factura and indice. The loop below treats consecutive rows with orden >
@@ -129,8 +129,8 @@ Partial Public Class Ventas
                             ' component loop; the outer loop then handles that row.
                             If reader.Item("orden") > 0 Then
                                 dr = dtInfor.NewRow
-                                dr("texto21") = codigoproducto
-                                dr("texto22") = descrpoducto
+                                dr("texto21") = nombreGrupo
+                                dr("texto22") = codGrupo
                                 dr("texto23") = reader.Item("codigo")
                                 dr("Texto5") = "      " & reader.Item("producto")
                                 dr("Numerico1") = 0
@@ -185,11 +185,11 @@ Partial Public Class Ventas
                 Else
 
                     dr = dtInfor.NewRow
-                    ' For a plain product line, descrpoducto still holds the codigo of the last
+                    ' For a plain product line, codGrupo still holds the codigo of the last
                     ' menu line read. It is Nothing if no menu line has been read yet, and that
                     ' value goes into both the family lookup and texto22.
-                    dr("texto21") = obtenerNomFamilia(bd_anterior, reader.Item("codigo"), descrpoducto)
-                    dr("texto22") = descrpoducto
+                    dr("texto21") = obtenerNomFamilia(bd_anterior, reader.Item("codigo"), codGrupo)
+                    dr("texto22") = codGrupo
                     dr("texto23") = reader.Item("codigo")
                     dr("Texto5") = "      " & reader.Item("producto")
                     dr("Numerico1") = 0
@@ -237,7 +237,7 @@ Partial Public Class Ventas
         ' The reader is closed before the variable is reused for the receipt query.
         reader.Close()
         ' When ChilePeru is set, receipt lines (boleta) are added with the same mapping.
-        ' codigoproducto and descrpoducto keep the values left by the invoice pass.
+        ' nombreGrupo and codGrupo keep the values left by the invoice pass.
         If ChilePeru Then
             ' This query uses the same aliases and ordering as the invoice query, so the column
             ' names read below match in both passes.
@@ -300,15 +300,15 @@ Partial Public Class Ventas
                         dr("numerico11") = reader.Item("pPrecio")
                         dr("numerico15") = (reader.Item("precio") + reader.Item("detRecargo") - reader.Item("detDescuento")) - (reader.Item("pcoste") * reader.Item("unidades"))
                         dtInfor.Rows.Add(dr)
-                        codigoproducto = reader.Item("producto")
-                        descrpoducto = reader.Item("codigo")
+                        nombreGrupo = reader.Item("producto")
+                        codGrupo = reader.Item("codigo")
 
                             Dim bandera As Boolean = False
                             While Not bandera AndAlso reader.Read
                                 If reader.Item("orden") > 0 Then
                                     dr = dtInfor.NewRow
-                                    dr("texto21") = codigoproducto
-                                    dr("texto22") = descrpoducto
+                                    dr("texto21") = nombreGrupo
+                                    dr("texto22") = codGrupo
                                     dr("texto23") = reader.Item("codigo")
                                     dr("Texto5") = "      " & reader.Item("producto")
                                     dr("Numerico1") = 0
@@ -358,8 +358,8 @@ Partial Public Class Ventas
                     Else
 
                         dr = dtInfor.NewRow
-                        dr("texto21") = obtenerNomFamilia(bd_anterior, reader.Item("codigo"), descrpoducto)
-                        dr("texto22") = descrpoducto
+                        dr("texto21") = obtenerNomFamilia(bd_anterior, reader.Item("codigo"), codGrupo)
+                        dr("texto22") = codGrupo
                         dr("texto23") = reader.Item("codigo")
                         dr("Texto5") = "      " & reader.Item("producto")
                         dr("Numerico1") = 0
