@@ -142,10 +142,7 @@ Partial Public Class Ventas
                 'PosPag
                 If dr("Pago") <> 0 Then
 
-                    Dim varpago As String
-                    varpago = obtenerNomFormaPagoXCodigo(bd_anterior, dr("pago"))
-
-                    NDO1("Texto4") = varpago
+                    NDO1("Texto4") = obtenerNomFormaPagoXCodigo(bd_anterior, dr("pago"))
 
                 End If
             Else 'ES MIXTO, HAY QUE PONERLO A EFECTIVO Y A TARJETA
@@ -167,9 +164,7 @@ Partial Public Class Ventas
                     If dr("Pago") = 1 Then
                         NDO1("Texto4") = "Tarjeta/Mixto"
                     Else
-                        Dim varpago As String
-                        varpago = obtenerNomFormaPagoXCodigo(bd_anterior, dr("pago"))
-                        NDO1("Texto4") = varpago
+                        NDO1("Texto4") = obtenerNomFormaPagoXCodigo(bd_anterior, dr("pago"))
                     End If
 
                     NDO1("Numerico2") = dr("tarjeta")
@@ -286,10 +281,7 @@ Partial Public Class Ventas
                     'PosPag
                     If dr("Pago") <> 0 Then
 
-                        Dim varpago As String
-                        varpago = obtenerNomFormaPagoXCodigo(bd_anterior, dr("pago"))
-
-                        NDO1("Texto4") = varpago
+                        NDO1("Texto4") = obtenerNomFormaPagoXCodigo(bd_anterior, dr("pago"))
 
                     End If
                 Else 'ES MIXTO, HAY QUE PONERLO A EFECTIVO Y A TARJETA
@@ -306,9 +298,7 @@ Partial Public Class Ventas
                         If dr("Pago") = 1 Then
                             NDO1("Texto4") = "Tarjeta/Mixto"
                         Else
-                            Dim varpago As String
-                            varpago = obtenerNomFormaPagoXCodigo(bd_anterior, dr("pago"))
-                            NDO1("Texto4") = varpago
+                            NDO1("Texto4") = obtenerNomFormaPagoXCodigo(bd_anterior, dr("pago"))
                         End If
 
                         NDO1("Numerico2") = dr("tarjeta")

@@ -210,10 +210,7 @@ Partial Public Class Ventas
             ' Texto4 empty.
             If RSConsulta("efectivo") = 0 Or RSConsulta("tarjeta") = 0 Then
                 If RSConsulta("Pago") <> 0 Then
-                    Dim DevuelveForma As String
-                    DevuelveForma = obtenerNomFormaPagoXCodigo(bd_anterior, RSConsulta("pago"))
-
-                    rowinf("Texto4") = DevuelveForma
+                    rowinf("Texto4") = obtenerNomFormaPagoXCodigo(bd_anterior, RSConsulta("pago"))
                 End If
             Else
                 If VCobrado = 0 Then
@@ -230,10 +227,7 @@ Partial Public Class Ventas
                     If RSConsulta("Pago") = 1 Then
                         rowinf("Texto4") = "Tarjeta/Mixto"
                     Else
-                        Dim DevuelveForma As String
-                        DevuelveForma = obtenerNomFormaPagoXCodigo(bd_anterior, RSConsulta("pago"))
-
-                        rowinf("Texto4") = DevuelveForma
+                        rowinf("Texto4") = obtenerNomFormaPagoXCodigo(bd_anterior, RSConsulta("pago"))
                     End If
                     rowinf("Numerico2") = RSConsulta("tarjeta")
                     VCobrado = 0
@@ -385,10 +379,7 @@ Partial Public Class Ventas
                 ' Same payment rules as for invoices.
                 If RSConsulta("efectivo") = 0 Or RSConsulta("tarjeta") = 0 Then
                     If RSConsulta("Pago") <> 0 Then
-                        Dim DevuelveForma As String
-                        DevuelveForma = obtenerNomFormaPagoXCodigo(bd_anterior, RSConsulta("pago"))
-
-                        rowinf("Texto4") = DevuelveForma
+                        rowinf("Texto4") = obtenerNomFormaPagoXCodigo(bd_anterior, RSConsulta("pago"))
                     End If
                 Else
                     If VCobrado = 0 Then
@@ -404,10 +395,7 @@ Partial Public Class Ventas
                         If RSConsulta("Pago") = 1 Then
                             rowinf("Texto4") = "Tarjeta/Mixto"
                         Else
-                            Dim DevuelveForma As String
-                            DevuelveForma = obtenerNomFormaPagoXCodigo(bd_anterior, RSConsulta("pago"))
-
-                            rowinf("Texto4") = DevuelveForma
+                            rowinf("Texto4") = obtenerNomFormaPagoXCodigo(bd_anterior, RSConsulta("pago"))
                         End If
                         rowinf("Numerico2") = RSConsulta("tarjeta")
                         VCobrado = 0

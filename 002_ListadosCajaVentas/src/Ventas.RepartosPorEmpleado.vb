@@ -17,7 +17,6 @@ Partial Public Class Ventas
         Dim adInformes As OleDbDataAdapter
         Dim cbInformes As OleDbCommandBuilder
         Dim contador As Integer
-        Dim finalTipo As String
 
         telefono = "-1"
 
@@ -119,8 +118,8 @@ Partial Public Class Ventas
                     If dr("Pago") = 1 Then
                         registro("Texto4") = "Tarjeta/Mixto"
                     Else
-                        finalTipo = Principal.obtenerNomFormaPagoXCodigo(bd_anterior, CLng(dr("Pago")))
-                        registro("Texto4") = finalTipo
+                        formaPago = Principal.obtenerNomFormaPagoXCodigo(bd_anterior, CLng(dr("Pago")))
+                        registro("Texto4") = formaPago
                     End If
                     registro("Numerico2") = dr("tarjeta")
                     contador = 0
