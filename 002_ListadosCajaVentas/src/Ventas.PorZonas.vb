@@ -52,15 +52,15 @@ Partial Public Class Ventas
         On Error GoTo 0
 
 
-        Dim gCocina As Double
+        Dim gRecogida As Double
         Dim gLlevar As Double
-        Dim gMostrador As Double
+        Dim gMesa As Double
         Dim gDomicilio As Double
         Dim gSalon As Double
 
-        gCocina = 0
+        gRecogida = 0
         gLlevar = 0
-        gMostrador = 0
+        gMesa = 0
         gDomicilio = 0
         gSalon = 0
 
@@ -137,7 +137,7 @@ Partial Public Class Ventas
             If modoCaja = Fast Then
                 If UnicoSalon <> 1 Then
 
-                    ' gCocina collects mode 2 (Recogida) and gMostrador collects mode 4, to match
+                    ' gRecogida collects mode 2 (Recogida) and gMesa collects mode 4, to match
                     ' the labels written to texto33 and texto31 after the loops.
                     Select Case RSConsulta("modoventa")
                         Case 0
@@ -148,13 +148,13 @@ Partial Public Class Ventas
                             gLlevar = gLlevar + RSConsulta("total")
                         Case 2
                             rowinf("texto11") = "Recogida"
-                            gCocina = gCocina + RSConsulta("total")
+                            gRecogida = gRecogida + RSConsulta("total")
                         Case 3
                             rowinf("texto11") = "A Domicilio"
                             gDomicilio = gDomicilio + RSConsulta("total")
                         Case 4
                             rowinf("texto11") = RSConsulta("nombresalon")
-                            gMostrador = gMostrador + RSConsulta("total")
+                            gMesa = gMesa + RSConsulta("total")
                     End Select
                 End If
             Else
@@ -321,13 +321,13 @@ Partial Public Class Ventas
                                 gLlevar = gLlevar + RSConsulta("total")
                             Case 2
                                 rowinf("texto11") = "Recogida"
-                                gCocina = gCocina + RSConsulta("total")
+                                gRecogida = gRecogida + RSConsulta("total")
                             Case 3
                                 rowinf("texto11") = "A Domicilio"
                                 gDomicilio = gDomicilio + RSConsulta("total")
                             Case 4
                                 rowinf("texto11") = RSConsulta("nombresalon")
-                                gMostrador = gMostrador + RSConsulta("total")
+                                gMesa = gMesa + RSConsulta("total")
                         End Select
                     End If
                 Else
@@ -473,9 +473,9 @@ Partial Public Class Ventas
         If modoCaja = Fast Then
             bdInformes.GrabacionBD("update informes set texto35 = 'Consumidos en Local      " & FormatNumber(gSalon, 2) & "',  " & _
                                     " texto34 = 'Para Llevar                         " & FormatNumber(gLlevar, 2) & "',  " & _
-                                    " texto33 = 'Recogidas en local              " & FormatNumber(gCocina, 2) & "',  " & _
+                                    " texto33 = 'Recogidas en local              " & FormatNumber(gRecogida, 2) & "',  " & _
                                     " texto32 = 'A domicilio                         " & FormatNumber(gDomicilio, 2) & "', " & _
-                                    " texto31 = 'Con Atencion en mesa                " & FormatNumber(gMostrador, 2) & "'")
+                                    " texto31 = 'Con Atencion en mesa                " & FormatNumber(gMesa, 2) & "'")
         End If
 
     End Sub
