@@ -503,7 +503,7 @@ Partial Public Class Ventas
 
 
         ' Withdrawals are summed only for a single-day period. Otherwise Retiradas stays 0.
-        If CDate(desde) = CDate(hasta) Then
+        If desde = hasta Then
             sql = "Select sum(importe) as valor from retiradas where fecha = #" & Format(desde, formatoFecha) & "#"
             If tiendaSel <> "" Then
                 sql = sql & " and retiradas.tienda like '%" & Replace(tiendaSel, "'", "''") & "'"
