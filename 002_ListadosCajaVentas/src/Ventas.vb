@@ -124,7 +124,6 @@ Partial Public Class Ventas
     ''' and an unmatched type returns "".
     ''' </summary>
     Private Function ObtenerNombreBDAnterior() As String
-        Dim value As String = ""
         Dim bdOrigen2 As String = ""
 
 
@@ -144,9 +143,7 @@ Partial Public Class Ventas
 
         End Select
 
-        value = bdOrigen2
-
-        Return value
+        Return bdOrigen2
     End Function
 
     Public Function EsChilePeru() As Boolean
