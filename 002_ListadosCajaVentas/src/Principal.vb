@@ -571,7 +571,7 @@ Public Module Principal
         estado = ""
         Dim SQL As String
         Dim tabla As String
-        Dim datosProd As DataTableReader
+        Dim datosPedido As DataTableReader
 
         If estaCobrada Then
             tabla = "cabecera_factura"
@@ -584,25 +584,25 @@ Public Module Principal
         SQL = "Select camarero,hora,total  " &
               " from " & tabla &
               " where numero = " & numVenta
-        datosProd = bd.ConsultaBD_DataTableReader(SQL)
+        datosPedido = bd.ConsultaBD_DataTableReader(SQL)
 
-        If datosProd.Read Then
-            nomCamarero = datosProd("camarero")
-            hora = datosProd("hora")
-            total = datosProd("total")
+        If datosPedido.Read Then
+            nomCamarero = datosPedido("camarero")
+            hora = datosPedido("hora")
+            total = datosPedido("total")
         Else
             SQL = "Select camarero,hora,total  " &
                   " from cabecera_factura_anulaciones " &
                   " where numero = " & numVenta
-            datosProd = bd.ConsultaBD_DataTableReader(SQL)
-            If datosProd.Read Then
-                nomCamarero = datosProd("camarero")
-                hora = datosProd("hora")
-                total = datosProd("total")
+            datosPedido = bd.ConsultaBD_DataTableReader(SQL)
+            If datosPedido.Read Then
+                nomCamarero = datosPedido("camarero")
+                hora = datosPedido("hora")
+                total = datosPedido("total")
                 estado = "Eliminada"
             End If
         End If
-        datosProd.Close()
+        datosPedido.Close()
     End Sub
 
     Friend Function ObtenerNombreMesXNumero(ByVal mes As Integer) As String
