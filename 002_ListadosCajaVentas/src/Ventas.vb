@@ -124,7 +124,6 @@ Partial Public Class Ventas
     ''' and an unmatched type returns "".
     ''' </summary>
     Private Function ObtenerNombreBDAnterior() As String
-        Dim value As String = ""
         Dim bdOrigen2 As String = ""
 
 
@@ -144,9 +143,7 @@ Partial Public Class Ventas
 
         End Select
 
-        value = bdOrigen2
-
-        Return value
+        Return bdOrigen2
     End Function
 
     Public Function EsChilePeru() As Boolean
@@ -188,7 +185,7 @@ Partial Public Class Ventas
         Dim Efectivo As Double = 0
         Dim Recargo As Double = 0
         Dim Impuesto As Double = 0
-        Dim tesoreriaSoloEfectivoAux As String = ""
+        Dim telefono As String = ""
         Dim contador_ As Integer = 0
 
 
@@ -248,7 +245,7 @@ Partial Public Class Ventas
 
             ' With modoCaja 1 the location column comes from modoventa. Values outside 0 to 3
             ' leave texto11 empty.
-            If Principal.modoCaja = 1 Then
+            If Principal.modoCaja = Principal.Fast Then
                 Select Case rs("modoventa")
                     Case 0
                         drNewRowNuevo("texto11") = "Local"
@@ -266,9 +263,9 @@ Partial Public Class Ventas
                     ' Zona_Venta 100 takes its label from the client lookup. A result of "-1"
                     ' leaves texto11 empty.
                     If rs("Zona_Venta") = 100 Then
-                        Call LocalizarCliente(bd_anterior, CInt(rs("cliente")), tesoreriaSoloEfectivoAux)
-                        If tesoreriaSoloEfectivoAux <> "-1" Then
-                            drNewRowNuevo("texto11") = tesoreriaSoloEfectivoAux
+                        Call LocalizarCliente(bd_anterior, CInt(rs("cliente")), telefono)
+                        If telefono <> "-1" Then
+                            drNewRowNuevo("texto11") = telefono
                         End If
                     Else
                         drNewRowNuevo("texto11") = "Barra"
@@ -394,7 +391,7 @@ Partial Public Class Ventas
                 drNewRowNuevo("numerico10") = CLng(rs("Numero"))
 
 
-                If Principal.modoCaja = 1 Then
+                If Principal.modoCaja = Principal.Fast Then
                     Select Case rs("modoventa")
                         Case 0
                             drNewRowNuevo("texto11") = "Local"
@@ -410,9 +407,9 @@ Partial Public Class Ventas
 
                     If rs("nummesa").ToString = "" Or IsDBNull(rs("nummesa").ToString) Then
                         If rs("Zona_Venta") = 100 Then
-                            Call LocalizarCliente(bd_anterior, CInt(rs("cliente")), tesoreriaSoloEfectivoAux)
-                            If tesoreriaSoloEfectivoAux <> "-1" Then
-                                drNewRowNuevo("texto11") = tesoreriaSoloEfectivoAux
+                            Call LocalizarCliente(bd_anterior, CInt(rs("cliente")), telefono)
+                            If telefono <> "-1" Then
+                                drNewRowNuevo("texto11") = telefono
                             End If
                         Else
                             drNewRowNuevo("texto11") = "Barra"
@@ -503,7 +500,7 @@ Partial Public Class Ventas
 
 
         ' Withdrawals are summed only for a single-day period. Otherwise Retiradas stays 0.
-        If CDate(desde) = CDate(hasta) Then
+        If desde = hasta Then
             sql = "Select sum(importe) as valor from retiradas where fecha = #" & Format(desde, formatoFecha) & "#"
             If tiendaSel <> "" Then
                 sql = sql & " and retiradas.tienda like '%" & Replace(tiendaSel, "'", "''") & "'"

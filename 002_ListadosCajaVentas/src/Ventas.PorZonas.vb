@@ -12,10 +12,10 @@ Partial Public Class Ventas
         Dim RSConsulta As DataTableReader
         Dim sSQL As String
 
-        Dim nombre_cliente As String
+        Dim telefono As String
         ' "-1" is the value the check after LocalizarCliente treats as no customer found. It is
         ' set once here and is not reset for each row.
-        nombre_cliente = "-1"
+        telefono = "-1"
         ' A row paid partly in cash and partly by card gives two rows: the cash amount first, then
         ' the card amount on a copy of the same row.
         Dim VCobrado As Double
@@ -52,15 +52,15 @@ Partial Public Class Ventas
         On Error GoTo 0
 
 
-        Dim gCocina As Double
+        Dim gRecogida As Double
         Dim gLlevar As Double
-        Dim gMostrador As Double
+        Dim gMesa As Double
         Dim gDomicilio As Double
         Dim gSalon As Double
 
-        gCocina = 0
+        gRecogida = 0
         gLlevar = 0
-        gMostrador = 0
+        gMesa = 0
         gDomicilio = 0
         gSalon = 0
 
@@ -113,7 +113,7 @@ Partial Public Class Ventas
 
 
             ' A modoventa outside 0 to 4 matches no case and leaves texto21 empty.
-            If modoCaja = 1 Then
+            If modoCaja = Fast Then
                 Select Case RSConsulta("modoventa")
                     Case 0
                         rowinf("texto21") = "Local"
@@ -134,10 +134,10 @@ Partial Public Class Ventas
             rowinf("texto22") = RSConsulta("Numero")
             rowinf("numerico10") = RSConsulta("Numero")
 
-            If modoCaja = 1 Then
+            If modoCaja = Fast Then
                 If UnicoSalon <> 1 Then
 
-                    ' gCocina collects mode 2 (Recogida) and gMostrador collects mode 4, to match
+                    ' gRecogida collects mode 2 (Recogida) and gMesa collects mode 4, to match
                     ' the labels written to texto33 and texto31 after the loops.
                     Select Case RSConsulta("modoventa")
                         Case 0
@@ -148,22 +148,22 @@ Partial Public Class Ventas
                             gLlevar = gLlevar + RSConsulta("total")
                         Case 2
                             rowinf("texto11") = "Recogida"
-                            gCocina = gCocina + RSConsulta("total")
+                            gRecogida = gRecogida + RSConsulta("total")
                         Case 3
                             rowinf("texto11") = "A Domicilio"
                             gDomicilio = gDomicilio + RSConsulta("total")
                         Case 4
                             rowinf("texto11") = RSConsulta("nombresalon")
-                            gMostrador = gMostrador + RSConsulta("total")
+                            gMesa = gMesa + RSConsulta("total")
                     End Select
                 End If
             Else
-                ' With no table, zone 100 shows the customer name and any other zone shows Barra.
+                ' With no table, zone 100 shows the customer's phone and any other zone shows Barra.
                 If IsDBNull(RSConsulta("nummesa")) Then
                     If RSConsulta("Zona_Venta") = 100 Then
-                        LocalizarCliente(bd_anterior, RSConsulta("cliente"), nombre_cliente)
-                        If nombre_cliente <> "-1" Then
-                            rowinf("texto11") = nombre_cliente
+                        LocalizarCliente(bd_anterior, RSConsulta("cliente"), telefono)
+                        If telefono <> "-1" Then
+                            rowinf("texto11") = telefono
                         End If
                     Else
                         rowinf("texto11") = "Barra"
@@ -210,10 +210,7 @@ Partial Public Class Ventas
             ' Texto4 empty.
             If RSConsulta("efectivo") = 0 Or RSConsulta("tarjeta") = 0 Then
                 If RSConsulta("Pago") <> 0 Then
-                    Dim DevuelveForma As String
-                    DevuelveForma = obtenerNomFormaPagoXCodigo(bd_anterior, RSConsulta("pago"))
-
-                    rowinf("Texto4") = DevuelveForma
+                    rowinf("Texto4") = obtenerNomFormaPagoXCodigo(bd_anterior, RSConsulta("pago"))
                 End If
             Else
                 If VCobrado = 0 Then
@@ -230,10 +227,7 @@ Partial Public Class Ventas
                     If RSConsulta("Pago") = 1 Then
                         rowinf("Texto4") = "Tarjeta/Mixto"
                     Else
-                        Dim DevuelveForma As String
-                        DevuelveForma = obtenerNomFormaPagoXCodigo(bd_anterior, RSConsulta("pago"))
-
-                        rowinf("Texto4") = DevuelveForma
+                        rowinf("Texto4") = obtenerNomFormaPagoXCodigo(bd_anterior, RSConsulta("pago"))
                     End If
                     rowinf("Numerico2") = RSConsulta("tarjeta")
                     VCobrado = 0
@@ -293,7 +287,7 @@ Partial Public Class Ventas
                 End If
 
 
-                If modoCaja = 1 Then
+                If modoCaja = Fast Then
                     Select Case RSConsulta("modoventa")
                         Case 0
                             rowinf("texto21") = "Local"
@@ -316,7 +310,7 @@ Partial Public Class Ventas
                 rowinf("texto22") = RSConsulta("Numero")
                 rowinf("numerico10") = RSConsulta("Numero")
 
-                If modoCaja = 1 Then
+                If modoCaja = Fast Then
                     If UnicoSalon <> 1 Then
                         Select Case RSConsulta("modoventa")
                             Case 0
@@ -327,21 +321,21 @@ Partial Public Class Ventas
                                 gLlevar = gLlevar + RSConsulta("total")
                             Case 2
                                 rowinf("texto11") = "Recogida"
-                                gCocina = gCocina + RSConsulta("total")
+                                gRecogida = gRecogida + RSConsulta("total")
                             Case 3
                                 rowinf("texto11") = "A Domicilio"
                                 gDomicilio = gDomicilio + RSConsulta("total")
                             Case 4
                                 rowinf("texto11") = RSConsulta("nombresalon")
-                                gMostrador = gMostrador + RSConsulta("total")
+                                gMesa = gMesa + RSConsulta("total")
                         End Select
                     End If
                 Else
                     If IsDBNull(RSConsulta("nummesa")) Then
                         If RSConsulta("Zona_Venta") = 100 Then
-                            LocalizarCliente(bd_anterior, RSConsulta("cliente"), nombre_cliente)
-                            If nombre_cliente <> "-1" Then
-                                rowinf("texto11") = nombre_cliente
+                            LocalizarCliente(bd_anterior, RSConsulta("cliente"), telefono)
+                            If telefono <> "-1" Then
+                                rowinf("texto11") = telefono
                             End If
                         Else
                             rowinf("texto11") = "Barra"
@@ -385,10 +379,7 @@ Partial Public Class Ventas
                 ' Same payment rules as for invoices.
                 If RSConsulta("efectivo") = 0 Or RSConsulta("tarjeta") = 0 Then
                     If RSConsulta("Pago") <> 0 Then
-                        Dim DevuelveForma As String
-                        DevuelveForma = obtenerNomFormaPagoXCodigo(bd_anterior, RSConsulta("pago"))
-
-                        rowinf("Texto4") = DevuelveForma
+                        rowinf("Texto4") = obtenerNomFormaPagoXCodigo(bd_anterior, RSConsulta("pago"))
                     End If
                 Else
                     If VCobrado = 0 Then
@@ -404,10 +395,7 @@ Partial Public Class Ventas
                         If RSConsulta("Pago") = 1 Then
                             rowinf("Texto4") = "Tarjeta/Mixto"
                         Else
-                            Dim DevuelveForma As String
-                            DevuelveForma = obtenerNomFormaPagoXCodigo(bd_anterior, RSConsulta("pago"))
-
-                            rowinf("Texto4") = DevuelveForma
+                            rowinf("Texto4") = obtenerNomFormaPagoXCodigo(bd_anterior, RSConsulta("pago"))
                         End If
                         rowinf("Numerico2") = RSConsulta("tarjeta")
                         VCobrado = 0
@@ -482,12 +470,12 @@ Partial Public Class Ventas
         End If
         ' The per-mode totals go last: the company and heading updates above also write texto35,
         ' texto34, texto32 and texto31.
-        If modoCaja = 1 Then
+        If modoCaja = Fast Then
             bdInformes.GrabacionBD("update informes set texto35 = 'Consumidos en Local      " & FormatNumber(gSalon, 2) & "',  " & _
                                     " texto34 = 'Para Llevar                         " & FormatNumber(gLlevar, 2) & "',  " & _
-                                    " texto33 = 'Recogidas en local              " & FormatNumber(gCocina, 2) & "',  " & _
+                                    " texto33 = 'Recogidas en local              " & FormatNumber(gRecogida, 2) & "',  " & _
                                     " texto32 = 'A domicilio                         " & FormatNumber(gDomicilio, 2) & "', " & _
-                                    " texto31 = 'Con Atencion en mesa                " & FormatNumber(gMostrador, 2) & "'")
+                                    " texto31 = 'Con Atencion en mesa                " & FormatNumber(gMesa, 2) & "'")
         End If
 
     End Sub

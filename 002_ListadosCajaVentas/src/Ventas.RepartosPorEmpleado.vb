@@ -11,22 +11,21 @@ Partial Public Class Ventas
         Dim sentencia As String
         Dim dr As DataTableReader
         Dim formaPago As String
-        Dim destinoSalida As String
+        Dim telefono As String
         Dim registro As DataRow
-        Dim cta_cliente As DataTable
-        Dim da_cta_cliente As OleDbDataAdapter
-        Dim cb_cta_cliente As OleDbCommandBuilder
+        Dim tablaInformes As DataTable
+        Dim adInformes As OleDbDataAdapter
+        Dim cbInformes As OleDbCommandBuilder
         Dim contador As Integer
-        Dim finalTipo As String
 
-        destinoSalida = "-1"
+        telefono = "-1"
 
-        cta_cliente = New DataTable()
-        da_cta_cliente = New OleDbDataAdapter("Select * from informes", conexioninformes)
-        cb_cta_cliente = New OleDbCommandBuilder(da_cta_cliente)
+        tablaInformes = New DataTable()
+        adInformes = New OleDbDataAdapter("Select * from informes", conexioninformes)
+        cbInformes = New OleDbCommandBuilder(adInformes)
         ' Update inserts the new rows with this command, and true maps parameters to column names.
-        da_cta_cliente.InsertCommand = cb_cta_cliente.GetInsertCommand(True)
-        da_cta_cliente.Fill(cta_cliente)
+        adInformes.InsertCommand = cbInformes.GetInsertCommand(True)
+        adInformes.Fill(tablaInformes)
 
         sentencia = "SELECT cabecera_factura.Numero, " &
        "       cabecera_factura.Fecha, " &
@@ -53,7 +52,7 @@ Partial Public Class Ventas
 
         ' Cash mode 1 selects deliveries by modoventa 3. Any other mode selects them by sales zone
         ' 100.
-        If Principal.modoCaja = 1 Then
+        If Principal.modoCaja = Principal.Fast Then
             sentencia = sentencia & " and cabecera_factura.modoventa = 3"
         Else
             sentencia = sentencia & " and cabecera_factura.zona_venta = 100"
@@ -64,7 +63,7 @@ Partial Public Class Ventas
         contador = 0
 
         While dr.Read() = True
-            registro = cta_cliente.NewRow()
+            registro = tablaInformes.NewRow()
 
             ' A null tax is stored as 0 so that the subtraction below has a number to work with.
             If IsDBNull(dr("impuesto")) = True Then
@@ -78,12 +77,12 @@ Partial Public Class Ventas
             registro("Numerico4") = dr("descuento")
             registro("Numerico10") = dr("Numero")
 
-            ' destinoSalida is set once before the loop and never reset, so texto11 is written
+            ' telefono is set once before the loop and never reset, so texto11 is written
             ' only once it differs from "-1".
-            Principal.LocalizarCliente(bd_anterior, CInt(dr("cliente")), destinoSalida)
+            Principal.LocalizarCliente(bd_anterior, CInt(dr("cliente")), telefono)
 
-            If destinoSalida <> "-1" Then
-                registro("texto11") = destinoSalida
+            If telefono <> "-1" Then
+                registro("texto11") = telefono
             End If
 
             registro("FECHA3") = dr("hora")
@@ -109,9 +108,9 @@ Partial Public Class Ventas
                 If contador = 0 Then
                     registro("Texto4") = "Efectivo"
                     registro("Numerico2") = dr("efectivo")
-                    cta_cliente.Rows.Add(registro)
+                    tablaInformes.Rows.Add(registro)
                     contador = 1
-                    Dim filaTarjeta As DataRow = cta_cliente.NewRow()
+                    Dim filaTarjeta As DataRow = tablaInformes.NewRow()
                     filaTarjeta.ItemArray = registro.ItemArray
                     registro = filaTarjeta
                 End If
@@ -119,8 +118,8 @@ Partial Public Class Ventas
                     If dr("Pago") = 1 Then
                         registro("Texto4") = "Tarjeta/Mixto"
                     Else
-                        finalTipo = Principal.obtenerNomFormaPagoXCodigo(bd_anterior, CLng(dr("Pago")))
-                        registro("Texto4") = finalTipo
+                        formaPago = Principal.obtenerNomFormaPagoXCodigo(bd_anterior, CLng(dr("Pago")))
+                        registro("Texto4") = formaPago
                     End If
                     registro("Numerico2") = dr("tarjeta")
                     contador = 0
@@ -128,7 +127,7 @@ Partial Public Class Ventas
             End If
 
 
-            cta_cliente.Rows.Add(registro)
+            tablaInformes.Rows.Add(registro)
         End While
 
         ' The reader is closed before the adapter writes back to informes.
@@ -136,7 +135,7 @@ Partial Public Class Ventas
 
         ' Only the rows added in the loop are new, so this inserts those and leaves loaded rows
         ' unchanged.
-        da_cta_cliente.Update(cta_cliente)
+        adInformes.Update(tablaInformes)
 
         ' These updates have no WHERE clause, so every row in informes gets the same values,
         ' including rows loaded before this run. Single quotes are doubled so names stay inside

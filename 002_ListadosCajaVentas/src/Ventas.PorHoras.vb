@@ -17,21 +17,21 @@ Partial Public Class Ventas
         Dim strsql As String
         Dim i As Integer
 
-        ' -1 is the value tested before a client name is written to texto11.
-        Dim cliente As String = "-1"
+        ' -1 is the value tested before a customer phone is written to texto11.
+        Dim telefono As String = "-1"
         Dim varEfectivo As Integer = 0
 
-        Dim TDO1 As New DataTable
-        Dim dataadapter90 As New OleDb.OleDbDataAdapter("Select * from informes", conexioninformes)
-        Dim commandBuilder90 As New OleDbCommandBuilder(dataadapter90)
+        Dim tablaInformes As New DataTable
+        Dim adInformes As New OleDb.OleDbDataAdapter("Select * from informes", conexioninformes)
+        Dim cbInformes As New OleDbCommandBuilder(adInformes)
 
         ' The insert command must exist before Update, because every row added in the loops is in
         ' the Added state and goes through it.
-        dataadapter90.InsertCommand = commandBuilder90.GetInsertCommand(True)
+        adInformes.InsertCommand = cbInformes.GetInsertCommand(True)
 
         ' Fill loads the rows already in informes. Update then inserts only the new ones, but the
         ' UPDATE statements below (all but the texto23 one) have no WHERE and rewrite every row.
-        dataadapter90.Fill(TDO1)
+        adInformes.Fill(tablaInformes)
 
         ' BETWEEN includes both ends. Dates go inside # delimiters in formatoFecha, and rows with
         ' Borrar other than 0 are left out.
@@ -68,7 +68,7 @@ Partial Public Class Ventas
         While dr.Read
 
 
-            Dim NDO1 As DataRow = TDO1.NewRow
+            Dim NDO1 As DataRow = tablaInformes.NewRow
 
             If IsDBNull(dr("impuesto")) Then
                 NDO1("numerico1") = 0
@@ -86,7 +86,7 @@ Partial Public Class Ventas
 
             ' In mode 1 the sale mode is shown instead of the table, and a modoventa outside 0 to
             ' 3 leaves texto11 empty.
-            If modoCaja = 1 Then
+            If modoCaja = Fast Then
                 Select Case dr("modoventa")
                     Case 0
                         NDO1("texto11") = "Local"
@@ -99,14 +99,14 @@ Partial Public Class Ventas
                 End Select
             Else
                 If (IsDBNull(dr("nummesa"))) Then
-                    ' With no table, zone 100 shows the client name only when LocalizarCliente
-                    ' sets cliente to something other than -1. Other zones show Barra.
+                    ' With no table, zone 100 shows the customer's phone only when LocalizarCliente
+                    ' sets telefono to something other than -1. Other zones show Barra.
                     If dr("Zona_Venta") = 100 Then
 
-                        LocalizarCliente(bd_anterior, dr("cliente"), cliente)
+                        LocalizarCliente(bd_anterior, dr("cliente"), telefono)
 
-                        If cliente <> "-1" Then
-                            NDO1("texto11") = cliente
+                        If telefono <> "-1" Then
+                            NDO1("texto11") = telefono
                         End If
                     Else
                         NDO1("texto11") = "Barra"
@@ -142,10 +142,7 @@ Partial Public Class Ventas
                 'PosPag
                 If dr("Pago") <> 0 Then
 
-                    Dim varpago As String
-                    varpago = obtenerNomFormaPagoXCodigo(bd_anterior, dr("pago"))
-
-                    NDO1("Texto4") = varpago
+                    NDO1("Texto4") = obtenerNomFormaPagoXCodigo(bd_anterior, dr("pago"))
 
                 End If
             Else 'ES MIXTO, HAY QUE PONERLO A EFECTIVO Y A TARJETA
@@ -155,9 +152,9 @@ Partial Public Class Ventas
                     NDO1("Texto4") = "Efectivo"
                     ' Replaces the net amount set above with the cash share only.
                     NDO1("Numerico2") = dr("efectivo")
-                    TDO1.Rows.Add(NDO1)
+                    tablaInformes.Rows.Add(NDO1)
                     varEfectivo = 1
-                    Dim filaTarjeta As DataRow = TDO1.NewRow()
+                    Dim filaTarjeta As DataRow = tablaInformes.NewRow()
                     filaTarjeta.ItemArray = NDO1.ItemArray
                     NDO1 = filaTarjeta
                 End If
@@ -167,9 +164,7 @@ Partial Public Class Ventas
                     If dr("Pago") = 1 Then
                         NDO1("Texto4") = "Tarjeta/Mixto"
                     Else
-                        Dim varpago As String
-                        varpago = obtenerNomFormaPagoXCodigo(bd_anterior, dr("pago"))
-                        NDO1("Texto4") = varpago
+                        NDO1("Texto4") = obtenerNomFormaPagoXCodigo(bd_anterior, dr("pago"))
                     End If
 
                     NDO1("Numerico2") = dr("tarjeta")
@@ -177,7 +172,7 @@ Partial Public Class Ventas
                 End If
             End If
 
-            TDO1.Rows.Add(NDO1)
+            tablaInformes.Rows.Add(NDO1)
 
         End While
 
@@ -218,7 +213,7 @@ Partial Public Class Ventas
             While dr.Read
 
 
-                Dim NDO1 As DataRow = TDO1.NewRow
+                Dim NDO1 As DataRow = tablaInformes.NewRow
 
                 If IsDBNull(dr("impuesto")) Then
                     NDO1("numerico1") = 0
@@ -238,7 +233,7 @@ Partial Public Class Ventas
                     NDO1("texto3") = "T"
                 End If
 
-                If modoCaja = 1 Then
+                If modoCaja = Fast Then
                     Select Case dr("modoventa")
                         Case 0
                             NDO1("texto11") = "Local"
@@ -254,10 +249,10 @@ Partial Public Class Ventas
                     If (IsDBNull(dr("nummesa"))) Then
                         If dr("Zona_Venta") = 100 Then
 
-                            LocalizarCliente(bd_anterior, dr("cliente"), cliente)
+                            LocalizarCliente(bd_anterior, dr("cliente"), telefono)
 
-                            If cliente <> "-1" Then
-                                NDO1("texto11") = cliente
+                            If telefono <> "-1" Then
+                                NDO1("texto11") = telefono
                             End If
                         Else
                             NDO1("texto11") = "Barra"
@@ -286,19 +281,16 @@ Partial Public Class Ventas
                     'PosPag
                     If dr("Pago") <> 0 Then
 
-                        Dim varpago As String
-                        varpago = obtenerNomFormaPagoXCodigo(bd_anterior, dr("pago"))
-
-                        NDO1("Texto4") = varpago
+                        NDO1("Texto4") = obtenerNomFormaPagoXCodigo(bd_anterior, dr("pago"))
 
                     End If
                 Else 'ES MIXTO, HAY QUE PONERLO A EFECTIVO Y A TARJETA
                     If varEfectivo = 0 Then
                         NDO1("Texto4") = "Efectivo"
                         NDO1("Numerico2") = dr("efectivo")
-                        TDO1.Rows.Add(NDO1)
+                        tablaInformes.Rows.Add(NDO1)
                         varEfectivo = 1
-                        Dim filaTarjeta As DataRow = TDO1.NewRow()
+                        Dim filaTarjeta As DataRow = tablaInformes.NewRow()
                         filaTarjeta.ItemArray = NDO1.ItemArray
                         NDO1 = filaTarjeta
                     End If
@@ -306,9 +298,7 @@ Partial Public Class Ventas
                         If dr("Pago") = 1 Then
                             NDO1("Texto4") = "Tarjeta/Mixto"
                         Else
-                            Dim varpago As String
-                            varpago = obtenerNomFormaPagoXCodigo(bd_anterior, dr("pago"))
-                            NDO1("Texto4") = varpago
+                            NDO1("Texto4") = obtenerNomFormaPagoXCodigo(bd_anterior, dr("pago"))
                         End If
 
                         NDO1("Numerico2") = dr("tarjeta")
@@ -316,7 +306,7 @@ Partial Public Class Ventas
                     End If
                 End If
 
-                TDO1.Rows.Add(NDO1)
+                tablaInformes.Rows.Add(NDO1)
 
             End While
 
@@ -326,7 +316,7 @@ Partial Public Class Ventas
 
         ' One batch insert after both loops. Nothing is written to informes until both readers are
         ' done.
-        dataadapter90.Update(TDO1)
+        adInformes.Update(tablaInformes)
 
         ' Single quotes are doubled so names containing an apostrophe stay valid SQL string
         ' literals. The dates use formatoFecha, as the queries do.
