@@ -5,8 +5,8 @@ Partial Public Class Ventas
 
     Sub crearInformeResumenVentasRepDominicana()
 
-        Dim drifn3 As DataTableReader
-        Dim alg As String
+        Dim drFacturas As DataTableReader
+        Dim sql As String
 
         Dim dtin As New DataTable
         Dim daa As New OleDbDataAdapter("Select * from informes", conexioninformes)
@@ -59,7 +59,7 @@ Partial Public Class Ventas
         ' The inner join keeps only invoices that have a fiscal type row. The left join keeps
         ' invoices without a tip, with a null propina. Rows are ordered by tipo so each fiscal
         ' type comes together.
-        alg = "Select cabecera_factura.fechaventa,cabecera_Factura.numero, " & _
+        sql = "Select cabecera_factura.fechaventa,cabecera_Factura.numero, " & _
               "cabecera_Factura.total as total, cabecera_factura.impuesto as impuesto, cabecera_factura.descuento as descuento, cabecera_factura.recargo as recargo, propinas.importe as propina, " & _
                "FacturaTipoRepDom.CFC, FacturaTipoRepDom.tipo, FacturaTipoRepDom.NroActual  " & _
                " from (cabecera_factura left join propinas on cabecera_factura.numero = propinas.numVenta) INNER JOIN FacturaTipoRepDom ON cabecera_factura.Numero = FacturaTipoRepDom.NroFactura " & _
@@ -67,21 +67,21 @@ Partial Public Class Ventas
                " group by cabecera_factura.fechaventa,cabecera_Factura.numero, propinas.importe, cabecera_Factura.total, cabecera_Factura.impuesto, cabecera_Factura.descuento, cabecera_Factura.recargo " & _
                ", FacturaTipoRepDom.CFC, FacturaTipoRepDom.tipo, FacturaTipoRepDom.NroActual Order By FacturaTipoRepDom.tipo"
 
-        drifn3 = bd_anterior.ConsultaBD_DataTableReader(alg)
+        drFacturas = bd_anterior.ConsultaBD_DataTableReader(sql)
 
-        While drifn3.Read
+        While drFacturas.Read
             Dim drin As DataRow
             drin = dtin.NewRow
 
-            If IsDBNull(drifn3("impuesto")) Then
+            If IsDBNull(drFacturas("impuesto")) Then
                 drin("doble1") = 0
             Else
-                drin("doble1") = drifn3("impuesto")
+                drin("doble1") = drFacturas("impuesto")
             End If
-            drin("fecha3") = drifn3("fechaVenta")
-            If Not IsDBNull(drifn3("tipo")) Then
+            drin("fecha3") = drFacturas("fechaVenta")
+            If Not IsDBNull(drFacturas("tipo")) Then
                 ' A tipo outside 1 to 4 leaves texto4 empty.
-                Select Case drifn3("tipo")
+                Select Case drFacturas("tipo")
                     Case 1
                         drin("texto4") = "Credito Fiscal"
                     Case 2
@@ -92,26 +92,26 @@ Partial Public Class Ventas
                         drin("texto4") = "Especial"
                 End Select
             End If
-            drin("numerico10") = drifn3("CFC")
+            drin("numerico10") = drFacturas("CFC")
             On Error Resume Next
             ' Net amount before tax, e.g. total 100 + recargo 5 - descuento 10 - impuesto 18 = 77.
             ' If this step raises an error, Numerico2 is left unset.
-            drin("Numerico2") = drifn3("total") + drifn3("recargo") - drifn3("descuento") - drifn3("impuesto")
+            drin("Numerico2") = drFacturas("total") + drFacturas("recargo") - drFacturas("descuento") - drFacturas("impuesto")
             On Error GoTo 0
-            drin("Numerico4") = drifn3("descuento")
+            drin("Numerico4") = drFacturas("descuento")
             ' Amount with tax, e.g. 100 + 5 - 10 = 95. A null surcharge or discount counts as 0.
-            drin("numerico1") = drifn3("total") + IIf(IsDBNull(drifn3("recargo")), 0, drifn3("recargo")) - IIf(IsDBNull(drifn3("descuento")), 0, drifn3("descuento"))
-            drin("Numerico3") = drifn3("recargo")
+            drin("numerico1") = drFacturas("total") + IIf(IsDBNull(drFacturas("recargo")), 0, drFacturas("recargo")) - IIf(IsDBNull(drFacturas("descuento")), 0, drFacturas("descuento"))
+            drin("Numerico3") = drFacturas("recargo")
             drin("numerico5") = 0
             ' Zero or negative tips are stored as 0.
-            If Not IsDBNull(drifn3("propina")) Then
-                If drifn3("propina") > 0 Then
-                    drin("numerico5") = drifn3("propina")
+            If Not IsDBNull(drFacturas("propina")) Then
+                If drFacturas("propina") > 0 Then
+                    drin("numerico5") = drFacturas("propina")
                 End If
             End If
             dtin.Rows.Add(drin)
         End While
-        drifn3.Close()
+        drFacturas.Close()
         ' This must run before the update statements below, since those have no where clause and
         ' only reach rows already saved in informes.
         daa.Update(dtin)
