@@ -212,7 +212,7 @@ Partial Public Class Ventas
         Dim t_descuento As Double
         Dim t_ventas_imp_sinincluir As Double
         Dim t_coste As Double
-        Dim t_patatas As Double
+        Dim t_coste_ventas As Double
         Dim codigo As Long
         Dim t_gastos As Double
         Dim t_notas_media As Double
@@ -229,7 +229,7 @@ Partial Public Class Ventas
         t_descuento = 0
         t_ventas_imp_sinincluir = 0
         t_coste = 0
-        t_patatas = 0
+        t_coste_ventas = 0
         codigo = 0
         t_gastos = 0
         t_notas_media = 0
@@ -313,9 +313,9 @@ Partial Public Class Ventas
             t_impuesto = t_impuesto + dr2("impuestoDet")
             t_descuento = t_descuento + dr2("descuentoDet")
 
-            ' Product cost is multiplied by the units sold and accumulated into t_patatas, which
-            ' is stored in numerico9.
-            t_patatas = t_patatas + Principal.obtenerCosteProdxCodigo(bd_anterior, dr2("codigo")) * dr2("unidades")
+            ' Product cost is multiplied by the units sold and accumulated into t_coste_ventas,
+            ' which is stored in numerico9.
+            t_coste_ventas = t_coste_ventas + Principal.obtenerCosteProdxCodigo(bd_anterior, dr2("codigo")) * dr2("unidades")
 
             tabla.Rows.Add(fila)
         Loop
@@ -386,7 +386,7 @@ Partial Public Class Ventas
                 t_impuesto = t_impuesto + dr2("impuestoDet")
                 t_descuento = t_descuento + dr2("descuentoDet")
 
-                t_patatas = t_patatas + Principal.obtenerCosteProdxCodigo(bd_anterior, dr2("codigo")) * dr2("unidades")
+                t_coste_ventas = t_coste_ventas + Principal.obtenerCosteProdxCodigo(bd_anterior, dr2("codigo")) * dr2("unidades")
 
                 tabla.Rows.Add(fila)
             Loop
@@ -418,7 +418,7 @@ Partial Public Class Ventas
 
         bdInformes.GrabacionBD("update informes set numerico13 = " & Replace(t_ventas_imp_incluido, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico14 = " & Replace(t_ventas_imp_sinincluir, ",", "."))
-        bdInformes.GrabacionBD("update informes set numerico9= " & Replace(t_patatas, ",", "."))
+        bdInformes.GrabacionBD("update informes set numerico9= " & Replace(t_coste_ventas, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico17= " & Replace(t_descuento, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico16= " & Replace(importe_gasto, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico18= " & Replace(t_gastos, ",", "."))
