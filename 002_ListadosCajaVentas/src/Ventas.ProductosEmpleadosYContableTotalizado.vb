@@ -10,7 +10,7 @@ Partial Public Class Ventas
     ''' </summary>
     Sub CrearInformeVentasXProductosEmpleados()
 
-        Dim numick As Integer = 0
+        Dim numTickets As Integer = 0
         Dim gastosTotales As Double = 0
         Dim dto As Double = 0
         Dim recargo As Double = 0
@@ -201,7 +201,7 @@ Partial Public Class Ventas
         ' 1234,5 becomes 1234.5.
         bdInformes.GrabacionBD("update informes set numerico14 = " + Replace(ivaTotal, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico9= " + Replace(CosteVtas, ",", "."))
-        bdInformes.GrabacionBD("update informes set numerico17= " + Replace(numick, ",", "."))
+        bdInformes.GrabacionBD("update informes set numerico17= " + Replace(numTickets, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico16= " + Replace(gastosTotales, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico18= " + Replace(dto, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico20 = - " + Replace(compras, ",", "."))
@@ -220,7 +220,7 @@ Partial Public Class Ventas
     Sub CrearInformeResumenContableTotalizado()
 
         'Declaraciones variables
-        Dim numick As Integer = 0
+        Dim numTickets As Integer = 0
 
         Dim gastosTotales As Double = 0
         Dim dto As Double = 0
@@ -262,7 +262,7 @@ Partial Public Class Ventas
             drInformes = dtInformes.NewRow
 
             ' Counts invoices and boletas together; the result goes to numerico17.
-            numick = numick + 1
+            numTickets = numTickets + 1
 
             Dim nomForma As String
             Dim NomCliente As String
@@ -317,7 +317,7 @@ Partial Public Class Ventas
 
             While buscador.Read
 
-                numick = numick + 1
+                numTickets = numTickets + 1
                 Dim drInformes As DataRow
                 drInformes = dtInformes.NewRow
 
@@ -382,7 +382,7 @@ Partial Public Class Ventas
         'Actualizacion final del informe
         bdInformes.GrabacionBD("update informes set numerico13 = " + Replace(baseImpoñible, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico14 = " + Replace(ivaTotal, ",", "."))
-        bdInformes.GrabacionBD("update informes set numerico17= " + Replace(numick, ",", "."))
+        bdInformes.GrabacionBD("update informes set numerico17= " + Replace(numTickets, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico16= " + Replace(gastosTotales, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico18= " + Replace(dto, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico20 = - " + Replace(compras, ",", "."))
