@@ -160,8 +160,7 @@ Partial Public Class Ventas
         Dim iva As Double
         Dim recargo As Double
         Dim numerador As Double
-        Dim baseimpuesto As Double
-        Dim Impuesto As Double
+        Dim baseImponible As Double
         Dim tipoiva As String
         Dim fecha As Date
         Dim tipoImpuesto As Double
@@ -171,7 +170,6 @@ Partial Public Class Ventas
         oda.InsertCommand = cb.GetInsertCommand(True)
         oda.Fill(dttabla)
         Dim total As Double
-        Dim basefact As Double
         ' Lines with borrar set are left out. formatoFecha must give a date form the database
         ' accepts between # delimiters.
         sql = "SELECT Detalle_factura.tipoImpuesto, " &
@@ -191,17 +189,15 @@ Partial Public Class Ventas
             ' Example: precio 100, recargo 10, descuento 5 gives total 105. With impuesto 17,
             ' Numerico2 = 88, Numerico3 = 17 and doble2 = 105.
             total = dr.Item("precio") + dr.Item("recargo") - dr.Item("descuento")
-            basefact = total
-            baseimpuesto = basefact
-            Impuesto = basefact - dr.Item("impuesto")
+            baseImponible = total - dr.Item("impuesto")
             iva = dr.Item("impuesto")
             tipoImpuesto = dr.Item("tipoImpuesto")
             ' The label shows the rate as stored, so a rate of 21 gives "Impuesto al 21%".
             DRow.Item("texto22") = "Impuesto al " & tipoImpuesto & "%"
-            DRow.Item("Numerico2") = Impuesto
+            DRow.Item("Numerico2") = baseImponible
             DRow.Item("Numerico3") = iva
             DRow.Item("Numerico4") = dr.Item("descuento")
-            DRow.Item("doble2") = Impuesto + iva
+            DRow.Item("doble2") = baseImponible + iva
             dttabla.Rows.Add(DRow)
 
         End While
@@ -223,16 +219,14 @@ Partial Public Class Ventas
             While dr.Read
                 Dim DRow As DataRow = dttabla.NewRow
                 total = dr.Item("precio") + dr.Item("recargo") - dr.Item("descuento")
-                basefact = total
-                baseimpuesto = basefact
-                Impuesto = basefact - dr.Item("impuesto")
+                baseImponible = total - dr.Item("impuesto")
                 iva = dr.Item("impuesto")
                 tipoImpuesto = dr.Item("tipoImpuesto")
                 DRow.Item("texto22") = "Impuesto al " & tipoImpuesto & "%"
-                DRow.Item("Numerico2") = Impuesto
+                DRow.Item("Numerico2") = baseImponible
                 DRow.Item("Numerico3") = iva
                 DRow.Item("Numerico4") = dr.Item("descuento")
-                DRow.Item("doble2") = Impuesto + iva
+                DRow.Item("doble2") = baseImponible + iva
                 dttabla.Rows.Add(DRow)
 
             End While
