@@ -81,7 +81,7 @@ Partial Public Class Ventas
                             ' With modoCaja 1 the grouping key is the sale mode. Modes 0 to 3 have
                             ' fixed labels and only mode 4 looks up the zone name; any other mode
                             ' leaves texto35 without a zone label.
-                            If modoCaja = 1 Then
+                            If modoCaja = Fast Then
                                 NuevaFila("numerico22") = rs("modoventa")
                                 NuevaFila("texto20") = "Zona"
                                 Select Case rs("modoventa")
@@ -140,7 +140,7 @@ Partial Public Class Ventas
                                 NuevaFila("texto20") = "Empleado"
                             End If
                             If X_Zona = True Then
-                                If modoCaja = 1 Then
+                                If modoCaja = Fast Then
                                     NuevaFila("numerico22") = rs2("modoventa")
                                     NuevaFila("texto20") = "Zona"
                                     Select Case rs2("modoventa")
@@ -190,7 +190,7 @@ Partial Public Class Ventas
                         ' The zone block runs after the employee block. When both groupings are
                         ' on, the zone values overwrite numerico22, texto35 and texto20.
                         If X_Zona = True Then
-                            If modoCaja = 1 Then
+                            If modoCaja = Fast Then
                                 NuevaFila("numerico22") = rs("modoventa")
                                 NuevaFila("texto20") = "Zona"
                                 Select Case rs("modoventa")
@@ -256,7 +256,7 @@ Partial Public Class Ventas
                                 NuevaFila("texto35") = rs("NombreCamarero")
                             End If
                             If X_Zona = True Then
-                                If modoCaja = 1 Then
+                                If modoCaja = Fast Then
                                     NuevaFila("numerico22") = rs("modoventa")
                                     NuevaFila("texto20") = "Zona"
                                     Select Case rs("modoventa")
@@ -310,7 +310,7 @@ Partial Public Class Ventas
                                     NuevaFila("texto20") = "Empleado"
                                 End If
                                 If X_Zona = True Then
-                                    If modoCaja = 1 Then
+                                    If modoCaja = Fast Then
                                         NuevaFila("numerico22") = rs2("modoventa")
                                         NuevaFila("texto20") = "Zona"
                                         Select Case rs2("modoventa")
@@ -350,7 +350,7 @@ Partial Public Class Ventas
                                 NuevaFila("texto20") = "Empleado"
                             End If
                             If X_Zona = True Then
-                                If modoCaja = 1 Then
+                                If modoCaja = Fast Then
                                     NuevaFila("numerico22") = rs("modoventa")
                                     NuevaFila("texto20") = "Zona"
                                     Select Case rs("modoventa")
