@@ -27,11 +27,11 @@ Partial Public Class Ventas
 
         Dim contmesas As Integer = 0
         Dim dt As New DataTable
-        Dim tabla As New OleDbDataAdapter("Select * from informes", conexioninformes)
-        Dim c1 As New OleDbCommandBuilder(tabla)
+        Dim daInformes As New OleDbDataAdapter("Select * from informes", conexioninformes)
+        Dim cbInformes As New OleDbCommandBuilder(daInformes)
 
-        tabla.InsertCommand = c1.GetInsertCommand(True)
-        tabla.Fill(dt)
+        daInformes.InsertCommand = cbInformes.GetInsertCommand(True)
+        daInformes.Fill(dt)
         ' ORDER BY codigo is required: the loop below groups only adjacent lines with the same
         ' codigo. A change in ordering would split one product into several rows.
         Sql = "SELECT Detalle_Factura.Producto, " &
@@ -344,7 +344,7 @@ Partial Public Class Ventas
 
         ' Fill left the existing rows unchanged, so Update inserts only the rows added by this
         ' method.
-        tabla.Update(dt)
+        daInformes.Update(dt)
 
         ' There is no WHERE clause, so every row in informes gets the company name and address.
         ' Single quotes are doubled so a name with an apostrophe stays a valid SQL literal.
@@ -388,11 +388,11 @@ Partial Public Class Ventas
 
         Dim contmesas As Integer = 0
         Dim dt As New DataTable
-        Dim tabla As New OleDbDataAdapter("Select * from informes", conexioninformes)
-        Dim c1 As New OleDbCommandBuilder(tabla)
+        Dim daInformes As New OleDbDataAdapter("Select * from informes", conexioninformes)
+        Dim cbInformes As New OleDbCommandBuilder(daInformes)
 
-        tabla.InsertCommand = c1.GetInsertCommand(True)
-        tabla.Fill(dt)
+        daInformes.InsertCommand = cbInformes.GetInsertCommand(True)
+        daInformes.Fill(dt)
         ' Only sections with borrar = 0 and menu = true are used, and each one produces its own
         ' block of rows.
         Sql = "Select * from seccion where borrar = 0 and menu = true "
@@ -573,7 +573,7 @@ Partial Public Class Ventas
         dr0.Close()
 
         ' As in the best-seller report, only the rows added here are inserted.
-        tabla.Update(dt)
+        daInformes.Update(dt)
 
         ' This sets company data on every row, with quotes doubled.
         bdInformes.GrabacionBD("update informes set texto35= '" & Replace(Emp_Nombre, "'", "''") & "', " &
