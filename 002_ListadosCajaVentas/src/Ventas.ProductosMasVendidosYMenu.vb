@@ -71,7 +71,6 @@ Partial Public Class Ventas
                     Descuento = Descuento + dr("descuento")
                     Recargo = Recargo + dr("recargo")
                     precio_total = precio_total + dr("precio")
-                    precio_total = precio_total
                 Else
                     rowDestino("Texto5") = NombreProducto
                     dObtenercoste(bd_anterior, productoReferencia, coste_origen, Coste)
@@ -226,7 +225,6 @@ Partial Public Class Ventas
                         Descuento = Descuento + dr("descuento")
                         Recargo = Recargo + dr("recargo")
                         precio_total = precio_total + dr("precio")
-                        precio_total = precio_total
                     Else
                         rowDestino("Texto5") = NombreProducto
                         dObtenercoste(bd_anterior, productoReferencia, coste_origen, Coste)
