@@ -15,22 +15,22 @@ Partial Public Class Ventas
         DaInformes.Fill(DTInformes)
         Dim cons As String
         cons = "Select * from pedidos where fecha between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "#"
-        Dim DrInformes As DataTableReader
+        Dim drPedidos As DataTableReader
         Dim RegistroInformes As DataRow
         Dim drDetalle As DataTableReader
-        DrInformes = bd_anterior.ConsultaBD_DataTableReader(cons)
+        drPedidos = bd_anterior.ConsultaBD_DataTableReader(cons)
         Dim i As Integer
         i = 0
         Dim drProducto, DrProveedor As DataTableReader
-        While DrInformes.Read
+        While drPedidos.Read
             ' The order code is concatenated without quotes, so pedido is compared as a number.
-            drDetalle = bd_anterior.ConsultaBD_DataTableReader("Select * from PedidosDet where pedido = " & DrInformes("cod"))
+            drDetalle = bd_anterior.ConsultaBD_DataTableReader("Select * from PedidosDet where pedido = " & drPedidos("cod"))
             While drDetalle.Read
                 RegistroInformes = DTInformes.NewRow
                 ' Suppliers flagged borrar are not matched, so the row falls to the fixed label
                 ' instead. The doubled apostrophe keeps a quote in the code from ending the SQL
                 ' literal.
-                DrProveedor = bd_anterior.ConsultaBD_DataTableReader("Select * from proveedores where codigo = '" & DrInformes("Proveedor").ToString.Replace("'", "''") & "' and borrar = false")
+                DrProveedor = bd_anterior.ConsultaBD_DataTableReader("Select * from proveedores where codigo = '" & drPedidos("Proveedor").ToString.Replace("'", "''") & "' and borrar = false")
                 If DrProveedor.Read Then
                     RegistroInformes("texto21") = DrProveedor("nombre")
                 Else
@@ -52,7 +52,7 @@ Partial Public Class Ventas
             End While
             drDetalle.Close()
         End While
-        DrInformes.Close()
+        drPedidos.Close()
 
         ' The update statements below have no WHERE clause, so they stamp the company name,
         ' address, range and captions on every row of informes. They must run after this Update,
