@@ -18,7 +18,7 @@ Partial Public Class Ventas
         Dim adaptador As OleDbDataAdapter
         Dim maximo As Integer
         Dim fila As DataRow
-        Dim coma As OleDbCommandBuilder
+        Dim cbInformes As OleDbCommandBuilder
         nRegistro = 0
         Dim total_cobrado As Double
         Dim total_abierta As Double
@@ -38,10 +38,10 @@ Partial Public Class Ventas
         ' Fill loads the rows already in informes, so the later Update inserts only the rows added
         ' here and leaves existing rows as they are.
         adaptador = New OleDbDataAdapter("Select * from informes", conexioninformes)
-        coma = New OleDbCommandBuilder(adaptador)
+        cbInformes = New OleDbCommandBuilder(adaptador)
         ' Passing True makes the generated insert parameters take the column names, which keeps
         ' them aligned with the fila("...") columns below.
-        adaptador.InsertCommand = coma.GetInsertCommand(True)
+        adaptador.InsertCommand = cbInformes.GetInsertCommand(True)
         adaptador.Fill(tabla)
 
         ' The #...# delimiters form an Access date literal, so formatoFecha must produce a date
@@ -205,7 +205,7 @@ Partial Public Class Ventas
         Dim consulta As String
         Dim adaptador As OleDbDataAdapter
         Dim fila As DataRow
-        Dim coma As OleDbCommandBuilder
+        Dim cbInformes As OleDbCommandBuilder
         Dim dr2 As DataTableReader
         Dim t_ventas_imp_incluido As Double
         Dim t_impuesto As Double
@@ -240,8 +240,8 @@ Partial Public Class Ventas
         Dim tabla As New DataTable
 
         adaptador = New OleDbDataAdapter("Select * from informes", conexioninformes)
-        coma = New OleDbCommandBuilder(adaptador)
-        adaptador.InsertCommand = coma.GetInsertCommand(True)
+        cbInformes = New OleDbCommandBuilder(adaptador)
+        adaptador.InsertCommand = cbInformes.GetInsertCommand(True)
         adaptador.Fill(tabla)
 
         consulta = "Select cabecera_factura.Numero, " &
