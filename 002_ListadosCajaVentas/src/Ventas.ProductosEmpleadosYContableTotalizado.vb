@@ -14,11 +14,11 @@ Partial Public Class Ventas
         Dim gastosTotales As Double = 0
         Dim dto As Double = 0
         Dim recargo As Double = 0
-        Dim netoSinIva, ivaTotal, TotalVtas, baseImpoñible As Double
+        Dim netoSinIva, ivaTotal, TotalVtas, baseImponible As Double
         netoSinIva = 0
         ivaTotal = 0
         TotalVtas = 0
-        baseImpoñible = 0
+        baseImponible = 0
         Dim CosteVtas As Double = 0
         Dim codigoProv As Long = 0
         Dim compras As Double = 0
@@ -98,7 +98,7 @@ Partial Public Class Ventas
             ivaTotal = ivaTotal + buscador("impuestodet")
             dto = dto + buscador("descuentodet")
             recargo = recargo + buscador("recargodet")
-            baseImpoñible = baseImpoñible + buscador("preciodet") - buscador("impuestodet") - buscador("recargodet") - buscador("descuentodet")
+            baseImponible = baseImponible + buscador("preciodet") - buscador("impuestodet") - buscador("recargodet") - buscador("descuentodet")
 
             ' Cost is added up over every line read, boletas included. It needs one lookup per
             ' line, so long ranges mean many queries.
@@ -161,7 +161,7 @@ Partial Public Class Ventas
                 ivaTotal = ivaTotal + buscador("impuestodet")
                 dto = dto + buscador("descuentodet")
                 recargo = recargo + buscador("recargodet")
-                baseImpoñible = baseImpoñible + buscador("preciodet") - buscador("impuestodet") - buscador("recargodet") - buscador("descuentodet")
+                baseImponible = baseImponible + buscador("preciodet") - buscador("impuestodet") - buscador("recargodet") - buscador("descuentodet")
 
                 CosteVtas = CosteVtas + (obtenerCosteProdxCodigo(bd_anterior, buscador("codigo")) * buscador("unidades"))
 
@@ -192,10 +192,10 @@ Partial Public Class Ventas
         buscador.Close()
 
         ' Each base has its surcharge and discount taken off; both are added back here.
-        baseImpoñible = baseImpoñible + recargo + dto
+        baseImponible = baseImponible + recargo + dto
 
         'Actualizacion final del informe
-        bdInformes.GrabacionBD("update informes set numerico13 = " + Replace(baseImpoñible, ",", "."))
+        bdInformes.GrabacionBD("update informes set numerico13 = " + Replace(baseImponible, ",", "."))
         ' Each number is turned into text in the current culture before the SQL is built.
         ' Replacing "," with "." keeps a decimal-comma locale from breaking the statement, so
         ' 1234,5 becomes 1234.5.
@@ -226,11 +226,11 @@ Partial Public Class Ventas
         Dim dto As Double = 0
         Dim recargo As Double = 0
 
-        Dim netoSinIva, ivaTotal, TotalVtas, baseImpoñible As Double
+        Dim netoSinIva, ivaTotal, TotalVtas, baseImponible As Double
         netoSinIva = 0
         ivaTotal = 0
         TotalVtas = 0
-        baseImpoñible = 0
+        baseImponible = 0
         Dim CosteVtas As Double = 0
         Dim codigoProv As Long = 0
         Dim compras As Double = 0
@@ -301,7 +301,7 @@ Partial Public Class Ventas
             ivaTotal = ivaTotal + buscador("impuesto")
             dto = dto + buscador("descuento")
             recargo = recargo + buscador("recargo")
-            baseImpoñible = baseImpoñible + buscador("total") - buscador("impuesto") - buscador("recargo") - buscador("descuento")
+            baseImponible = baseImponible + buscador("total") - buscador("impuesto") - buscador("recargo") - buscador("descuento")
 
             dtInformes.Rows.Add(drInformes)
 
@@ -354,7 +354,7 @@ Partial Public Class Ventas
                 ivaTotal = ivaTotal + buscador("impuesto")
                 dto = dto + buscador("descuento")
                 recargo = recargo + buscador("recargo")
-                baseImpoñible = baseImpoñible + buscador("total") - buscador("impuesto") - buscador("recargo") - buscador("descuento")
+                baseImponible = baseImponible + buscador("total") - buscador("impuesto") - buscador("recargo") - buscador("descuento")
 
                 dtInformes.Rows.Add(drInformes)
 
@@ -377,10 +377,10 @@ Partial Public Class Ventas
         buscador.Close()
 
         ' Each base has its surcharge and discount taken off; both are added back here.
-        baseImpoñible = baseImpoñible + recargo + dto
+        baseImponible = baseImponible + recargo + dto
 
         'Actualizacion final del informe
-        bdInformes.GrabacionBD("update informes set numerico13 = " + Replace(baseImpoñible, ",", "."))
+        bdInformes.GrabacionBD("update informes set numerico13 = " + Replace(baseImponible, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico14 = " + Replace(ivaTotal, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico17= " + Replace(numTickets, ",", "."))
         bdInformes.GrabacionBD("update informes set numerico16= " + Replace(gastosTotales, ",", "."))
