@@ -126,7 +126,7 @@ Partial Public Class frmGenerica
 
             respuesta = MsgBox("¿Realmente desea eliminar la familia '" & _selectedFamilyName & "'? Siempre que lo hago me pongo muy triste...", MsgBoxStyle.OkCancel)
             ' Under OkCancel, OK returns 1. Cancel deletes nothing.
-            If respuesta = 1 Then
+            If respuesta = MsgBoxResult.Ok Then
                 MsgBox("Eliminado correctamente '" & _selectedFamilyName & "'. Ahora me siento mucho mejor", MsgBoxStyle.OkOnly)
                 _connectionHelper.Delete_BD_Local("familias_restaurante", "", False, "ID_ITEM=" & _codFamilia)
             End If
@@ -447,7 +447,7 @@ Partial Public Class frmGenerica
             Else
                 respuesta = MsgBox("¿Realmente desea eliminar la familia '" & _selectedFamilyName & "'? Siempre que lo hago me pongo muy triste...", MsgBoxStyle.OkCancel)
                 ' Under OkCancel, OK returns 1. Cancel leaves the family untouched.
-                If respuesta = 1 Then
+                If respuesta = MsgBoxResult.Ok Then
                     MsgBox("Eliminado correctamente '" & _selectedFamilyName & "'. Ahora me siento mucho mejor", MsgBoxStyle.OkOnly)
                     _connectionHelper.Delete_BD_Local("familias_restaurante", "", False, "codigo=" & lblCodFamilia.Tag & "")
                     PantallaInicial()
