@@ -68,34 +68,34 @@ Partial Public Class Ventas
         While dr.Read
 
 
-            Dim NDO1 As DataRow = tablaInformes.NewRow
+            Dim fila As DataRow = tablaInformes.NewRow
 
             If IsDBNull(dr("impuesto")) Then
-                NDO1("numerico1") = 0
+                fila("numerico1") = 0
             Else
-                NDO1("numerico1") = dr("impuesto")
+                fila("numerico1") = dr("impuesto")
             End If
 
             ' Hour band from the closing time: 09:40 gives "09: 00 - 10:00". Val turns "09" into 9
             ' so the upper bound prints without a leading zero.
-            NDO1("texto21") = Format(dr("hora"), "HH") & ": 00 - " & Val(Format(dr("hora"), "HH")) + 1 & ":00"
+            fila("texto21") = Format(dr("hora"), "HH") & ": 00 - " & Val(Format(dr("hora"), "HH")) + 1 & ":00"
 
-            NDO1("texto23") = dr("camarero") 'PosCaM
-            NDO1("numerico10") = dr("Numero") 'PosNum
-            NDO1("texto3") = "F"
+            fila("texto23") = dr("camarero") 'PosCaM
+            fila("numerico10") = dr("Numero") 'PosNum
+            fila("texto3") = "F"
 
             ' In mode 1 the sale mode is shown instead of the table, and a modoventa outside 0 to
             ' 3 leaves texto11 empty.
             If modoCaja = Fast Then
                 Select Case dr("modoventa")
                     Case 0
-                        NDO1("texto11") = "Local"
+                        fila("texto11") = "Local"
                     Case 1
-                        NDO1("texto11") = "Llevar"
+                        fila("texto11") = "Llevar"
                     Case 2
-                        NDO1("texto11") = "Recogida"
+                        fila("texto11") = "Recogida"
                     Case 3
-                        NDO1("texto11") = "A Domicilio"
+                        fila("texto11") = "A Domicilio"
                 End Select
             Else
                 If (IsDBNull(dr("nummesa"))) Then
@@ -106,34 +106,34 @@ Partial Public Class Ventas
                         LocalizarCliente(bd_anterior, dr("cliente"), telefono)
 
                         If telefono <> "-1" Then
-                            NDO1("texto11") = telefono
+                            fila("texto11") = telefono
                         End If
                     Else
-                        NDO1("texto11") = "Barra"
+                        fila("texto11") = "Barra"
                     End If
                 Else
-                    NDO1("texto11") = dr("nummesa") 'PosMes
+                    fila("texto11") = dr("nummesa") 'PosMes
                 End If
             End If
 
             ' Zone 0 overrides whatever texto11 got above, in both cash-register modes.
             If dr("Zona_Venta") = 0 Then
-                NDO1("texto11") = "CobroP"
+                fila("texto11") = "CobroP"
             End If
 
-            NDO1("Numerico4") = dr("descuento") 'PosDto
-            NDO1("FECHA3") = dr("hora") 'PosHOR
+            fila("Numerico4") = dr("descuento") 'PosDto
+            fila("FECHA3") = dr("hora") 'PosHOR
             ' Net of tax, e.g. total 12.10 and impuesto 2.10 give 10.00; a null impuesto counts
             ' as 0. A mixed payment overwrites this below with its cash or card share.
-            NDO1("numerico2") = dr("total") - IIf(IsDBNull(dr("impuesto")), 0, dr("impuesto")) 'PosiTot
-            NDO1("fecha4") = dr("Hora_Inicio") 'PosHAp
-            NDO1("Texto5") = Format(dr("fechaVenta"), "dd/MM/yyyy")
+            fila("numerico2") = dr("total") - IIf(IsDBNull(dr("impuesto")), 0, dr("impuesto")) 'PosiTot
+            fila("fecha4") = dr("Hora_Inicio") 'PosHAp
+            fila("Texto5") = Format(dr("fechaVenta"), "dd/MM/yyyy")
 
             ' The gross total is kept here unchanged, even when Numerico2 holds only one share of
             ' a mixed payment.
-            NDO1("Numerico9") = CDbl(dr("total")) 'precal
+            fila("Numerico9") = CDbl(dr("total")) 'precal
 
-            NDO1("Numerico3") = dr("recargo") 'PosRec
+            fila("Numerico3") = dr("recargo") 'PosRec
 
 
             ' A sale is single-method when either efectivo or tarjeta is zero; Texto4 then names
@@ -142,37 +142,37 @@ Partial Public Class Ventas
                 'PosPag
                 If dr("Pago") <> 0 Then
 
-                    NDO1("Texto4") = obtenerNomFormaPagoXCodigo(bd_anterior, dr("pago"))
+                    fila("Texto4") = obtenerNomFormaPagoXCodigo(bd_anterior, dr("pago"))
 
                 End If
             Else 'ES MIXTO, HAY QUE PONERLO A EFECTIVO Y A TARJETA
                 ' A mixed sale gives two rows: the cash share first, then the card share on a
                 ' copy of the same row.
                 If varEfectivo = 0 Then
-                    NDO1("Texto4") = "Efectivo"
+                    fila("Texto4") = "Efectivo"
                     ' Replaces the net amount set above with the cash share only.
-                    NDO1("Numerico2") = dr("efectivo")
-                    tablaInformes.Rows.Add(NDO1)
+                    fila("Numerico2") = dr("efectivo")
+                    tablaInformes.Rows.Add(fila)
                     varEfectivo = 1
                     Dim filaTarjeta As DataRow = tablaInformes.NewRow()
-                    filaTarjeta.ItemArray = NDO1.ItemArray
-                    NDO1 = filaTarjeta
+                    filaTarjeta.ItemArray = fila.ItemArray
+                    fila = filaTarjeta
                 End If
                 If varEfectivo = 1 Then
                     ' Pago 1 on the card share is shown as Tarjeta/Mixto; any other code is shown
                     ' by its payment-method name.
                     If dr("Pago") = 1 Then
-                        NDO1("Texto4") = "Tarjeta/Mixto"
+                        fila("Texto4") = "Tarjeta/Mixto"
                     Else
-                        NDO1("Texto4") = obtenerNomFormaPagoXCodigo(bd_anterior, dr("pago"))
+                        fila("Texto4") = obtenerNomFormaPagoXCodigo(bd_anterior, dr("pago"))
                     End If
 
-                    NDO1("Numerico2") = dr("tarjeta")
+                    fila("Numerico2") = dr("tarjeta")
                     varEfectivo = 0
                 End If
             End If
 
-            tablaInformes.Rows.Add(NDO1)
+            tablaInformes.Rows.Add(fila)
 
         End While
 
@@ -213,36 +213,36 @@ Partial Public Class Ventas
             While dr.Read
 
 
-                Dim NDO1 As DataRow = tablaInformes.NewRow
+                Dim fila As DataRow = tablaInformes.NewRow
 
                 If IsDBNull(dr("impuesto")) Then
-                    NDO1("numerico1") = 0
+                    fila("numerico1") = 0
                 Else
-                    NDO1("numerico1") = dr("impuesto")
+                    fila("numerico1") = dr("impuesto")
                 End If
 
-                NDO1("texto21") = Format(dr("hora"), "HH") & ": 00 - " & Val(Format(dr("hora"), "HH")) + 1 & ":00"
+                fila("texto21") = Format(dr("hora"), "HH") & ": 00 - " & Val(Format(dr("hora"), "HH")) + 1 & ":00"
 
-                NDO1("texto23") = dr("camarero") 'PosCaM
-                NDO1("numerico10") = dr("Numero") 'PosNum
+                fila("texto23") = dr("camarero") 'PosCaM
+                fila("numerico10") = dr("Numero") 'PosNum
 
                 If ChilePeru Then
                     ' Receipts are marked B, invoices F.
-                    NDO1("texto3") = "B"
+                    fila("texto3") = "B"
                 Else
-                    NDO1("texto3") = "T"
+                    fila("texto3") = "T"
                 End If
 
                 If modoCaja = Fast Then
                     Select Case dr("modoventa")
                         Case 0
-                            NDO1("texto11") = "Local"
+                            fila("texto11") = "Local"
                         Case 1
-                            NDO1("texto11") = "Llevar"
+                            fila("texto11") = "Llevar"
                         Case 2
-                            NDO1("texto11") = "Recogida"
+                            fila("texto11") = "Recogida"
                         Case 3
-                            NDO1("texto11") = "A Domicilio"
+                            fila("texto11") = "A Domicilio"
                     End Select
                 Else
 
@@ -252,61 +252,61 @@ Partial Public Class Ventas
                             LocalizarCliente(bd_anterior, dr("cliente"), telefono)
 
                             If telefono <> "-1" Then
-                                NDO1("texto11") = telefono
+                                fila("texto11") = telefono
                             End If
                         Else
-                            NDO1("texto11") = "Barra"
+                            fila("texto11") = "Barra"
                         End If
                     Else
-                        NDO1("texto11") = dr("nummesa") 'PosMes
+                        fila("texto11") = dr("nummesa") 'PosMes
                     End If
                 End If
 
                 If dr("Zona_Venta") = 0 Then
-                    NDO1("texto11") = "CobroP"
+                    fila("texto11") = "CobroP"
                 End If
 
-                NDO1("Numerico4") = dr("descuento") 'PosDto
-                NDO1("FECHA3") = dr("hora") 'PosHOR
-                NDO1("numerico2") = dr("total") - IIf(IsDBNull(dr("impuesto")), 0, dr("impuesto")) 'PosiTot
-                NDO1("fecha4") = dr("Hora_Inicio") 'PosHAp
-                NDO1("Texto5") = Format(dr("fechaVenta"), "dd/MM/yyyy")
+                fila("Numerico4") = dr("descuento") 'PosDto
+                fila("FECHA3") = dr("hora") 'PosHOR
+                fila("numerico2") = dr("total") - IIf(IsDBNull(dr("impuesto")), 0, dr("impuesto")) 'PosiTot
+                fila("fecha4") = dr("Hora_Inicio") 'PosHAp
+                fila("Texto5") = Format(dr("fechaVenta"), "dd/MM/yyyy")
 
-                NDO1("Numerico9") = CDbl(dr("total")) 'precal
+                fila("Numerico9") = CDbl(dr("total")) 'precal
 
-                NDO1("Numerico3") = dr("recargo") 'PosRec
+                fila("Numerico3") = dr("recargo") 'PosRec
 
 
                 If dr("efectivo") = 0 Or dr("tarjeta") = 0 Then
                     'PosPag
                     If dr("Pago") <> 0 Then
 
-                        NDO1("Texto4") = obtenerNomFormaPagoXCodigo(bd_anterior, dr("pago"))
+                        fila("Texto4") = obtenerNomFormaPagoXCodigo(bd_anterior, dr("pago"))
 
                     End If
                 Else 'ES MIXTO, HAY QUE PONERLO A EFECTIVO Y A TARJETA
                     If varEfectivo = 0 Then
-                        NDO1("Texto4") = "Efectivo"
-                        NDO1("Numerico2") = dr("efectivo")
-                        tablaInformes.Rows.Add(NDO1)
+                        fila("Texto4") = "Efectivo"
+                        fila("Numerico2") = dr("efectivo")
+                        tablaInformes.Rows.Add(fila)
                         varEfectivo = 1
                         Dim filaTarjeta As DataRow = tablaInformes.NewRow()
-                        filaTarjeta.ItemArray = NDO1.ItemArray
-                        NDO1 = filaTarjeta
+                        filaTarjeta.ItemArray = fila.ItemArray
+                        fila = filaTarjeta
                     End If
                     If varEfectivo = 1 Then
                         If dr("Pago") = 1 Then
-                            NDO1("Texto4") = "Tarjeta/Mixto"
+                            fila("Texto4") = "Tarjeta/Mixto"
                         Else
-                            NDO1("Texto4") = obtenerNomFormaPagoXCodigo(bd_anterior, dr("pago"))
+                            fila("Texto4") = obtenerNomFormaPagoXCodigo(bd_anterior, dr("pago"))
                         End If
 
-                        NDO1("Numerico2") = dr("tarjeta")
+                        fila("Numerico2") = dr("tarjeta")
                         varEfectivo = 0
                     End If
                 End If
 
-                tablaInformes.Rows.Add(NDO1)
+                tablaInformes.Rows.Add(fila)
 
             End While
 

@@ -10,7 +10,7 @@ Partial Public Class Ventas
         Dim data As DataTable = New DataTable
         Dim rowX As DataRow
         Dim sql As String
-        Dim MydataTable As DataTableReader = Nothing
+        Dim lector As DataTableReader = Nothing
         Dim tick As Integer
         Dim ant As Integer = 0
 
@@ -34,12 +34,12 @@ Partial Public Class Ventas
         ' and montgastoefectivo stays 0.
         sql = "Select sum(importe_decimal) as valor from gastos where fecha between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "#"
 
-        MydataTable = bd_anterior.ConsultaBD_DataTableReader(sql)
+        lector = bd_anterior.ConsultaBD_DataTableReader(sql)
 
-        If MydataTable.Read Then
-            montgastoefectivo = IIf(IsDBNull(MydataTable.Item("valor")), 0, MydataTable.Item("valor"))
+        If lector.Read Then
+            montgastoefectivo = IIf(IsDBNull(lector.Item("valor")), 0, lector.Item("valor"))
         End If
-        MydataTable.Close()
+        lector.Close()
 
         ' The LEFT JOIN keeps sales that have no matching table. Their nummesa is then null and is
         ' filled in below. Only rows with Borrar=0 are included.
@@ -49,40 +49,40 @@ Partial Public Class Ventas
                 " WHERE cabecera_factura.fechaventa  between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "# " &
                 "AND cabecera_factura.Borrar=0 ORDER BY NUMERO"
 
-        MydataTable = bd_anterior.ConsultaBD_DataTableReader(sql)
+        lector = bd_anterior.ConsultaBD_DataTableReader(sql)
         tick = 0
-        While MydataTable.Read
+        While lector.Read
             rowX = data.NewRow()
             rowX("Texto3") = "F"
-            If IsDBNull(MydataTable.Item("IMP")) Then
+            If IsDBNull(lector.Item("IMP")) Then
                 rowX("Numerico1") = 0
             Else
-                rowX("Numerico1") = MydataTable.Item("IMP")
+                rowX("Numerico1") = lector.Item("IMP")
             End If
-            rowX("numerico10") = MydataTable.Item("Numero")
-            rowX("texto21") = MydataTable.Item("NombreCamarero")
-            rowX("texto11") = MydataTable.Item("nummesa")
+            rowX("numerico10") = lector.Item("Numero")
+            rowX("texto21") = lector.Item("NombreCamarero")
+            rowX("texto11") = lector.Item("nummesa")
             ' The order of these steps sets texto11. It starts as the table number, then falls
             ' back to the customer phone, then to "Barra". Zone 0 replaces it with "CobroP", zone
             ' 999 with "FAST", and zones 101 and 102 with an empty string. Each later check
             ' overwrites the earlier ones.
             If IsDBNull(rowX("texto11")) Then
-                rowX("texto11") = ObtenerTlfCli(bd_anterior, MydataTable.Item("Numero"))
+                rowX("texto11") = ObtenerTlfCli(bd_anterior, lector.Item("Numero"))
                 If rowX("texto11") = "" Or IsDBNull(rowX("texto11")) Then
                     rowX("texto11") = "Barra"
                 End If
             End If
-            If MydataTable.Item("Zona_Venta") = 0 Then
+            If lector.Item("Zona_Venta") = 0 Then
                 rowX("texto11") = "CobroP"
             End If
 
             ' The zone name is the default for texto20. Zone 999 replaces it according to
             ' modoventa, and values outside 0 to 3 keep the zone name. In other zones, only
             ' modoventa 3 replaces it. Zones 101 and 102 set texto20 last.
-            rowX("texto20") = obtenerNombreZona(bd_anterior, MydataTable.Item("Zona_Venta"))
-            If MydataTable.Item("Zona_Venta") = 999 Then
+            rowX("texto20") = obtenerNombreZona(bd_anterior, lector.Item("Zona_Venta"))
+            If lector.Item("Zona_Venta") = 999 Then
                 rowX("texto11") = "FAST"
-                Select Case MydataTable.Item("modoventa")
+                Select Case lector.Item("modoventa")
                     Case 0
                         rowX("texto20") = "Local"
                     Case 1
@@ -93,52 +93,52 @@ Partial Public Class Ventas
                         rowX("texto20") = "T.Domi"
                 End Select
             Else
-                If IsDBNull(MydataTable.Item("modoventa")) Then
+                If IsDBNull(lector.Item("modoventa")) Then
 
                 Else
-                    If MydataTable.Item("modoventa") = 3 Then
+                    If lector.Item("modoventa") = 3 Then
                         rowX("texto20") = "T.Domi"
                     End If
                 End If
             End If
-            If MydataTable.Item("Zona_Venta") = 101 Then
+            If lector.Item("Zona_Venta") = 101 Then
                 rowX("texto11") = ""
                 rowX("texto20") = "Entrada"
             End If
 
-            If MydataTable.Item("Zona_Venta") = 102 Then
+            If lector.Item("Zona_Venta") = 102 Then
                 rowX("texto11") = ""
                 rowX("texto20") = "Ropero"
             End If
-            rowX("FECHA3") = MydataTable.Item("hora")
+            rowX("FECHA3") = lector.Item("hora")
             ' A null discount is shown as 0, and the totals below read a null discount or tax as 0.
-            If IsDBNull(MydataTable.Item("descuento")) Then
+            If IsDBNull(lector.Item("descuento")) Then
                 rowX("Numerico4") = 0
             Else
-                If MydataTable.Item("descuento") > 0 Then
-                    rowX("Numerico4") = MydataTable.Item("descuento")
+                If lector.Item("descuento") > 0 Then
+                    rowX("Numerico4") = lector.Item("descuento")
                 Else
-                    rowX("Numerico4") = MydataTable.Item("descuento")
+                    rowX("Numerico4") = lector.Item("descuento")
                 End If
 
             End If
-            rowX("fecha4") = MydataTable.Item("Hora_Inicio")
-            rowX("Texto5") = Format(MydataTable.Item("fechaVenta"), "dd/MM/yyyy")
+            rowX("fecha4") = lector.Item("Hora_Inicio")
+            rowX("Texto5") = Format(lector.Item("fechaVenta"), "dd/MM/yyyy")
             ' Numerico2 is the amount before tax and numerico9 the amount after tax. For example,
             ' prec 100, rec 5, descuento 10 and IMP 19 give Numerico2 76 and numerico9 95.
-            rowX("Numerico2") = MydataTable.Item("prec") + MydataTable.Item("rec") - IIf(IsDBNull(MydataTable.Item("descuento")), 0, MydataTable.Item("descuento")) - IIf(IsDBNull(MydataTable.Item("IMP")), 0, MydataTable.Item("IMP"))
-            rowX("Numerico3") = MydataTable.Item("rec")
-            rowX("numerico9") = MydataTable.Item("prec") + MydataTable.Item("rec") - IIf(IsDBNull(MydataTable.Item("descuento")), 0, MydataTable.Item("descuento"))
+            rowX("Numerico2") = lector.Item("prec") + lector.Item("rec") - IIf(IsDBNull(lector.Item("descuento")), 0, lector.Item("descuento")) - IIf(IsDBNull(lector.Item("IMP")), 0, lector.Item("IMP"))
+            rowX("Numerico3") = lector.Item("rec")
+            rowX("numerico9") = lector.Item("prec") + lector.Item("rec") - IIf(IsDBNull(lector.Item("descuento")), 0, lector.Item("descuento"))
 
-            If MydataTable.Item("fecha") <> MydataTable.Item("fechaVenta") Then
+            If lector.Item("fecha") <> lector.Item("fechaVenta") Then
 
             End If
 
             ' A sale counts as single-payment when either efectivo or tarjeta is 0. Its method
             ' name is looked up from the pago code. Pago 0 leaves Texto4 empty.
-            If MydataTable.Item("efectivo") = 0 Or MydataTable.Item("tarjeta") = 0 Then
-                If MydataTable.Item("Pago") <> 0 Then
-                    Dim nompago As String = obtenerNomFormaPagoXCodigo(bd_anterior, MydataTable.Item("pago"))
+            If lector.Item("efectivo") = 0 Or lector.Item("tarjeta") = 0 Then
+                If lector.Item("Pago") <> 0 Then
+                    Dim nompago As String = obtenerNomFormaPagoXCodigo(bd_anterior, lector.Item("pago"))
                     rowX("Texto4") = nompago
                 End If
 
@@ -149,7 +149,7 @@ Partial Public Class Ventas
                 ' set to 0 so they are not counted again.
                 If ant = 0 Then
                     rowX("Texto4") = "Efectivo"
-                    rowX("numerico9") = MydataTable.Item("efectivo")
+                    rowX("numerico9") = lector.Item("efectivo")
 
                     data.Rows.Add(rowX)
 
@@ -164,12 +164,12 @@ Partial Public Class Ventas
                     rowX("Numerico3") = 0
                     ' Pago 1 is labelled "Tarjeta/Mixto", and every other code is labelled "Cheque
                     ' comida".
-                    If MydataTable.Item("Pago") = 1 Then
+                    If lector.Item("Pago") = 1 Then
                         rowX("Texto4") = "Tarjeta/Mixto"
                     Else
                         rowX("Texto4") = "Cheque comida"
                     End If
-                    rowX("numerico9") = MydataTable.Item("tarjeta")
+                    rowX("numerico9") = lector.Item("tarjeta")
 
                     data.Rows.Add(rowX)
 
@@ -177,7 +177,7 @@ Partial Public Class Ventas
                 End If
             End If
         End While
-        MydataTable.Close()
+        lector.Close()
 
         ' Receipts from cabecera_boleta form a second series, marked "B" in Texto3 where invoices
         ' carry "F". Apart from the source table and that mark, each row is built exactly as in
@@ -189,36 +189,36 @@ Partial Public Class Ventas
                 " WHERE cabecera_boleta.fechaventa  between #" & Format(desde, formatoFecha) & "# and #" & Format(hasta, formatoFecha) & "# " &
                 "AND cabecera_boleta.Borrar=0 ORDER BY NUMERO"
 
-            MydataTable = bd_anterior.ConsultaBD_DataTableReader(sql)
+            lector = bd_anterior.ConsultaBD_DataTableReader(sql)
             tick = 0
-            While MydataTable.Read
+            While lector.Read
                 rowX = data.NewRow()
                 If ChilePeru = True Then
                     rowX("Texto3") = "B"
                 Else
                     rowX("Texto3") = "T"
                 End If
-                If IsDBNull(MydataTable.Item("IMP")) Then
+                If IsDBNull(lector.Item("IMP")) Then
                     rowX("Numerico1") = 0
                 Else
-                    rowX("Numerico1") = MydataTable.Item("IMP")
+                    rowX("Numerico1") = lector.Item("IMP")
                 End If
-                rowX("numerico10") = MydataTable.Item("Numero")
-                rowX("texto21") = MydataTable.Item("NombreCamarero")
-                rowX("texto11") = MydataTable.Item("nummesa")
+                rowX("numerico10") = lector.Item("Numero")
+                rowX("texto21") = lector.Item("NombreCamarero")
+                rowX("texto11") = lector.Item("nummesa")
                 If IsDBNull(rowX("texto11")) Then
-                    rowX("texto11") = ObtenerTlfCli(bd_anterior, MydataTable.Item("Numero"))
+                    rowX("texto11") = ObtenerTlfCli(bd_anterior, lector.Item("Numero"))
                     If rowX("texto11") = "" Or IsDBNull(rowX("texto11")) Then
                         rowX("texto11") = "Barra"
                     End If
                 End If
-                If MydataTable.Item("Zona_Venta") = 0 Then
+                If lector.Item("Zona_Venta") = 0 Then
                     rowX("texto11") = "CobroP"
                 End If
-                rowX("texto20") = obtenerNombreZona(bd_anterior, MydataTable.Item("Zona_Venta"))
-                If MydataTable.Item("Zona_Venta") = 999 Then
+                rowX("texto20") = obtenerNombreZona(bd_anterior, lector.Item("Zona_Venta"))
+                If lector.Item("Zona_Venta") = 999 Then
                     rowX("texto11") = "FAST"
-                    Select Case MydataTable.Item("modoventa")
+                    Select Case lector.Item("modoventa")
                         Case 0
                             rowX("texto20") = "Local"
                         Case 1
@@ -229,47 +229,47 @@ Partial Public Class Ventas
                             rowX("texto20") = "T.Domi"
                     End Select
                 Else
-                    If IsDBNull(MydataTable.Item("modoventa")) Then
+                    If IsDBNull(lector.Item("modoventa")) Then
 
                     Else
-                        If MydataTable.Item("modoventa") = 3 Then
+                        If lector.Item("modoventa") = 3 Then
                             rowX("texto20") = "T.Domi"
                         End If
                     End If
                 End If
-                If MydataTable.Item("Zona_Venta") = 101 Then
+                If lector.Item("Zona_Venta") = 101 Then
                     rowX("texto11") = ""
                     rowX("texto20") = "Entrada"
                 End If
 
-                If MydataTable.Item("Zona_Venta") = 102 Then
+                If lector.Item("Zona_Venta") = 102 Then
                     rowX("texto11") = ""
                     rowX("texto20") = "Ropero"
                 End If
-                rowX("FECHA3") = MydataTable.Item("hora")
-                If IsDBNull(MydataTable.Item("descuento")) Then
+                rowX("FECHA3") = lector.Item("hora")
+                If IsDBNull(lector.Item("descuento")) Then
                     rowX("Numerico4") = 0
                 Else
-                    If MydataTable.Item("descuento") > 0 Then
-                        rowX("Numerico4") = MydataTable.Item("descuento")
+                    If lector.Item("descuento") > 0 Then
+                        rowX("Numerico4") = lector.Item("descuento")
                     Else
-                        rowX("Numerico4") = MydataTable.Item("descuento")
+                        rowX("Numerico4") = lector.Item("descuento")
                     End If
 
                 End If
-                rowX("fecha4") = MydataTable.Item("Hora_Inicio")
-                rowX("Texto5") = Format(MydataTable.Item("fechaVenta"), "dd/MM/yyyy")
-                rowX("Numerico2") = MydataTable.Item("prec") + MydataTable.Item("rec") - IIf(IsDBNull(MydataTable.Item("descuento")), 0, MydataTable.Item("descuento")) - IIf(IsDBNull(MydataTable.Item("IMP")), 0, MydataTable.Item("IMP"))
-                rowX("Numerico3") = MydataTable.Item("rec")
-                rowX("numerico9") = MydataTable.Item("prec") + MydataTable.Item("rec") - IIf(IsDBNull(MydataTable.Item("descuento")), 0, MydataTable.Item("descuento"))
+                rowX("fecha4") = lector.Item("Hora_Inicio")
+                rowX("Texto5") = Format(lector.Item("fechaVenta"), "dd/MM/yyyy")
+                rowX("Numerico2") = lector.Item("prec") + lector.Item("rec") - IIf(IsDBNull(lector.Item("descuento")), 0, lector.Item("descuento")) - IIf(IsDBNull(lector.Item("IMP")), 0, lector.Item("IMP"))
+                rowX("Numerico3") = lector.Item("rec")
+                rowX("numerico9") = lector.Item("prec") + lector.Item("rec") - IIf(IsDBNull(lector.Item("descuento")), 0, lector.Item("descuento"))
 
-                If MydataTable.Item("fecha") <> MydataTable.Item("fechaVenta") Then
+                If lector.Item("fecha") <> lector.Item("fechaVenta") Then
 
                 End If
 
-                If MydataTable.Item("efectivo") = 0 Or MydataTable.Item("tarjeta") = 0 Then
-                    If MydataTable.Item("Pago") <> 0 Then
-                        Dim nompago As String = obtenerNomFormaPagoXCodigo(bd_anterior, MydataTable.Item("pago"))
+                If lector.Item("efectivo") = 0 Or lector.Item("tarjeta") = 0 Then
+                    If lector.Item("Pago") <> 0 Then
+                        Dim nompago As String = obtenerNomFormaPagoXCodigo(bd_anterior, lector.Item("pago"))
                         rowX("Texto4") = nompago
                     End If
 
@@ -277,7 +277,7 @@ Partial Public Class Ventas
                 Else
                     If ant = 0 Then
                         rowX("Texto4") = "Efectivo"
-                        rowX("numerico9") = MydataTable.Item("efectivo")
+                        rowX("numerico9") = lector.Item("efectivo")
 
                         data.Rows.Add(rowX)
 
@@ -290,12 +290,12 @@ Partial Public Class Ventas
 
                         rowX("Numerico4") = 0
                         rowX("Numerico3") = 0
-                        If MydataTable.Item("Pago") = 1 Then
+                        If lector.Item("Pago") = 1 Then
                             rowX("Texto4") = "Tarjeta/Mixto"
                         Else
                             rowX("Texto4") = "Cheque comida"
                         End If
-                        rowX("numerico9") = MydataTable.Item("tarjeta")
+                        rowX("numerico9") = lector.Item("tarjeta")
 
                         data.Rows.Add(rowX)
 
@@ -303,7 +303,7 @@ Partial Public Class Ventas
                     End If
                 End If
             End While
-            MydataTable.Close()
+            lector.Close()
 
         End If
         ' The rows must be inserted before the UPDATE statements below, because those change only
