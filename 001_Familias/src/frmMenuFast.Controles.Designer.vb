@@ -1,0 +1,54 @@
+Partial Class frmMenuFast
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panelproductosmenu As Panel
+    Friend WithEvents Paneles_menu As Panel
+    Friend WithEvents lblCoste1 As Label
+    Friend WithEvents PanelTactilTercerPlato As PanelTactil2017.PanelTactil
+    Friend WithEvents PanelTactilSegundoPlato As PanelTactil2017.PanelTactil
+    Friend WithEvents PanelTactilPrimerPlato As PanelTactil2017.PanelTactil
+    Friend WithEvents bt_anadir_postre As Button
+    Friend WithEvents bt_anadir_segundo As Button
+    Friend WithEvents bt_anadir_primero As Button
+    Friend WithEvents lb_sinproductosmenu As Label
+    Friend WithEvents Lb_familiaseleccionada_menu As Label
+    Friend WithEvents Panel_datos_menu As Panel
+    Friend WithEvents btnAñadir As Button
+    Friend WithEvents txt_impuesto As TextBox
+    Friend WithEvents Label17 As Label
+    Friend WithEvents txt_pvp As TextBox
+    Friend WithEvents Label27 As Label
+    Friend WithEvents Label5 As Label
+    Friend WithEvents lb_tipofamilia_1 As Label
+    Friend WithEvents picimagenfamiliamenu As PictureBox
+    Friend WithEvents bt_colorfamilia_menu As Button
+    Friend WithEvents Label21 As Label
+    Friend WithEvents Label22 As Label
+    Friend WithEvents Check_mostrarencaja_si_menu As CheckBox
+    Friend WithEvents txt_posicionpantalla_menu As TextBox
+    Friend WithEvents Label23 As Label
+    Friend WithEvents Label24 As Label
+    Friend WithEvents txt_descripcionnumerica_menu As TextBox
+    Friend WithEvents Label25 As Label
+    Friend WithEvents txt_nombre_menu As TextBox
+    Friend WithEvents Label26 As Label
+    Friend WithEvents SeparacionInferior As Panel
+    Friend WithEvents cmdnuevo As Button
+    Friend WithEvents cmdmodificar As Button
+    Friend WithEvents bt_cancelar As Button
+    Friend WithEvents bt_aceptar As Button
+    Friend WithEvents bt_salir As Button
+    Friend WithEvents cmdeliminar As Button
+    Friend WithEvents lblCodFamilia As Label
+    Friend WithEvents pic_icono As PictureBox
+    Friend WithEvents SeparacionSuperior As Panel
+    Friend WithEvents Label10 As Label
+    Friend WithEvents lb_proveedores As Label
+    Friend WithEvents PictureBox1 As PictureBox
+    Friend WithEvents Label3 As Label
+    Friend WithEvents Label2 As Label
+    Friend WithEvents lblNuevaFamilia As Label
+    Friend WithEvents btnNuevaFamilia As Button
+    Friend WithEvents frFamiliaNueva As Panel
+    Friend WithEvents Panel1 As Panel
+End Class
